@@ -1,0 +1,6 @@
+namespace Calcular_NivelPlanEstudios.My {
+    // The module that Visual Basic's My namespace gives: My.Settings is the part's MySettings.Default.
+    internal static class MySettingsProperty {
+        internal static MySettings Settings => MySettings.Default;
+    }
+}
