@@ -22,6 +22,11 @@ static class Program
 {
     static void Main(string[] args)
     {
+        if (args.Length > 0 && args[0] == "--translate") // prints the MariaDB text for T-SQL read from stdin
+        {
+            foreach (var st in Translator.Translate(Console.In.ReadToEnd(), new SessionFlags())) Console.WriteLine($"{st.Kind}: {st.Sql ?? st.Proc + " " + string.Join(", ", st.Args)}");
+            return;
+        }
         int port = args.Length > 0 ? int.Parse(args[0]) : 1433;
         string cs = args.Length > 1 ? args[1] : Environment.GetEnvironmentVariable("ESCOLAR_MARIADB")
             ?? "Server=127.0.0.1;User ID=escolar;Password=escolar;Database=escolar";
@@ -93,7 +98,7 @@ sealed class Session(TcpClient client, string backend)
     void Guard(TdsWriter w, byte doneToken, Action request)
     {
         try { request(); }
-        catch (Exception e) when (e is MySqlException or TdsError or NotSupportedException or FormatException or InvalidCastException or OverflowException)
+        catch (Exception e) when (e is not IOException and not SocketException)
         {
             int number = e is TdsError te ? te.Number : e is MySqlException me ? MapError(me) : 50000;
             Console.WriteLine($"error {number}: {e.Message}");
@@ -185,7 +190,7 @@ sealed class Session(TcpClient client, string backend)
         w.Token(0xAD, t =>
         {
             t.U8(1);
-            t.Bytes(new[] { (byte)(version >> 24), (byte)(version >> 16), (byte)(version >> 8), (byte)version }.Reverse().ToArray().Reverse().ToArray());
+            t.Bytes(new[] { (byte)(version >> 24), (byte)(version >> 16), (byte)(version >> 8), (byte)version });
             t.BVarChar("Microsoft SQL Server");
             t.Bytes(new byte[] { 15, 0, 0x07, 0xD0 });
         });
@@ -312,7 +317,8 @@ sealed class Session(TcpClient client, string backend)
                 types[i] = ResultType(c);
                 bool table = !string.IsNullOrEmpty(c.BaseTableName);
                 w.I32(0);
-                w.U16((ushort)((c.AllowDBNull != false ? 0x01 : 0) | (table ? 0x04 : 0) | (c.IsAutoIncrement == true ? 0x10 : 0)));
+                // always nullable: the client reads a non-nullable INTN/BITN/FLTN/DATETIMN as the fixed type
+                w.U16((ushort)(0x01 | (table ? 0x04 : 0) | (c.IsAutoIncrement == true ? 0x10 : 0)));
                 w.TypeInfo(types[i]);
                 w.BVarChar(c.ColumnName);
             }
@@ -338,7 +344,8 @@ sealed class Session(TcpClient client, string backend)
             case MySqlDbType.UByte: return TdsType.Int(1);
             case MySqlDbType.Byte: case MySqlDbType.Int16: case MySqlDbType.Year: return TdsType.Int(2);
             case MySqlDbType.UInt16: case MySqlDbType.Int24: case MySqlDbType.UInt24: case MySqlDbType.Int32: return TdsType.Int(4);
-            case MySqlDbType.UInt32: case MySqlDbType.Bit: return TdsType.Int(8);
+            case MySqlDbType.Bit: return c.ColumnSize == 1 ? TdsType.Bit : TdsType.Int(8);
+            case MySqlDbType.UInt32: return TdsType.Int(8);
             case MySqlDbType.Int64: return TdsType.Int(computed ? 4 : 8); // COUNT(*), CAST(x AS INT): int, as SQL Server gives
             case MySqlDbType.UInt64: return TdsType.Decimal(38, 0); // LAST_INSERT_ID(): numeric(38,0) like SCOPE_IDENTITY()
             case MySqlDbType.Decimal: case MySqlDbType.NewDecimal: return TdsType.Decimal(c.NumericPrecision ?? 18, c.NumericScale ?? 0);
@@ -452,8 +459,6 @@ sealed class Session(TcpClient client, string backend)
             {
                 var p = outs[i].P;
                 var t = OutputType(p.Type);
-                w.Token(0xAC, _ => { }); // placeholder removed below
-                w.Ms.SetLength(w.Ms.Length - 3);
                 w.U8(0xAC);
                 w.U16((ushort)p.Ordinal);
                 w.BVarChar(p.Name);

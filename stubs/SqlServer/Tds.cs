@@ -23,10 +23,9 @@ sealed class TdsType
     public static TdsType Float(int len) => new() { Id = 0x6D, Len = len };
     public static readonly TdsType DateTime = new() { Id = 0x6F, Len = 8 };
     public static TdsType Decimal(int prec, int scale) =>
-        new() { Id = 0x6A, Prec = (byte)Math.Clamp(prec, 1, 38), Scale = (byte)Math.Clamp(scale, 0, 38), Len = DecLen(Math.Clamp(prec, 1, 38)) };
+        new() { Id = 0x6A, Prec = (byte)Math.Clamp(prec, 1, 38), Scale = (byte)Math.Clamp(scale, 0, 38), Len = 17 }; // 17 always: SqlBulkCopy writes 17 bytes whatever the length
     public static TdsType NVarChar(bool max) => new() { Id = 0xE7, Len = max ? 0xFFFF : 8000 };
     public static TdsType VarBinary(bool max) => new() { Id = 0xA5, Len = max ? 0xFFFF : 8000 };
-    static int DecLen(int p) => p <= 9 ? 5 : p <= 19 ? 9 : p <= 28 ? 13 : 17;
 
     /// <summary>MariaDB column type for a column or temporary table holding values of this type.</summary>
     public string SqlType()
