@@ -2,11 +2,11 @@ Imports Microsoft.Office.Interop.Excel
 Imports Excel = Microsoft.Office.Interop.Excel
 Public Class FExcel2
     ''' <summary>
-    ''' Field initializers run before the constructor body, so creating this form starts Excel and
-    ''' adds a workbook. A failure here happens outside the Try blocks below.
+    ''' Excel and its workbook are started by the first export of the second overload and closed
+    ''' when the form is disposed.
     ''' </summary>
-    Dim m_Excel As New Microsoft.Office.Interop.Excel.Application
-    Dim objLibroExcel As Workbook = m_Excel.Workbooks.Add 'Documento Excel
+    Dim m_Excel As Microsoft.Office.Interop.Excel.Application
+    Dim objLibroExcel As Workbook 'Documento Excel
     Dim objHojaExcel As Worksheet 'Hoja de calculo
 
     Public Sub New()
@@ -179,9 +179,9 @@ Public Class FExcel2
             End With
             xlHoja = Nothing
             xlApp.Cursor = Excel.XlMousePointer.xlDefault
+            xlApp.Quit()
         Catch ex As Exception
-            ' Every exception ends here and shows the same message, not only a missing Excel.
-            MessageBox.Show("NO se encontró el Programa EXCEL, instalado" & vbNewLine & vbNewLine & "NO es posible realizar la exportación.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("NO es posible realizar la exportación." & vbNewLine & vbNewLine & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -193,6 +193,10 @@ Public Class FExcel2
     Sub ExportarDatosExcel(ByVal DataGridView1 As DataGridView, ByVal titulo As String, ByVal titulo_principal As String, ByVal num_hoja As Short, ByVal nombre_hoja As String)
         'EXPORTAR DATOS AL EXCEL
         Try
+            If m_Excel Is Nothing Then
+                m_Excel = New Microsoft.Office.Interop.Excel.Application
+                objLibroExcel = m_Excel.Workbooks.Add
+            End If
             m_Excel.Cursor = Excel.XlMousePointer.xlWait
             m_Excel.Visible = True
             Dim xlHoja As Excel.Worksheet
@@ -326,9 +330,19 @@ Public Class FExcel2
             xlHoja = Nothing
             m_Excel.Cursor = Excel.XlMousePointer.xlDefault
         Catch ex As Exception
-            MessageBox.Show("NO se encontró el Programa EXCEL, instalado" & vbNewLine & vbNewLine & "NO es posible realizar la exportación.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("NO es posible realizar la exportación." & vbNewLine & vbNewLine & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
+    End Sub
+
+    Private Sub FExcel2_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If m_Excel Is Nothing Then Return
+        Try
+            m_Excel.Quit()
+        Catch ex As Exception
+            MessageBox.Show("NO es posible realizar la exportación." & vbNewLine & vbNewLine & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        m_Excel = Nothing
     End Sub
 
 End Class
