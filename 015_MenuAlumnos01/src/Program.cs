@@ -1,4 +1,5 @@
 using System;
+using System.Configuration;
 using System.Windows.Forms;
 
 namespace Menu_Alumnos01
@@ -14,9 +15,11 @@ namespace Menu_Alumnos01
             Application.EnableVisualStyles();
             Application.SetCompatibleTextRenderingDefault( false );
 
-            // The group string ends with a space; SolicitudesDeAlumnos splits it on spaces and the
-            // change-of-programme entry points trim it, so the trailing space does no harm.
-            FormPrueba formPrueba = new FormPrueba( "Data Source=203.0.113.11\\ESCOLAR;Initial Catalog=habitatbde;Integrated Security=True", "015", "SupervisoresEscolarVisual ","USUARIO_PRUEBA", "001");
+            // The values come from App.config. The group string ends with a space; SolicitudesDeAlumnos
+            // splits it on spaces and the change-of-programme entry points trim it, so the trailing
+            // space does no harm.
+            var s = ConfigurationManager.AppSettings;
+            FormPrueba formPrueba = new FormPrueba( ConfigurationManager.ConnectionStrings["conexion"].ConnectionString, s["id_dependencia"], s["grupo"], s["usuario"], s["carrera_coord"] );
 
             Application.Run( formPrueba );
             
