@@ -279,14 +279,12 @@ namespace Calcular_NivelPlanEstudios
                     {
                         if (carrera == row_planes["clave_carrera"].ToString())
                         {
-                            // This is worked out before the call, so it compares the values left
-                            // by the previous matching row. For a program's first row those values
-                            // may come from the program before it.
-                            bool esNivelFinal = nivelCalculado >= nivelFinalCarrera;
                             nivelCalculado = Regresa_Nivel_Actual2(ref nivelFinalCarrera, ref periodo_lectivo, ref rangoNiveles, row_planes, ciclo, periodo,
                                                                    plan_alumno, ultimoPlan, (short)(ultimoPlan ? 0 : rangoNiveles.Y), DT_Plan_Estudios, DT_Planes_Estudios,
                                                                    Conversions.ToShort(row_planes["clave_plan_estudios"]), (short)(ultimoPlan ? 0 : nivelFinalUltimoPlanCarrera),
                                                                    periodoLectivo);
+                            // Compares this row's level with this row's final level, both set by the call above.
+                            bool esNivelFinal = nivelCalculado >= nivelFinalCarrera;
                             X.Add(new Struct_Planes(carrera, Conversions.ToShort(row_planes["clave_plan_estudios"]), nivelCalculado, esNivelFinal, ultimoPlan, rangoNiveles, periodoLectivo));
                             if (ultimoPlan)
                             {

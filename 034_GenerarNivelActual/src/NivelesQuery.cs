@@ -13,7 +13,7 @@ namespace Generar_Nivel_Actual
         
         /// <summary>
         /// Returns the plan's level order as stored, or "-1" when the plan has no row, which
-        /// callers must detect after splitting on '-'.
+        /// callers must detect before splitting on '-'.
         /// </summary>
         internal string GetOrdenNiveles(string carrera, short plan)
         {
@@ -22,8 +22,7 @@ namespace Generar_Nivel_Actual
             if (orden != null && orden.Rows.Count > 0)
                 return orden.Rows[0]["orden_niveles"].ToString();
 
-            // With the sentinel "-1", splitting on '-' gives an empty first part and "1" as the
-            // second.
+            // Split on '-', the sentinel "-1" would give an empty first part and "1" as the second.
             return Conversions.ToString(-1);
         }
 

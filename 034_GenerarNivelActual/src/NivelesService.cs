@@ -19,9 +19,8 @@ namespace Generar_Nivel_Actual
         internal short GetNivelInicial(string carrera, short plan)
         {
             string ordenSTR = this._query.GetOrdenNiveles(carrera, plan);
-            // Takes the part before the first '-'. For the "-1" sentinel that part is empty, so
-            // the conversion fails before the -1 check is reached.
-            var nivelInicial = Conversions.ToShort(ordenSTR.Split('-')[0]);
+            // Takes the part before the first '-'; the "-1" sentinel (plan not found) is read whole.
+            var nivelInicial = ordenSTR == "-1" ? (short)-1 : Conversions.ToShort(ordenSTR.Split('-')[0]);
             if (nivelInicial == -1)
                 throw new InvalidOperationException("No se pudo obtener el nivel inicial del plan.");
 
@@ -31,9 +30,9 @@ namespace Generar_Nivel_Actual
         internal short GetNivelFinal(string carrera, short plan)
         {
             var ordenSTR = this._query.GetOrdenNiveles(carrera, plan);
-            // Takes the second part. For "-1" this is "1", so the sentinel passes as level 1 and
-            // the check below does not fire; an order with no '-' throws IndexOutOfRangeException.
-            var nivel_final = Conversions.ToShort(ordenSTR.Split('-')[1]);
+            // Takes the second part; the "-1" sentinel (plan not found) is read whole. An order with
+            // no '-' throws IndexOutOfRangeException.
+            var nivel_final = ordenSTR == "-1" ? (short)-1 : Conversions.ToShort(ordenSTR.Split('-')[1]);
             if (nivel_final == -1)
                 throw new InvalidOperationException("No se pudo obtener el nivel final del plan.");
 
