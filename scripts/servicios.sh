@@ -2,7 +2,9 @@
 # Starts what the programs and tests need on this machine; safe to run again.
 #   - MariaDB (Debian's mariadb-server), database escolar loaded from db/*.sql in name order,
 #     user escolar/escolar;
-#   - the SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:1433, log in /tmp/sqlserver-standin.log.
+#   - the SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:1433, log in /tmp/sqlserver-standin.log;
+#   - the SMTP stand-in (stubs/Smtp) on 127.0.0.1:2525, messages as .eml files in /tmp/escolar-correo
+#     (account escolar@localhost, password escolar), log in /tmp/smtp-standin.log.
 # Runs as root (MariaDB's root login by unix socket). Each service is one function below.
 set -eu
 cd "$(dirname "$0")/.."
@@ -46,5 +48,13 @@ sqlserver() {
     espera 1433 "SQL Server stand-in"
 }
 
+smtp() {
+    escuchando 2525 && return 0
+    flock /tmp/escolar-build.lock dotnet build stubs/Smtp/Smtp.csproj -nologo -v q >/dev/null
+    setsid nohup dotnet stubs/Smtp/bin/Debug/Smtp.dll 2525 /tmp/escolar-correo escolar@localhost:escolar >> /tmp/smtp-standin.log 2>&1 < /dev/null &
+    espera 2525 "SMTP stand-in"
+}
+
 mariadb_db
+smtp
 sqlserver

@@ -7,10 +7,11 @@ namespace EnviarArchivosAdjuntos
 {
     public class Enviar
     {
-        private const short PORT = 587;
-        private const string HOST = "smtp-mail.outlook.com";
-        private const string CORREO_ENVIO = "remitente@mail.example";
-        private const string PASS = "YOUR_PASSWORD";
+        // Server, sender and password come from the settings (Properties/Settings.settings).
+        private static readonly short PORT = Properties.Settings.Default.PORT;
+        private static readonly string HOST = Properties.Settings.Default.HOST;
+        private static readonly string CORREO_ENVIO = Properties.Settings.Default.CORREO_ENVIO;
+        private static readonly string PASS = Properties.Settings.Default.PASS;
 
         private string correoEnvia;
         private string password;
@@ -44,7 +45,7 @@ namespace EnviarArchivosAdjuntos
             envia.Port = PORT;
             envia.Host = HOST;
             envia.Credentials = new System.Net.NetworkCredential(correoEnvia, password);
-            envia.EnableSsl = true;
+            envia.EnableSsl = Properties.Settings.Default.SSL;
 
             // Both recipients are required; if either is null or empty, no message is built and
             // false is returned.

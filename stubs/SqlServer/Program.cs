@@ -543,10 +543,47 @@ sealed class Session(TcpClient client, string backend)
         return n;
     }
 
-    // HOOK (issue 7): msdb.dbo.sp_send_dbmail arrives here with its arguments by name
-    // (@profile_name, @recipients, @copy_recipients, @subject, @body, @body_format); route it to SMTP here.
-    static void SendDbMail(Dictionary<string, object> args) =>
-        throw new TdsError(15281, "Database Mail not available");
+    // Database Mail: msdb.dbo.sp_send_dbmail arrives here with its arguments by name. The message goes from
+    // the profile's account (table sysmail_profile, db/016) to the SMTP server in env ESCOLAR_SMTP (host:port,
+    // default 127.0.0.1:2525, the SMTP stand-in). Each message is logged in sysmail_allitems with sent_status
+    // 'sent' or 'failed'; as with Database Mail's queue, a failed delivery is not an error to the caller.
+    void SendDbMail(Dictionary<string, object> args)
+    {
+        string A(string n) => args.FirstOrDefault(a => a.Key.TrimStart('@').Equals(n, StringComparison.OrdinalIgnoreCase)).Value is { } v and not DBNull ? v.ToString() : null;
+        using var find = new MySqlCommand("SELECT profile_id, email_address, display_name FROM sysmail_profile WHERE name = @n OR (@n IS NULL AND is_default = 1) LIMIT 1", db);
+        find.Parameters.AddWithValue("@n", (object)A("profile_name") ?? DBNull.Value);
+        int profile; string email, display;
+        using (var rd = find.ExecuteReader())
+        {
+            if (!rd.Read()) throw new TdsError(14607, "profile name is not valid");
+            profile = rd.GetInt32(0); email = rd.GetString(1); display = rd.IsDBNull(2) ? null : rd.GetString(2);
+        }
+        string to = A("recipients"), cc = A("copy_recipients"), bcc = A("blind_copy_recipients");
+        if (string.IsNullOrWhiteSpace(to) && string.IsNullOrWhiteSpace(cc) && string.IsNullOrWhiteSpace(bcc))
+            throw new TdsError(14624, "At least one of the following parameters must be specified. \"@recipients, @copy_recipients, @blind_copy_recipients\".");
+        string status = "sent";
+        try
+        {
+            using var m = new System.Net.Mail.MailMessage { From = new System.Net.Mail.MailAddress(email, display), Subject = A("subject") ?? "", Body = A("body") ?? "",
+                IsBodyHtml = string.Equals(A("body_format"), "HTML", StringComparison.OrdinalIgnoreCase) };
+            foreach (var (list, field) in new[] { (to, m.To), (cc, m.CC), (bcc, m.Bcc) })
+                foreach (var a in (list ?? "").Split(';', ',', StringSplitOptions.RemoveEmptyEntries | StringSplitOptions.TrimEntries)) field.Add(a);
+            foreach (var f in (A("file_attachments") ?? "").Split(';', StringSplitOptions.RemoveEmptyEntries | StringSplitOptions.TrimEntries))
+                m.Attachments.Add(new System.Net.Mail.Attachment(f));
+            var server = (Environment.GetEnvironmentVariable("ESCOLAR_SMTP") ?? "127.0.0.1:2525").Split(':');
+            using var smtp = new System.Net.Mail.SmtpClient(server[0], server.Length > 1 ? int.Parse(server[1]) : 25);
+            smtp.Send(m);
+        }
+        catch (Exception e)
+        {
+            Console.WriteLine("Database Mail: " + e.Message);
+            status = "failed";
+        }
+        Exec("INSERT INTO sysmail_allitems (profile_id, recipients, copy_recipients, blind_copy_recipients, subject, body, body_format, " +
+            "file_attachments, sent_status, send_request_date) VALUES (@p, @to, @cc, @bcc, @s, @b, @f, @a, @st, NOW())",
+            new("@p", profile), new("@to", to), new("@cc", cc), new("@bcc", bcc), new("@s", A("subject")), new("@b", A("body")),
+            new("@f", A("body_format") ?? "TEXT"), new("@a", A("file_attachments")), new("@st", status));
+    }
 
     // ---------- transaction manager requests
     void Transaction(byte[] d, TdsWriter w)
