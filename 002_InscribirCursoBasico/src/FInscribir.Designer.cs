@@ -40,6 +40,7 @@ namespace Inscribir_Curso_Basico
             this.b_inscribir.TabIndex = 0;
             this.b_inscribir.Text = "Inscribir";
             this.b_inscribir.UseVisualStyleBackColor = true;
+            this.b_inscribir.Click += new System.EventHandler(this.b_inscribir_Click);
             // 
             // FInscribir
             // 

@@ -36,6 +36,11 @@ namespace Inscribir_Curso_Basico
             this.usuario = usuario;
         }
 
+        private void b_inscribir_Click(object sender, EventArgs e)
+        {
+            Inscribir_Curso_Basico();
+        }
+
         /// <summary>
         /// Returns true only when every subject of the package was enrolled in some group. Subjects
         /// enrolled before a later failure stay enrolled, since each insert runs on its own
