@@ -421,6 +421,18 @@ namespace ImprimeMapaDeHorarioDelProfesor
             }
         }
 
+        private void llenaListaDeInformacion(ArrayList celdas, ref string[] renglones)
+        {
+            // Row r (hour 7 + r) joins its six day cells, Monday to Saturday (cells r*6 .. r*6+5),
+            // with '~' into the report's column horarioNN.
+            for (int renglon = 0; renglon < renglones.Length; renglon++)
+            {
+                string[] dias = new string[6];
+                for (int dia = 0; dia < 6; dia++) dias[dia] = celdas[renglon * 6 + dia].ToString();
+                renglones[renglon] = string.Join("~", dias);
+            }
+        }
+
         private string dameRengloesYColumnasDelHorario(string hora_inicio, string hora_final, string dias)
         {
             string r = "";
