@@ -57,6 +57,7 @@ Public Class FExistePlanEstudios
         ' SqlException.
         DT_PlanesEstudiosCarreras = Consulta_PlanEstudiosxCarrera_BD(sqlconexion)
         If Not DT_PlanesEstudiosCarreras Is Nothing AndAlso DT_PlanesEstudiosCarreras.Rows.Count > 0 Then
+            nivel_materia = Consulta_NivelMateria_BD(sqlconexion)
             ' This call must run before any revalidation query. It writes the newest plan key back
             ' into the ultimo_plan field through the ByRef argument, and that field is what the
             ' query sends as @ultimo_plan.
@@ -215,6 +216,25 @@ Public Class FExistePlanEstudios
         _adapter.Dispose()
         sqlconection.Close()
         Return DT_PlanEstudios
+    End Function
+
+    ''' <summary>
+    ''' The level of the subject in the student's plan, 0 when the plan does not hold it.
+    ''' </summary>
+    Private Function Consulta_NivelMateria_BD(ByVal sqlconection As SqlConnection) As Short
+        Dim DT_Nivel As DataTable = New DataTable()
+        Dim _adapter As SqlDataAdapter = New SqlDataAdapter("select nivel from MateriasxPlan where clave_carrera = @clave_carrera and clave_plan_estudios = @plan_estudios and clave_materia = @clave_materia", sqlconection)
+        _adapter.SelectCommand.Parameters.AddWithValue("@clave_carrera", clave_carrera)
+        _adapter.SelectCommand.Parameters.AddWithValue("@plan_estudios", plan_estudios)
+        _adapter.SelectCommand.Parameters.AddWithValue("@clave_materia", clave_materia)
+        Try
+            _adapter.Fill(DT_Nivel)
+        Catch ex As SqlException
+            MessageBox.Show(ex.ToString, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+        End Try
+        _adapter.Dispose()
+        If DT_Nivel.Rows.Count > 0 Then Return DT_Nivel.Rows(0).Item("nivel")
+        Return 0
     End Function
 
     Private Function Consulta_Revalidacion_Autorizacion_Materia_BD(ByVal clave_unica As String, ByVal ciclo As String, ByVal periodo As String, ByVal clave_carrera As String, ByVal sqlconexion As SqlConnection, ByVal tipo_examen As Short) As DataSet

@@ -172,9 +172,16 @@ Public Class Calcular
             End If
         End If
 
-        ' Both list entries must exist. A level's totals are stored only when a row of higher
-        ' nivel begins, so the plan must reach a third level before the second one is stored.
-        ' Entries 0 and 1 are the first two levels.
+        ' A level's totals are stored only when a row of higher nivel begins. In a plan with
+        ' fewer than three levels the last level is closed here, and a missing second level
+        ' gets empty totals. Entries 0 and 1 are the first two levels.
+        Do While nolopaes.Count < maximoNiveles
+            objMaterias.turno = Me.SIAE_Calcula_TurnoAlumno(claveUnica, claveCicloEscolar, sqlconexion, periodo, clavePlanEstudios, claveCarrera, generacion)
+            nolopaes.Add(objMaterias)
+            objMaterias = New MATERIAS(0)
+            claveCicloEscolar = ""
+            periodo = ""
+        Loop
         Return InsertaEstadisticasCeneval_BD(nolopaes.Item(0), nolopaes.Item(1), New SqlConnection(My.Settings.conexion), claveUnica, claveCarrera, generacion, clavePlanEstudios, RegresaTurnoFinal(CType(nolopaes.Item(0), MATERIAS).turno, CType(nolopaes.Item(1), MATERIAS).turno))
     End Function
 
@@ -250,7 +257,7 @@ Public Class Calcular
         da.SelectCommand.CommandType = CommandType.StoredProcedure
         da.SelectCommand.Parameters.Add(New SqlParameter("@claveUnica", SqlDbType.Int, 7))
         da.SelectCommand.Parameters("@claveUnica").Value = claveUnica
-        da.SelectCommand.Parameters.Add(New SqlParameter("@promGeneral1", SqlDbType.Int, 5, CInt(2)))
+        da.SelectCommand.Parameters.Add(New SqlParameter("@promGeneral1", SqlDbType.Decimal) With {.Precision = 5, .Scale = 2})
         da.SelectCommand.Parameters("@promGeneral1").Value = CDbl(RegresaPromedioGeneral(obj1))
         da.SelectCommand.Parameters.Add(New SqlParameter("@reprobadas1", SqlDbType.Int, 2))
         da.SelectCommand.Parameters("@reprobadas1").Value = obj1.numeromateriasReprobadas
@@ -258,7 +265,7 @@ Public Class Calcular
         da.SelectCommand.Parameters("@extraordinarias1").Value = obj1.numeroExtraordinarios
         da.SelectCommand.Parameters.Add(New SqlParameter("@titulo1", SqlDbType.Int, 2))
         da.SelectCommand.Parameters("@titulo1").Value = obj1.numeroTitulos
-        da.SelectCommand.Parameters.Add(New SqlParameter("@promGeneral2", SqlDbType.Int, 5, CInt(2)))
+        da.SelectCommand.Parameters.Add(New SqlParameter("@promGeneral2", SqlDbType.Decimal) With {.Precision = 5, .Scale = 2})
         da.SelectCommand.Parameters("@promGeneral2").Value = CDbl(RegresaPromedioGeneral(obj2))
         da.SelectCommand.Parameters.Add(New SqlParameter("@reprobadas2", SqlDbType.Int, 2))
         da.SelectCommand.Parameters("@reprobadas2").Value = obj2.numeromateriasReprobadas
