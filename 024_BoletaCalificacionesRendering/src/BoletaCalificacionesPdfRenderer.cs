@@ -5,10 +5,11 @@ using System.IO;
 using PdfSharp;
 using PdfSharp.Drawing;
 using PdfSharp.Pdf;
+using XFontStyle = PdfSharp.Drawing.XFontStyleEx;
 
 namespace BoletaCalificaciones.Rendering
 {
-    public class BoletaCalificacionesPdfRenderer
+    public partial class BoletaCalificacionesPdfRenderer
     {
         private const double MargenCm = 1.0;
 
@@ -319,8 +320,7 @@ namespace BoletaCalificaciones.Rendering
             try
             {
                 using (MemoryStream ms = new MemoryStream(bytes))
-                using (System.Drawing.Image drawingImage = System.Drawing.Image.FromStream(ms))
-                using (XImage image = XImage.FromGdiPlusImage(drawingImage))
+                using (XImage image = XImage.FromStream(ms))
                 {
                     _g.DrawImage(image, x, y, w, h);
                 }
