@@ -5,6 +5,9 @@
 #   - the SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:1433, log in /tmp/sqlserver-standin.log;
 #   - the SMTP stand-in (stubs/Smtp) on 127.0.0.1:2525, messages as .eml files in /tmp/escolar-correo
 #     (account escolar@localhost, password escolar), log in /tmp/smtp-standin.log.
+#   - the directory stand-in (stubs/Directorio) on 127.0.0.1:3890, users and groups from
+#     /tmp/escolar-directorio.txt (copied from stubs/Directorio/usuarios.txt when missing), log in
+#     /tmp/directorio-standin.log; the sign-in stand-in stubs/InicioSesion/bin/libiniciosesion.so (gcc).
 # Runs as root (MariaDB's root login by unix socket). Each service is one function below.
 set -eu
 cd "$(dirname "$0")/.."
@@ -55,6 +58,17 @@ smtp() {
     espera 2525 "SMTP stand-in"
 }
 
+directorio() {
+    [ -f /tmp/escolar-directorio.txt ] || cp stubs/Directorio/usuarios.txt /tmp/escolar-directorio.txt
+    mkdir -p stubs/InicioSesion/bin
+    gcc -shared -fPIC -o stubs/InicioSesion/bin/libiniciosesion.so stubs/InicioSesion/iniciosesion.c
+    escuchando 3890 && return 0
+    flock /tmp/escolar-build.lock dotnet build stubs/Directorio/Directorio.csproj -nologo -v q >/dev/null
+    setsid nohup dotnet stubs/Directorio/bin/Debug/Directorio.dll 3890 /tmp/escolar-directorio.txt >> /tmp/directorio-standin.log 2>&1 < /dev/null &
+    espera 3890 "directory stand-in"
+}
+
 mariadb_db
 smtp
+directorio
 sqlserver

@@ -100,7 +100,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
             // filter.
             groupName = groupName.Substring(groupName.IndexOf('\\') + 1);
 
-            DirectorySearcher search = new DirectorySearcher();
+            DirectorySearcher search = new DirectorySearcher(new DirectoryEntry(Properties.Settings.Default.directorio));
             // Backslash, '*', '(' and ')' are escaped to their hex forms so the account name
             // cannot change the structure of the LDAP filter. The backslash is replaced first so
             // the escapes added later are not escaped again.

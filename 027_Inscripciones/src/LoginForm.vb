@@ -537,8 +537,8 @@ Public Class LoginForm
 
         Me.usuario = prefijo
 
-        ' With no SearchRoot the searcher queries the current user's domain.
-        Dim searcher As New DirectoryServices.DirectorySearcher
+        ' The searcher queries the directory named by the setting directorio.
+        Dim searcher As New DirectoryServices.DirectorySearcher(New DirectoryServices.DirectoryEntry(My.Settings.directorio))
         searcher.Filter = String.Format("sAMAccountName=" + prefijo)
         searcher.PropertiesToLoad.Add("memberOf")
 

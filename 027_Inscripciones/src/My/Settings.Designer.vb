@@ -47,8 +47,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=10.115.128.11\ESCOLAR;Initial Catalog= HABITATBDE ;Integrated Secu"& _ 
-            "rity=True")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar")>  _
         Public ReadOnly Property TMP_escolarConnectionString() As String
             Get
                 Return CType(Me("TMP_escolarConnectionString"),String)
@@ -59,6 +58,15 @@ Namespace My
             Set
                  MySettings.Default("TMP_escolarConnectionString") = value
             End Set
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("LDAP://127.0.0.1:3890/dc=escolar,dc=local")>  _
+        Public ReadOnly Property directorio() As String
+            Get
+                Return CType(Me("directorio"),String)
+            End Get
         End Property
     End Class
 End Namespace
