@@ -10,7 +10,7 @@ xunit=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.consol
 pasaron=0; fallaron=0; rc=0
 for dll in tests/Escolar.Tests/bin/Debug/Escolar.Tests.dll tests/Escolar.Tests.VB/bin/Debug/Escolar.Tests.VB.dll; do
     xml=$(mktemp)
-    (cd "$(dirname "$dll")" && xvfb-run -a mono "$xunit" "$(basename "$dll")" -xml "$xml") || rc=1
+    (cd "$(dirname "$dll")" && xvfb-run -a mono "$xunit" "$(basename "$dll")" -parallel none -xml "$xml") || rc=1
     total=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' total="[0-9]*"' | grep -o '[0-9]*' || echo 0)
     failed=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*' || echo 1)
     errors=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' errors="[0-9]*"' | grep -o '[0-9]*' || echo 0)

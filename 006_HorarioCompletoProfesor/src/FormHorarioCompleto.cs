@@ -198,7 +198,7 @@ namespace HorarioCompletoProfesor
             // name.
             userName = userName.Substring(userName.IndexOf('\\') + 1);
 
-            DirectorySearcher search = new DirectorySearcher();
+            DirectorySearcher search = new DirectorySearcher(new DirectoryEntry(Properties.Settings.Default.directorio));
             // The name is escaped so characters such as '*' or '(' match literally instead of
             // changing the filter.
             search.Filter =
@@ -446,6 +446,17 @@ namespace HorarioCompletoProfesor
                     }
                 }
             } //FIN FOR
+        }
+        private void llenaListaDeInformacion(ArrayList celdas, ref string[] renglones)
+        {
+            // Row r (hour 7 + r) joins its six day cells, Monday to Saturday (cells r*6 .. r*6+5),
+            // with '~' into the report's column horarioNN.
+            for (int renglon = 0; renglon < renglones.Length; renglon++)
+            {
+                string[] dias = new string[6];
+                for (int dia = 0; dia < 6; dia++) dias[dia] = celdas[renglon * 6 + dia].ToString();
+                renglones[renglon] = string.Join("~", dias);
+            }
         }
         //
         // OBTIENE LAS CELDAS (DÍA.RENGLÓN) QUE OCUPA EL HORARIO, SEPARADAS POR '~'

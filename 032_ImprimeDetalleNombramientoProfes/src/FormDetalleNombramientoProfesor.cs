@@ -132,7 +132,7 @@ namespace ImprimeDetalleNombramientoProfesor
             // goes first so the escapes added afterwards are not escaped again.
             username = username.Replace("\\", "\\5c").Replace("*", "\\2a").Replace("(", "\\28").Replace(")", "\\29").Replace("\0", "\\00");
 
-            var directorySearcher = new DirectorySearcher();
+            var directorySearcher = new DirectorySearcher(new DirectoryEntry(Properties.Settings.Default.directorio));
             directorySearcher.Filter = string.Format("sAMAccountName=" + username); ;
             directorySearcher.PropertiesToLoad.Add("memberOf");
             var sb = new StringBuilder();

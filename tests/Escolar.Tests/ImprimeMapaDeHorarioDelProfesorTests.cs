@@ -10,6 +10,7 @@ namespace Escolar.Tests
     // and Wed 7-9, TUTORIAS on Wed 10-11), 90402 (hourly, nothing scheduled) and 90403 (full time:
     // ALGEBRA on Tue 12-13), all in 2093-2094 S1. The form's Load first checks the user's directory
     // groups ([directorio]); the tests do what Load does after that check and then press "VER REPORTE".
+    [Collection("ImprimeMapasDeHorarios")]
     public class ImprimeMapaDeHorarioDelProfesorTests
     {
         const string Ciclo = "2093-2094";

@@ -1,0 +1,12 @@
+namespace HorarioCompletoProfesor.Properties
+{
+    // The project's resources (.resx) are absent: the wait image is a blank placeholder of the size of the
+    // picture box that shows it.
+    internal class Resources
+    {
+        internal static System.Drawing.Bitmap RELOJ
+        {
+            get { return new System.Drawing.Bitmap(260, 150); }
+        }
+    }
+}
