@@ -25,9 +25,10 @@ Public Class FGeneraCodigoxGrupos
 
     End Sub
     Private Sub FConsultas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' XGrupos first: filling the faculties selects the first one, which lists its groups.
+        Me.XGruposTableAdapter.Fill(Me.DataSet1.XGrupos)
         Me.XFacultadesTableAdapter.Fill(Me.DataSet1.XFacultades)
         Me.XGrupos_x_XAplicacionTableAdapter.Fill(Me.DataSet1.XGrupos_x_XAplicacion)
-        Me.XGruposTableAdapter.Fill(Me.DataSet1.XGrupos)
         cbGrupos.Text = "{seleccionar}"
         cbFacultad.Text = "{seleccionar}"
         ' This opens a modal dialog during Load. If it is cancelled, ConexionBD stays empty and
@@ -311,9 +312,9 @@ Public Class FGeneraCodigoxGrupos
             Dim OrderedList = From row In esteArreglo
                   Order By row("grupo")
 
-            ' CopyToDataTable throws when there are no rows, so the filter must match at least one
-            ' group.
-            Dim SortedDT = OrderedList.CopyToDataTable
+            ' CopyToDataTable throws when there are no rows, so a faculty without groups gets an
+            ' empty copy of XGrupos.
+            Dim SortedDT = If(esteArreglo.Length = 0, Me.DataSet1.XGrupos.Clone, OrderedList.CopyToDataTable)
 
             cbGrupos.DataSource = SortedDT
 

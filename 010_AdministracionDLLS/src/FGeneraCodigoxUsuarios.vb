@@ -51,9 +51,10 @@ Public Class FGeneraCodigoxUsuarios
 
     Private Sub FConsultas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' XGrupos first: filling the faculties selects the first one, which lists its groups.
+        Me.XGruposTableAdapter.Fill(Me.DataSet1.XGrupos)
         Me.XFacultadesTableAdapter.Fill(Me.DataSet1.XFacultades)
         Me.XGrupos_x_XAplicacionTableAdapter.Fill(Me.DataSet1.XGrupos_x_XAplicacion)
-        Me.XGruposTableAdapter.Fill(Me.DataSet1.XGrupos)
         Me.cbFacultad.Text = "{seleccionar}"
         ' The target connection is asked for at load; assigning is still possible later through
         ' CambiarConexion.
@@ -360,13 +361,13 @@ Public Class FGeneraCodigoxUsuarios
             lGruposCompleta = Nothing
             lGruposCompleta = New ArrayList
 
-            ' CopyToDataTable throws when no rows match, so the faculty filter must select at
-            ' least one group.
+            ' CopyToDataTable throws when no rows match, so a faculty without groups gets an empty
+            ' copy of XGrupos.
             Dim rGrupos() As DataRow = Me.DataSet1.XGrupos.Select(AsignaGruposxFacultad(CType(sender, ComboBox).SelectedItem(0).ToString)).ToArray
 
-            Dim tblGrupos As DataTable =
+            Dim tblGrupos As DataTable = If(rGrupos.Length = 0, Me.DataSet1.XGrupos.Clone,
                 (From grupos In rGrupos
-                 Order By grupos("grupo")).CopyToDataTable
+                 Order By grupos("grupo")).CopyToDataTable)
 
             For renglon As Short = 0 To tblGrupos.Rows.Count - 1
                 ListBox1.Items.Add(tblGrupos.Rows(renglon).Item(1))

@@ -19,6 +19,8 @@
 //   BEGIN TRAN[SACTION], COMMIT [TRAN], ROLLBACK [TRAN] -> START TRANSACTION, COMMIT, ROLLBACK
 //   EXEC[UTE] proc @a = v, ...       -> run as a stored-procedure call (as an RPC would)
 //   exec ..sp_tablecollations_100 N'T' (SqlBulkCopy) -> the columns of T from information_schema
+//   GRANT EXECUTE ON proc TO "DOM\user", ... -> GRANT EXECUTE ON PROCEDURE proc TO ... (user 'DOM\user'@'%')
+//   GRANT EXECUTE ON TYPE::T TO ...  -> (not sent: table types are temporary tables here)
 using System.Text;
 
 namespace SqlServerStandIn;
@@ -282,7 +284,7 @@ static class Translator
     static readonly string[] Keywords = { "SELECT", "FROM", "WHERE", "AND", "OR", "NOT", "AS", "ON", "JOIN", "INNER", "LEFT", "RIGHT", "OUTER", "CASE", "WHEN", "THEN", "ELSE", "END", "IN", "IS", "NULL", "LIKE", "BETWEEN", "ORDER", "GROUP", "BY", "HAVING", "UNION", "ALL", "DISTINCT", "SET", "VALUES", "INTO", "UPDATE", "INSERT", "DELETE", "EXEC", "EXECUTE", "TOP", "LIMIT" };
     static bool IsKeyword(Tok k) => k.Text[0] != '[' && k.Text[0] != '"' && Array.Exists(Keywords, w => k.Is(w));
 
-    static readonly string[] Starters = { "SELECT", "INSERT", "UPDATE", "DELETE", "SET", "EXEC", "EXECUTE", "DECLARE", "BEGIN", "COMMIT", "ROLLBACK", "CALL", "CREATE", "DROP", "TRUNCATE", "ALTER" };
+    static readonly string[] Starters = { "SELECT", "INSERT", "UPDATE", "DELETE", "SET", "EXEC", "EXECUTE", "DECLARE", "BEGIN", "COMMIT", "ROLLBACK", "CALL", "CREATE", "DROP", "TRUNCATE", "ALTER", "GRANT" };
     static bool IsStarter(Tok k) => k.Kind == 'i' && k.Text[0] != '[' && k.Text[0] != '"' && Array.Exists(Starters, w => k.Is(w));
 
     // ---- statements: split at ';' and at a statement keyword that cannot continue the current one
@@ -303,6 +305,7 @@ static class Translator
                     w == "SELECT" && (prev != null && (prev.Is("UNION") || prev.Is("ALL") || prev.Is("EXCEPT") || prev.Is("INTERSECT")) || kind == "INSERT" && !seenValues && !seenSelect)
                     || w == "SET" && kind == "UPDATE" && !seenSet
                     || (w is "UPDATE" or "DELETE") && prev != null && (prev.Is("ON") || prev.Is("FOR"))
+                    || (w is "EXEC" or "EXECUTE") && prev != null && prev.Is("GRANT")
                     || w == "BEGIN" && false);
                 if (!cont) { cur = new List<Tok>(); stmts.Add(cur); kind = w; seenSet = seenValues = seenSelect = false; }
                 else if (w == "SET") seenSet = true;
@@ -331,6 +334,11 @@ static class Translator
         }
         if (first.Is("SET") && W(1) == "TRANSACTION" && W(4) == "SNAPSHOT") return null;
         if (first.Is("BEGIN") && (W(1) is "TRAN" or "TRANSACTION")) return new Stmt { Kind = StmtKind.Begin, Sql = "START TRANSACTION" };
+        if (first.Is("GRANT") && W(1) is "EXEC" or "EXECUTE" && W(2) == "ON")
+        {
+            if (W(3) == "TYPE" && W(4) == ":") return null;
+            if (W(3) is not ("PROCEDURE" or "FUNCTION")) words[3].Text = "PROCEDURE " + words[3].Text;
+        }
         if (first.Is("COMMIT")) return new Stmt { Kind = StmtKind.Commit, Sql = "COMMIT" };
         if (first.Is("ROLLBACK")) return new Stmt { Kind = StmtKind.Rollback, Sql = "ROLLBACK" };
         if (first.Is("EXEC") || first.Is("EXECUTE"))
