@@ -27,7 +27,7 @@ mariadb_db() {
         mysqladmin ping --silent >/dev/null 2>&1 && { service mariadb stop >/dev/null 2>&1 || mysqladmin shutdown; }
     fi
     if ! mysqladmin ping --silent >/dev/null 2>&1; then
-        service mariadb start >/dev/null 2>&1 || (mysqld_safe >/dev/null 2>&1 &)
+        setsid service mariadb start >/dev/null 2>&1 < /dev/null || (setsid mysqld_safe >/dev/null 2>&1 &)
         for _ in $(seq 60); do mysqladmin ping --silent >/dev/null 2>&1 && break; sleep 0.5; done
     fi
     mysql -uroot <<'SQL'

@@ -30,7 +30,7 @@ static class Program
         int port = args.Length > 0 ? int.Parse(args[0]) : 1433;
         string cs = args.Length > 1 ? args[1] : Environment.GetEnvironmentVariable("ESCOLAR_MARIADB")
             ?? "Server=127.0.0.1;User ID=escolar;Password=escolar;Database=escolar";
-        var b = new MySqlConnectionStringBuilder(cs) { AllowUserVariables = true, GuidFormat = MySqlGuidFormat.None, ConvertZeroDateTime = true, Pooling = false };
+        var b = new MySqlConnectionStringBuilder(cs) { AllowUserVariables = true, NoBackslashEscapes = true, GuidFormat = MySqlGuidFormat.None, ConvertZeroDateTime = true, Pooling = false };
         var listener = new TcpListener(IPAddress.Loopback, port);
         listener.Start();
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}");
