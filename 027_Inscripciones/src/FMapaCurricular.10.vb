@@ -20,14 +20,6 @@ Partial Public Class FMapaCurricular
 
 #End Region
 
-    Public Enum AUTORIZARXENVIO_CORREO
-        NADA
-        TODO
-        SIN_AUTORIZACIONES
-        [ERROR]
-
-    End Enum
-
 #Region "EVENTOS"
 
     Private Sub salir_sin_guardar_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles salir_sin_guardar_ToolStripMenuItem.Click

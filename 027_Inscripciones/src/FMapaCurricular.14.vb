@@ -163,6 +163,11 @@ Partial Public Class FMapaCurricular
         ESTO
         MCH
         MCHAC
+        E_DIG
+        M_AV
+        M_GD
+        M_EQ
+        M_RAC
     End Enum
 
     Private Enum ESTATUS_AUTORIZACION

@@ -10,12 +10,12 @@ Partial Public Class FMapaCurricular
     Private Sub AutorizarSolicitud(ByVal sender As Object, ByVal e As EventArgs)
         'abre siempre su seguimiento de autorizacion 
 
-        If (Me.obj_proceso_final_realizar = Compartida.ForAll.PROCESO_FINAL_REALIZAR.INSCRIBIR_MATERIAS_ALUMNO OrElse ((Me.str_grupos.Contains("supervisoresescolarvisual") OrElse Me.str_grupos.Contains("direccionescolarvisual")) _
+        If (Me.obj_proceso_final_realizar = Global.Compartida.ForAll.PROCESO_FINAL_REALIZAR.INSCRIBIR_MATERIAS_ALUMNO OrElse ((Me.str_grupos.Contains("supervisoresescolarvisual") OrElse Me.str_grupos.Contains("direccionescolarvisual")) _
                 AndAlso DirectCast(sender, ToolStripMenuItem).Text.Contains("Solo AUTORIZAR SOLICITUD"))) Then
             'agrege esta validacion antes de inscribir
             'que verifique si el alumno ya pago inscripcion antes de enviar a inscribirlo
 
-            If Not (tipo_prueba <> Compartida.ForAll.TIPO_MAPA.FACULTADES_PRUEBA AndAlso tipo_prueba <> Compartida.ForAll.TIPO_MAPA.PREFACULTAD_PRUEBA AndAlso tipo_prueba <> Compartida.ForAll.TIPO_MAPA.NORMALES_PRUEBA) OrElse tipo_prueba = Compartida.ForAll.TIPO_MAPA.PREFACULTADES Then 'FACULTADES UNICO
+            If Not (tipo_prueba <> Global.Compartida.ForAll.TIPO_MAPA.FACULTADES_PRUEBA AndAlso tipo_prueba <> Global.Compartida.ForAll.TIPO_MAPA.PREFACULTAD_PRUEBA AndAlso tipo_prueba <> Global.Compartida.ForAll.TIPO_MAPA.NORMALES_PRUEBA) OrElse tipo_prueba = Global.Compartida.ForAll.TIPO_MAPA.PREFACULTADES Then 'FACULTADES UNICO
                 Dim objCompartida As Compartida.ForAll = New Compartida.ForAll
                 Dim v_mensaje_pago As String = objCompartida.Consulta_Pago_inscripcion_BD(Me.str_clave, Me.cicloEscolarActual.Ciclo, Me.cicloEscolarActual.Periodo, Me.SqlConnection)
                 ' A non-empty message means the payment was not found. The method leaves before
@@ -49,7 +49,7 @@ Partial Public Class FMapaCurricular
                 ' preinscribed again.
                 If v_estatus = ESTATUS_AUTORIZACION.RECHAZADA Then
                     'cambia estado de la materia a 0 para volver a inscribir
-                    Me.Cambia_Edo_MateriaXCalificaciones(clave_materia_preinscrita, -1, Compartida.ForAll.EDOMATERIAS.ERROR)
+                    Me.Cambia_Edo_MateriaXCalificaciones(clave_materia_preinscrita, -1, Global.Compartida.ForAll.EDOMATERIAS.ERROR)
                     'si no la cambia el query se cambia en el FAutorizaciones
                     '8 noviembre 2019
                 End If
@@ -67,7 +67,7 @@ Partial Public Class FMapaCurricular
         ' With Option Compare Text this comparison ignores case, so "r" also passes. In any other
         ' preinscription period nothing happens and no message is shown.
         If Me.tipo_alumno = "R" Then
-            If bandera_periodo_preinscripcion = Compartida.ForAll.TIPO_PERIODO_PREINSCRIPCION.REGULAR_NORMAL Then
+            If bandera_periodo_preinscripcion = Global.Compartida.ForAll.TIPO_PERIODO_PREINSCRIPCION.REGULAR_NORMAL Then
                 If Me.str_clave <> "" AndAlso Me.list_mat_preinscritas IsNot Nothing AndAlso Me.list_mat_preinscritas.Count > 0 Then
                     ' A DBNull photo becomes Nothing before the cast, because DBNull cannot be
                     ' cast to Byte().
@@ -214,7 +214,7 @@ Partial Public Class FMapaCurricular
                 edo_materia = obj_boton.Regresa_EdoMateria
                 ' Revalidated enrollments match the map button by their revalidated subject key;
                 ' all others match by their plan subject key.
-                If obj_inscrita.RegresaTipoModalidad = Compartida.ForAll.TIPO_MODALIDAD_PRE.REVALIDACION Then
+                If obj_inscrita.RegresaTipoModalidad = Global.Compartida.ForAll.TIPO_MODALIDAD_PRE.REVALIDACION Then
                     If obj_boton.Regresa_Boton.Name = obj_inscrita.RegresaMateriaRevalidada Then
                         encontro_plan_estudios = True
                         Exit For
@@ -234,7 +234,7 @@ Partial Public Class FMapaCurricular
             For indice As Integer = 1 To ultimo
                 obj_boton = Me.Array_materias(indice)
                 edo_materia = obj_boton.Regresa_EdoMateria
-                If Me.Compartida.Existe_Materia_lmaterias_revalidadas(obj_boton.Regresa_Boton.Name, Me.list_mat_revalidadas_encontrada, Compartida.ForAll.EDOBUSCAPRE.NINGUNO) Then
+                If Me.Compartida.Existe_Materia_lmaterias_revalidadas(obj_boton.Regresa_Boton.Name, Me.list_mat_revalidadas_encontrada, Global.Compartida.ForAll.EDOBUSCAPRE.NINGUNO) Then
                     encontro_plan_estudios = True
                     Exit For
                 End If
@@ -267,7 +267,7 @@ Partial Public Class FMapaCurricular
         End Try
         ' This runs after the Try, so the state becomes PRE_INSCRITA even when the search failed
         ' or found nothing.
-        estadoMateria = Compartida.ForAll.EDOMATERIAS.PRE_INSCRITA
+        estadoMateria = Global.Compartida.ForAll.EDOMATERIAS.PRE_INSCRITA
     End Sub
 
     Private Function Busca_Materia_Revalidacion(ByVal list_mat_revalidadas_encontrada As ArrayList, ByVal clave_materia As String, ByVal list_matrevalidadas As ArrayList, ByVal carrera As String) As Boolean
@@ -323,7 +323,7 @@ Partial Public Class FMapaCurricular
 
         ' This test uses the modality as it stands after CargarDatosMateriaRevalidada, not as it
         ' was passed in.
-        If opcionPreinscripcion = Compartida.ForAll.OPCION_PREINSCRIPCION.AUTORIZACION OrElse modalidadPreinscripcion = Compartida.ForAll.TIPO_MODALIDAD_PRE.REVALIDACION Then
+        If opcionPreinscripcion = Global.Compartida.ForAll.OPCION_PREINSCRIPCION.AUTORIZACION OrElse modalidadPreinscripcion = Global.Compartida.ForAll.TIPO_MODALIDAD_PRE.REVALIDACION Then
             ProcesarRevaidacionPorAutorizacion(encontroMateria,
                                                modalidadPreinscripcion,
                                                bandConfirmaPreiscribir,
@@ -381,17 +381,17 @@ Partial Public Class FMapaCurricular
                                              ByVal opcionPreinscripcion As Compartida.ForAll.OPCION_PREINSCRIPCION)
         ' This reads the form's area field, which Busca_Materia_Arreglo_MapaCurricular2 fills from
         ' the clicked button, so that lookup has to run first.
-        Dim esIngenieria As Boolean = validacion = Compartida.ForAll.RETURN_FUNCTION.EDO_GRADO_ACTUAL AndAlso
-                                    area = Compartida.ForAll.AREAS.IngenieriaSistemas
+        Dim esIngenieria As Boolean = validacion = Global.Compartida.ForAll.RETURN_FUNCTION.EDO_GRADO_ACTUAL AndAlso
+                                    area = Global.Compartida.ForAll.AREAS.IngenieriaSistemas
 
         ' requisitos is True when there is no prerequisite list at all, or when every prerequisite
         ' of the preinscribed subject is approved.
         Dim requisitos As Boolean = (list_matrequisito Is Nothing OrElse BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_preinscrita))
 
         Dim listaTipoPreinscripcion() As Compartida.ForAll.TIPO_MODALIDAD_PRE =
-                {Compartida.ForAll.TIPO_MODALIDAD_PRE.REINICIO,
-                 Compartida.ForAll.TIPO_MODALIDAD_PRE.EQUIVALENCIA,
-                 Compartida.ForAll.TIPO_MODALIDAD_PRE.EQUIVALENCIA_PLAN_ANTERIOR}
+                {Global.Compartida.ForAll.TIPO_MODALIDAD_PRE.REINICIO,
+                 Global.Compartida.ForAll.TIPO_MODALIDAD_PRE.EQUIVALENCIA,
+                 Global.Compartida.ForAll.TIPO_MODALIDAD_PRE.EQUIVALENCIA_PLAN_ANTERIOR}
 
         'REINICIO Y EQUIVALENCIAS DE UN PLAN DE ESTUDIO ANTERIOR          
 
@@ -429,7 +429,7 @@ Partial Public Class FMapaCurricular
         ' is Ingeniería Sistemas in the current grade), the modality is not REVALIDACION outside a
         ' REINICIO process, and no authorized subject was found.
         If (esIngenieria OrElse requisitos) Then
-            If Not (modalidadPreinscripcion = Compartida.ForAll.TIPO_MODALIDAD_PRE.REVALIDACION AndAlso procesoFinalRealizar <> Compartida.ForAll.PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO) Then
+            If Not (modalidadPreinscripcion = Global.Compartida.ForAll.TIPO_MODALIDAD_PRE.REVALIDACION AndAlso procesoFinalRealizar <> Global.Compartida.ForAll.PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO) Then
                 If Not encontroMateria Then
                     ' The found lists are cleared first so matches left over from a previous
                     ' subject are not counted for this one.
@@ -467,7 +467,7 @@ Partial Public Class FMapaCurricular
         ' In a REINICIO process only revalidations whose Clave belongs to a preinscribed subject
         ' mapped to this plan subject are kept. For example, if two preinscribed subjects map to
         ' it, at most the revalidations with those two keys remain.
-        If procesoFinalRealizar = Compartida.ForAll.PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO Then
+        If procesoFinalRealizar = Global.Compartida.ForAll.PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO Then
             Dim lClaves As List(Of String) = (From m As Compartida.ForAll.MAT_PRE_INSCRITAA In list_mat_preinscritas
                                               Where m.ClaveMateriaPlan = clave_materia_preinscrita
                                               Select m.ClaveMateria).ToList()
@@ -485,8 +485,8 @@ Partial Public Class FMapaCurricular
         Dim materiaRevalidada As New Compartida.ForAll.MAT_REV_USADAA()
         Dim conteoRevalidadas As Short = 0
 
-        Dim conteoMaterias As Boolean = {Compartida.ForAll.TIPOS_MATERIAS.Intermedia,
-                                         Compartida.ForAll.TIPOS_MATERIAS.Especialidad}.Contains(clave_tipo_materiaGG)
+        Dim conteoMaterias As Boolean = {Global.Compartida.ForAll.TIPOS_MATERIAS.Intermedia,
+                                         Global.Compartida.ForAll.TIPOS_MATERIAS.Especialidad}.Contains(clave_tipo_materiaGG)
 
         Dim nombreRevalidacion As String = ""
         ObtenerRevalidacionesDeMaterias(encontroMateria, conteoRevalidadas,
@@ -525,7 +525,7 @@ Partial Public Class FMapaCurricular
                 Dim Revalidando As Boolean = Me.Compartida.Esta_PreInscrita_Revalidando(clave, list_mat_preinscritas)
                 ' Outside REINICIO every matching entry counts as enrolled; in REINICIO only
                 ' entries preinscribed as revalidating count.
-                Dim inscrita As Boolean = If(procesoFinalRealizar <> Compartida.ForAll.PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO, True, Revalidando)
+                Dim inscrita As Boolean = If(procesoFinalRealizar <> Global.Compartida.ForAll.PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO, True, Revalidando)
                 If claveRev = clave_materia_preinscrita AndAlso
                     inscrita Then
                     Dim nombreMatRevalidar As String = Me.Compartida.Busca_Nombre_Materia2(clave, list_materias).Trim()

@@ -492,7 +492,7 @@ Partial Public Class FMapaCurricular
                                                 , ByVal obj_valida_nivel_plan_estudio As AutorizacionesMaterias.FRevalidacionesVarias.VALIDA_NIVEL_PLAN_ESTUDIO _
                                                 , ByVal tiene_requisitos As Boolean, ByVal nivelValido As Boolean, ByVal aplicoCorte As Boolean _
                                                 , ByVal generacion As Int16, ByVal str_plan As String, ByVal esIngles As Boolean, ByVal str_clave_grado As Char)
-        C_FAUTORIZATEMPORALES = New RevalidacionesTemporales.FRevalidacionesVarias(SqlConnection.ConnectionString, str_clave, obj_tipo_plan, int_ultimo_plan, str_carrera _
+        C_FAUTORIZATEMPORALES = New AutorizacionesMaterias.FRevalidacionesVarias(SqlConnection.ConnectionString, str_clave, obj_tipo_plan, int_ultimo_plan, str_carrera _
                                                                        , areaEspecializacion, cicloEscolar, clave_materia_preinscrita, nombreMateriaClavePreinscrita, nivel_preinscrita, obj_edo_materia, obj_valida_nivel_plan_estudio, _
                                                                        tiene_requisitos, nivelValido, aplicoCorte, generacion, str_plan, str_grupos, esIngles, True, str_clave_grado)
         ' The dialog is disposed as soon as its result is read. A True result means an

@@ -96,7 +96,7 @@ Partial Public Class FMapaCurricular
                                                                         cicloEscolarInscripcion.Ciclo, _
                                                                         cicloEscolarInscripcion.Periodo, _
                                                                         My.Settings.TMP_escolarConnectionString, _
-                                                                        1, Me.str_carrera, CInt(str_plan), 0)
+                                                                        1S, Me.str_carrera, CInt(str_plan), 0S)
                 Dim obj_msg As String = ""
                 obj_no_oportunidad.Calcula_Oportunidad_Nueva(obj_msg, numero_oportunidad, 0, str_msg, generacion)
             End If
@@ -126,7 +126,7 @@ Partial Public Class FMapaCurricular
                                                                         cicloEscolarInscripcion.Ciclo, _
                                                                         cicloEscolarInscripcion.Periodo, _
                                                                         My.Settings.TMP_escolarConnectionString, _
-                                                                        1, Me.str_carrera, CInt(str_plan), 0)
+                                                                        1S, Me.str_carrera, CInt(str_plan), 0S)
                 Dim obj_msg As String = ""
                 obj_no_oportunidad.Calcula_Oportunidad_Nueva(obj_msg, numero_oportunidad, 0, str_msg, generacion)
             End If

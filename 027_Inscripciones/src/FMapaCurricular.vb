@@ -16,7 +16,6 @@ Imports Valida_Ultimo_Nivel.UltimoNivel
 Imports Verifica_Corte.CortesFacade
 Imports AutorizacionesMaterias
 Imports AutorizacionesMaterias.EstadosPanesFlotantes
-Imports System.Deployment.Application.FileDownloader
 Imports RevalidacionesTemporales
 Imports Microsoft.VisualBasic.PowerPacks
 Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
@@ -97,7 +96,7 @@ Partial Public Class FMapaCurricular
     Dim bandera_ultimo_plan As Boolean
     Dim C_ELECTIVAS_COMPLE As AutorizacionesMaterias.FElectivaComplementaria
     Dim C_FAUTORIZA As AutorizacionesMaterias.FAutoriza
-    Dim C_FAUTORIZATEMPORALES As RevalidacionesTemporales.FRevalidacionesVarias
+    Dim C_FAUTORIZATEMPORALES As AutorizacionesMaterias.FRevalidacionesVarias
     Dim C_Materia As CBotonMateria
     Dim C_SQL As CSQL
     Dim cadena_autorizada As String
@@ -230,7 +229,7 @@ Partial Public Class FMapaCurricular
     ''' </summary>
     Public Compartida As Global.Compartida.ForAll
 
-    Public obj_proceso_final_realizar As PROCESO_FINAL_REALIZAR
+    Public obj_proceso_final_realizar As Global.Compartida.ForAll.PROCESO_FINAL_REALIZAR
     Public obj_proceso_realizar As PROCESO_REALIZAR
 
     Public band_registro_portal As Boolean
