@@ -389,7 +389,7 @@ namespace ListasAsistenciaProfesores
             DateTime? fecha = convierteCadenaAFecha(textBoxFechaReferenciaCaptura.Text);
             if (fecha != null)
             {
-                dateTimePickerFecha.Value = fecha.GetValueOrDefault();
+                dateTimePickerFechaReferenciaCaptura.Value = fecha.GetValueOrDefault();
             }
         }
 
@@ -403,7 +403,7 @@ namespace ListasAsistenciaProfesores
         {
             DateTime? fecha = convierteCadenaAFecha(textBoxFechaReferenciaReportes.Text);
             if (fecha != null)
-                dateTimePickerFecha.Value = fecha.GetValueOrDefault();
+                dateTimePickerFechaReferenciaReportes.Value = fecha.GetValueOrDefault();
 
         }
 

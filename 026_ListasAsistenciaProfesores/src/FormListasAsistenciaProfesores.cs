@@ -434,7 +434,7 @@ namespace ListasAsistenciaProfesores
             //************************************************************************
             String objName = System.Security.Principal.WindowsIdentity.GetCurrent().Name;
             objName = objName.Substring(objName.IndexOf('\\') + 1);
-            DirectorySearcher dsSearcher = new DirectorySearcher();
+            DirectorySearcher dsSearcher = new DirectorySearcher(new DirectoryEntry(Properties.Settings.Default.directorio));
             //Buscamos con el nombre de Usuario
             dsSearcher.Filter = String.Format("sAMAccountName={0}", escapaFiltroLdap(objName));
             dsSearcher.PropertiesToLoad.Add("memberOf");
