@@ -57,9 +57,7 @@ Partial Public Class FMapaCurricular
                     End If
                 End If
             Else
-                ' Option Compare Text makes this = comparison case-insensitive. The Contains calls
-                ' further down are String methods, so they stay case-sensitive.
-                If str_grupos = "computacio" Then
+                If str_grupos.Contains("grupo-computacion") Then
                     Me.Close()
                 End If
             End If
@@ -115,7 +113,7 @@ Partial Public Class FMapaCurricular
                     End If
                 End If
             Else
-                If str_grupos = "computacio" Then
+                If str_grupos.Contains("grupo-computacion") Then
                     Me.Close()
                 End If
             End If

@@ -100,7 +100,7 @@ Partial Public Class FMapaCurricular
     ''' subject lists. Each member is checked for Nothing first, so members that were never created
     ''' are skipped.
     ''' </summary>
-    Private Sub Form1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
 
         'Conjunto de datos
         If DS_datosAlumno IsNot Nothing Then

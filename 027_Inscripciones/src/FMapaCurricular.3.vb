@@ -499,7 +499,7 @@ Partial Public Class FMapaCurricular
             Exit Sub
         End If
         If conteoRevalidadas = 1 Then
-            Dim YaMateriaInscrita As Boolean = MateriaRevalidacionYaInscrita(encontroMateria, mostrarMsgRevAutorizada, CBool(materiaRevalidada.Clave))
+            Dim YaMateriaInscrita As Boolean = MateriaRevalidacionYaInscrita(encontroMateria, mostrarMsgRevAutorizada, materiaRevalidada.Clave)
             If YaMateriaInscrita Then
                 Exit Sub
             End If

@@ -62,7 +62,7 @@ Partial Public Class FMapaCurricular
     ''' only if the flag was set.
     ''' </summary>
     Private Function MateriaRevalidacionYaInscrita(ByRef encontroMateria As Boolean, ByRef mostrarMsgRevAutorizada As Boolean, _
-                                                   ByVal claveMateriaRevalidada As Boolean) As Boolean
+                                                   ByVal claveMateriaRevalidada As String) As Boolean
         Dim mensaje As String = Es_Materia_RevalidadaNormal_Valida2(claveMateriaRevalidada)
         If mensaje <> "" Then
             If mostrarMsgRevAutorizada Then

@@ -196,11 +196,12 @@ Partial Public Class FMapaCurricular
                 'La materia no la tiene cursada, inscribir la materia requisito
                 'si no existe buscar la materia requisito y colocarla a inscrita
                 'pasar los objetos inscripciones y no marcar materia como revalidada
-                InsertaMateria_Inscripcion(clave_materia_preinscrita, obj_tipo_modalidad_pre, nivel_preinscrita, tipo_materia_preinscrita, edo_insertar, _
+                insertoMateria = InsertaMateria_Inscripcion(clave_materia_preinscrita, obj_tipo_modalidad_pre, nivel_preinscrita, tipo_materia_preinscrita, edo_insertar, _
                                            clave_grupo_local, edoMateriaOriginal, esta_preinscrita_autorizada, list_mat_preinscritas, list_mat_revalidadas_encontrada, list_matinscritas, obj_edo_inscripcion_insertado, clave_materia_inscribir_preinscribir, _
                                            cambioGrupo, obj_tipo_proceso)
             End If
         End If
+        Return insertoMateria
     End Function
 
     '#####################################################################################################################

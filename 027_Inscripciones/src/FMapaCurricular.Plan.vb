@@ -144,7 +144,7 @@ Partial Public Class FMapaCurricular
             list_matrevalidadas.Add(New MAT_REVALIDADAA(r("materia_llevada").ToString(), r("materia_revalidada").ToString(), CShort(r("plan")), CShort(r("tipo_materia")), CBool(r("incluyente"))))
         Next
         For Each r As DataRow In DS_datosAlumno.Tables(13).Rows
-            lelectviasxdpto.Add(New ELECTIVASXDPTO(r("clave_carrera").ToString(), r("clave_materia").ToString(), CShort(r("clave_departamento"))))
+            lelectviasxdpto.Add(New ELECTIVASXDPTO With {.clave_carrera = r("clave_carrera").ToString(), .clave_materia = r("clave_materia").ToString(), .clave_departamento = CShort(r("clave_departamento"))})
             lmateriaselectivas.Add(r("clave_materia").ToString())
         Next
 

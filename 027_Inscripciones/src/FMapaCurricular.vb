@@ -267,7 +267,7 @@ Partial Public Class FMapaCurricular
 
     Private abierto As Boolean
     Private enableFormLevelDoubleBuffering As Boolean
-    Private originalExStyle As Integer
+    Private originalExStyle As Integer = -1
 
     Public tiempo_activacion As Double
     ''' <summary>

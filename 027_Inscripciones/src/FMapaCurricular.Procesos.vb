@@ -1,0 +1,516 @@
+Option Compare Text
+
+Imports System.Data.SqlClient
+Imports Compartida.ForAll
+
+''' <summary>
+''' The processes the map runs on the right-clicked subject (pre-enrol, drop the pre-enrolment,
+''' enrol in a group, change group, drop, request an alta) and the checks they rest on.
+''' </summary>
+Partial Public Class FMapaCurricular
+
+    Private Sub ts_inscribir_mapa_horario_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ts_inscribir_mapa_horario.Click
+        b_inscribirxhoras_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' The process chosen in the subject's menu. Called by the menu items and, to choose a group
+    ''' for a request without recording anything (noInsertarParaAutorizaciones), by
+    ''' FSolicitudAutorizaciones.
+    ''' </summary>
+    Public Sub tsm_menu_proceso_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsm_menu_proceso.Click
+        Dim texto As String = If(TypeOf sender Is ToolStripItem, DirectCast(sender, ToolStripItem).Text, "")
+
+        If objFSolicitudAutorizaciones IsNot Nothing AndAlso objFSolicitudAutorizaciones.noInsertarParaAutorizaciones Then
+            Dim clave As String = If(claveMateriaSeleccionadaAutorizaciones <> "", claveMateriaSeleccionadaAutorizaciones, clave_materia_inscribir_preinscribir)
+            claveGrupoAutorizaciones = Selecciona_Grupo(clave, False)
+            Exit Sub
+        End If
+
+        If texto = "Ver Horarios" Then
+            Selecciona_Grupo(clave_materia_inscribir_preinscribir, True)
+            Exit Sub
+        ElseIf texto = "DAR DE BAJA" Then
+            Baja_Materia()
+            Exit Sub
+        ElseIf texto.StartsWith("PreInscribir") Then
+            PreInscribe_Materia(If(texto.EndsWith("Revalidación"), TIPO_MODALIDAD_PRE.POR_REVALIDACION, If(texto.EndsWith("Equivalencia"), TIPO_MODALIDAD_PRE.EQUIVALENCIA, TIPO_MODALIDAD_PRE.NORMAL)))
+            Exit Sub
+        End If
+
+        Select Case obj_tipo_proceso
+            Case TIPOS_PROCESOS.PREINSCRIBIR
+                PreInscribe_Materia(TIPO_MODALIDAD_PRE.NORMAL)
+            Case TIPOS_PROCESOS.BAJA
+                If obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION Then Elimina_PreInscripcion() Else Baja_Materia()
+            Case TIPOS_PROCESOS.INSCRIBIR
+                Inscribe_Materia()
+            Case TIPOS_PROCESOS.CAMBIO_GRUPO
+                Cambia_Grupo()
+            Case TIPOS_PROCESOS.SOLICITAR_ALTA
+                Solicita_Alta()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Text of the process item for the subject's state, and the process it will run
+    ''' (obj_tipo_proceso) and its final step. "" when nothing can be done on the subject.
+    ''' </summary>
+    Private Function Mostrar_Mensaje_MenuContextualxUsuario(ByVal edo As EDOMATERIAS, ByVal proceso As PROCESO_REALIZAR, ByVal usuarios As USUARIOS, ByRef mensaje As String,
+                                                            ByVal edo_inscripcion As EDO_INSCRIPCION, ByRef proceso_final As PROCESO_FINAL_REALIZAR,
+                                                            ByVal item As ToolStripMenuItem, ByVal tipo_inscripcion As PROCESO_FINAL_REALIZAR) As String
+        mensaje = ""
+        If proceso = PROCESO_REALIZAR.INSCRITO Then
+            proceso_final = PROCESO_FINAL_REALIZAR.INSCRIBIR_MATERIAS_ALUMNO
+            Select Case edo
+                Case EDOMATERIAS.INSCRITA
+                    obj_tipo_proceso = TIPOS_PROCESOS.CAMBIO_GRUPO : mensaje = "CAMBIAR DE GRUPO"
+                Case EDOMATERIAS.PREINSCRITO_ACEPTADO
+                    obj_tipo_proceso = TIPOS_PROCESOS.INSCRIBIR : mensaje = "INSCRIBIR MATERIA"
+                Case Else
+                    obj_tipo_proceso = TIPOS_PROCESOS.SOLICITAR_ALTA : mensaje = "SOLICITAR ALTA DE MATERIA"
+            End Select
+        ElseIf proceso = PROCESO_REALIZAR.PREINSCRITO Then
+            Select Case edo
+                Case EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3, EDOMATERIAS.CURSANDO
+                    proceso_final = -1
+                Case EDOMATERIAS.PRE_INSCRITA
+                    proceso_final = PROCESO_FINAL_REALIZAR.VERIFICAR_INS_PRE
+                    obj_tipo_proceso = TIPOS_PROCESOS.BAJA : mensaje = "ELIMINAR PRE-INSCRIPCIÓN"
+                Case EDOMATERIAS.PENDIENTE
+                    proceso_final = PROCESO_FINAL_REALIZAR.SOLICITAR_TRAMITE_ORDINARIO : mensaje = "ELIMINAR SOLICITUD"
+                Case Else
+                    proceso_final = PROCESO_FINAL_REALIZAR.VERIFICAR_INS_PRE
+                    obj_tipo_proceso = TIPOS_PROCESOS.PREINSCRIBIR : mensaje = "PRE-INSCRIBIR MATERIA"
+            End Select
+        End If
+        Return mensaje
+    End Function
+
+    '####################################################################################
+    '   Procesos
+    '####################################################################################
+
+    ''' <summary>
+    ''' Pre-enrols the selected subject (AlumnosPre_Inscripciones_Inserta11) once its checks pass:
+    ''' calendar, level, requisites and attempt.
+    ''' </summary>
+    Private Sub PreInscribe_Materia(ByVal modalidad As TIPO_MODALIDAD_PRE)
+        Dim clave As String = clave_materia_inscribir_preinscribir
+        If Compartida.Esta_PreInscrita(clave, list_mat_preinscritas) Then
+            MessageBox.Show("La materia ya se encuentra PRE-INSCRITA", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        If Not Valida_Proceso_Materia() Then Exit Sub
+        Dim oportunidad As Integer = Compartida.Inicia_Calculo_Numero_Oportunidad(str_clave, clave, str_carrera, CShort(str_plan), CShort(generacion), SqlConnection)
+        If oportunidad < 0 AndAlso Not Validar_Numero_Oportunidad2(OPCION_PREINSCRIPCION.AUTORIZACION) Then Exit Sub
+        If oportunidad < 0 Then oportunidad = 3
+        Dim id_consejo As Long = 0
+        For Each c As INSCRIPCIONXCONSEJO In lInscripcionXConsejoLocal
+            If c.RegresaClaveMateria = clave Then id_consejo = c.RegresaId
+        Next
+        Dim proceso_calendario As PROCESO_CALENDARIO = Compartida.RetornaProcesoCalendarioActual(SqlConnection, Date.Today)
+        If Not C_SQL.AlumnosPre_Inscripciones_Inserta_BD(str_clave, clave, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_grupos & " " & str_usuario, SqlConnection, Date.Now,
+                                                         modalidad, True, nivel_preinscrita, CShort(tipo_materia_preinscrita), EDO_INSCRIPCION.PREINSCRITA, CShort(oportunidad), "X"c,
+                                                         CShort(generacion), CShort(str_plan), str_carrera, str_usuario, LOGAPLICACION.AUTORIZACIONES, TIPOS_PROCESOS.PREINSCRIBIR,
+                                                         Compartida.RetornaLogTramite(proceso_calendario), LOGPROCESO.AUTORIZACION_ALUMNOS, proceso_calendario, idElectivaLibre, clave,
+                                                         Compartida.RegresaTablaParam(New ArrayList), id_consejo) Then Exit Sub
+        list_mat_preinscritas.Add(New MAT_PRE_INSCRITAA(clave, clave, modalidad, 0, CShort(oportunidad), idElectivaLibre, area))
+        list_mat_preinscritasxsesion.Add(clave)
+        hubo_cambios = 1
+        Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.PRE_INSCRITA, clave, str_carrera, nivel_preinscrita, list_matrequisito, tipo_materia_preinscrita,
+                                   obj_edo_inscripcion_insertado:=EDO_INSCRIPCION.PREINSCRITA, str_facultad:=str_facultad, edoMateriaOriginal:=estadoMateria)
+    End Sub
+
+    ''' <summary>Deletes the selected subject's pre-enrolment (Elimina_PreInscripcion_Alumno) and redraws it as the kardex says.</summary>
+    Private Sub Elimina_PreInscripcion()
+        Dim clave As String = clave_materia_inscribir_preinscribir
+        If Ejecuta_Escalar("Elimina_PreInscripcion_Alumno", Parametros_Materia(clave)) <> 1 Then
+            MessageBox.Show("Ocurrió un error al eliminar la PRE-INSCRIPCIÓN", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        For i As Integer = list_mat_preinscritas.Count - 1 To 0 Step -1
+            If CType(list_mat_preinscritas(i), MAT_PRE_INSCRITAA).ClaveMateria = clave Then list_mat_preinscritas.RemoveAt(i)
+        Next
+        hubo_cambios = 1
+        Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
+    End Sub
+
+    ''' <summary>Enrols the pre-enrolled subject in the group the student chooses (Inscribe_Materia_Alumno).</summary>
+    Private Sub Inscribe_Materia()
+        Dim clave As String = clave_materia_inscribir_preinscribir
+        If Not Valida_Proceso_Materia() Then Exit Sub
+        Dim grupo As String = Selecciona_Grupo(clave, False)
+        If grupo = "" Then Exit Sub
+        Dim msgError As String = ""
+        If Verifica_GrupoInscrito_BD(clave, msgError, SqlConnection, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_carrera, str_plan, CShort(generacion), grupo) Then
+            MessageBox.Show("La materia ya se encuentra inscrita", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Dim parametros As List(Of SqlParameter) = Parametros_Materia(clave)
+        parametros.Add(New SqlParameter("@clave_grupo", SqlDbType.Char, 3) With {.Value = grupo})
+        parametros.Add(New SqlParameter("@tipo_modalidad", SqlDbType.Int) With {.Value = BuscaTipoModalidadPreInscripcion(clave)})
+        parametros.Add(New SqlParameter("@usuario", SqlDbType.VarChar, 50) With {.Value = str_usuario})
+        Select Case Ejecuta_Escalar("Inscribe_Materia_Alumno", parametros)
+            Case 1
+                obj_tipo_proceso = TIPOS_PROCESOS.INSCRIBIR
+                Compartida.Inserta_materia_lMaterias_Inscritas(clave, list_matinscritas, list_mat_preinscritas, TIPOS_PROCESOS.INSCRIBIR, list_mat_revalidadas_encontrada, "", grupo)
+                hubo_cambios = 1
+                Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.CURSANDO, clave, str_carrera, nivel_preinscrita, list_matrequisito, tipo_materia_preinscrita, esta_pre_aut:=1,
+                                           obj_edo_inscripcion_insertado:=EDO_INSCRIPCION.INSCRITA, str_facultad:=str_facultad, edoMateriaOriginal:=estadoMateria)
+            Case 2
+                MessageBox.Show("El grupo " & grupo & " está LLENO", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Case Else
+                MessageBox.Show("Ocurrió un error al inscribir la materia", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Select
+    End Sub
+
+    ''' <summary>Moves the enrolled subject to another group with room (Actualiza_GrupoInscrito).</summary>
+    Private Sub Cambia_Grupo()
+        Dim clave As String = clave_materia_inscribir_preinscribir
+        grupoOriginal = RegresaClaveGrupoInscrito(clave, list_matinscritas)
+        Dim grupo As String = Selecciona_Grupo(clave, False)
+        If grupo = "" OrElse grupo = grupoOriginal Then Exit Sub
+        Dim msgError As String = ""
+        If Not Actualiza_GrupoInscrito_BD(clave, msgError, SqlConnection, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_carrera, str_plan, CShort(generacion), grupo) Then
+            MessageBox.Show(If(msgError = "", "El grupo " & grupo & " está LLENO", msgError), "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        For i As Integer = 0 To list_matinscritas.Count - 1
+            Dim ins As MAT_INSCRITAA = list_matinscritas(i)
+            If ins.RegresaMateriaPlanEstudio = clave OrElse ins.RegresaMateriaRevalidada = clave Then
+                list_matinscritas(i) = New MAT_INSCRITAA(ins.RegresaMateriaPlanEstudio, ins.Regresa_Oportunidad, ins.RegresaMateriaRevalidada, ins.RegresaTipoModalidad, ins.Regresa_Nivel,
+                                                         ins.Regresa_TipoMateria_PreInscrita, ins.Regresa_Edo_Inscripcion, ins.Regresa_Paquete, grupo, ins.Regresa_ClaveTipoMateria)
+            End If
+        Next
+        hubo_cambios = 1
+        MessageBox.Show("Se cambió al grupo " & grupo, "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>Drops the enrolled subject (Baja_Materia_Alumno); it goes back to pre-enrolled.</summary>
+    Private Sub Baja_Materia()
+        Dim clave As String = clave_materia_inscribir_preinscribir
+        If Ejecuta_Escalar("Baja_Materia_Alumno", Parametros_Materia(clave)) <> 1 Then
+            MessageBox.Show("Ocurrió un error al dar de baja la materia", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        list_matinscritas = Compartida.Cambiar_Edo_Inscripcion_List_Mat_Inscritas(list_matinscritas, clave, TIPOS_PROCESOS.BAJA, clave_materia_preinscrita, list_mat_revalidadas_encontrada)
+        hubo_cambios = 1
+        Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
+    End Sub
+
+    ''' <summary>Requests the alta of a subject not pre-enrolled (Inserta_inscripcion_Solicitada2); it is drawn as pending.</summary>
+    Private Sub Solicita_Alta()
+        Dim clave As String = clave_materia_inscribir_preinscribir
+        If Not Valida_Proceso_Materia() Then Exit Sub
+        If Not C_SQL.Inserta_inscripcion_Solicitada_BD(str_clave, clave, "000", cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_carrera, 0,
+                                                      BuscaTipoModalidadPreInscripcion(clave), SqlConnection, EDO_INSCRIPCION.SIN_INSCRIBIR, CShort(str_plan), CShort(generacion)) Then Exit Sub
+        MessageBox.Show("La Materia fué Solicitada como Alta", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        obj_tipo_proceso = TIPOS_PROCESOS.SOLICITAR_ALTA
+        Compartida.Inserta_materia_lMaterias_Inscritas(clave, list_matinscritas, list_mat_preinscritas, TIPOS_PROCESOS.SOLICITAR_ALTA, list_mat_revalidadas_encontrada)
+        list_mat_solicita_alta.Add(clave)
+        Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.PENDIENTE, clave, str_carrera, nivel_preinscrita, list_matrequisito, tipo_materia_preinscrita,
+                                   obj_edo_inscripcion_insertado:=EDO_INSCRIPCION.Solicitada, str_facultad:=str_facultad, edoMateriaOriginal:=estadoMateria)
+    End Sub
+
+    ''' <summary>
+    ''' The groups of the subject in the inscription period (Consulta_Grupos_Materia) in FGrupos;
+    ''' only_ver just shows them. A full group is not accepted. "" when none is chosen.
+    ''' </summary>
+    Private Function Selecciona_Grupo(ByVal clave As String, ByVal solo_ver As Boolean) As String
+        Dim p As New List(Of SqlParameter) From {
+            New SqlParameter("@clave_materia", SqlDbType.Int) With {.Value = CInt(clave)},
+            New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
+            New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo}}
+        Dim dt As DataTable = Llena_DataSet("Consulta_Grupos_Materia", p.ToArray()).Tables(0)
+        If dt.Rows.Count = 0 Then
+            MessageBox.Show("No hay grupos abiertos de la materia", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return ""
+        End If
+        Dim dlg As New FGrupos
+        dlg.Text = Compartida.Busca_Nombre_Materia2(clave, list_materias)
+        For Each r As DataRow In dt.Rows
+            dlg.ComboBox1.Items.Add(r("clave_grupo").ToString().Trim())
+        Next
+        Dim grupo As String = dlg.Muestra_Dialogo()
+        dlg.Dispose()
+        If solo_ver OrElse grupo = "" Then Return ""
+        Dim fila() As DataRow = dt.Select("clave_grupo = '" & grupo.Replace("'", "") & "'")
+        If fila.Length > 0 AndAlso CInt(fila(0)("inscritos")) >= CInt(fila(0)("cupo")) Then
+            MessageBox.Show("El grupo " & grupo & " está LLENO", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return ""
+        End If
+        Return grupo
+    End Function
+
+    ''' <summary>The keys of the student, period and subject every process procedure takes.</summary>
+    Private Function Parametros_Materia(ByVal clave As String) As List(Of SqlParameter)
+        Return New List(Of SqlParameter) From {
+            New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
+            New SqlParameter("@clave_materia", SqlDbType.Int) With {.Value = CInt(clave)},
+            New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
+            New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo},
+            New SqlParameter("@carrera", SqlDbType.Char, 3) With {.Value = str_carrera},
+            New SqlParameter("@plan", SqlDbType.Int) With {.Value = CInt(str_plan)},
+            New SqlParameter("@generacion", SqlDbType.Int) With {.Value = generacion}}
+    End Function
+
+    ''' <summary>First cell of a procedure's result; -1 on an error.</summary>
+    Private Function Ejecuta_Escalar(ByVal procedimiento As String, ByVal parametros As List(Of SqlParameter)) As Integer
+        Try
+            Dim ds As DataSet = Llena_DataSet(procedimiento, parametros.ToArray())
+            If ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then Return -1
+            Return CInt(ds.Tables(0).Rows(0)(0))
+        Catch ex As Exception
+            Return -1
+        End Try
+    End Function
+
+    '####################################################################################
+    '   Validaciones
+    '####################################################################################
+
+    ''' <summary>
+    ''' The checks before a process on the selected subject: the student's own processes only
+    ''' inside the calendar, the subject's level, its requisites and a service-social pre-enrolment.
+    ''' </summary>
+    Private Function Valida_Proceso_Materia() As Boolean
+        If aplicacion_alumnos AndAlso (dtCalendario Is Nothing OrElse dtCalendario.Rows.Count = 0) Then
+            MessageBox.Show("El proceso está FUERA DEL CALENDARIO", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        Dim nivel_permitido As Short = Regresa_Nivel_Permitido()
+        If nivel_preinscrita > nivel_permitido Then
+            MessageBox.Show("No es posible llevar materias del nivel " & nivel_preinscrita & vbCrLf & "El nivel máximo permitido es " & nivel_permitido,
+                            "NIVEL NO PERMITIDO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        If Not BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_inscribir_preinscribir) Then
+            Dim tiene As Boolean = True
+            Mostrar_Materias_Requisito_Faltantes(list_matrequisito, tiene, VALIDA_NIVEL_PLAN_ESTUDIO.NO_VALIDADO, False, lInscripcionXConsejoLocal, obj_proceso_realizar, False)
+            Return False
+        End If
+        Return Not Validar_Pre_Inscrito_Servicio_Social(obj_proceso_realizar, nivel_preinscrita, DS_datosAlumno.Tables(12))
+    End Function
+
+    ''' <summary>The lowest level with a subject not yet approved, plus one: how far a student may go ahead.</summary>
+    Private Function Regresa_Nivel_Permitido() As Short
+        Dim nivel_min As Short = Short.MaxValue
+        For Each m As CBotonMateria In Array_materias
+            Select Case m.Regresa_EdoMateria
+                Case EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3
+                Case Else
+                    If m.Regresa_Nivel < nivel_min Then nivel_min = m.Regresa_Nivel
+            End Select
+        Next
+        If nivel_min = Short.MaxValue Then Return nivel_min
+        Return CShort(nivel_min + 1)
+    End Function
+
+    ''' <summary>
+    ''' True when every requisite of the subject (table 2 of the student's data) is approved in
+    ''' the map; list_matrequisito gets the missing ones.
+    ''' </summary>
+    Private Function BuscaTodas_MateriasRequisito_Aprobadas(ByVal clave As String) As Boolean
+        list_matrequisito = New ArrayList
+        For Each r As DataRow In DS_datosAlumno.Tables(2).Select("clave_materia = " & CInt(clave))
+            Dim requisito As String = r("clave_materia_requisito").ToString()
+            If Not Existe_MateriaRequisito_Aprobada(requisito) Then
+                list_matrequisito.Add(New MAT_REGRESAR(requisito, Compartida.Busca_Nombre_Materia2(requisito, list_materias)))
+            End If
+        Next
+        Return list_matrequisito.Count = 0
+    End Function
+
+    ''' <summary>True when the subject is approved in the map (any attempt) or in the kardex.</summary>
+    Private Function Existe_MateriaRequisito_Aprobada(ByVal clave As String) As Boolean
+        Dim indice As Short = 0
+        Dim materia As CBotonMateria = Regresa_ObjMateria(clave, indice)
+        If materia IsNot Nothing Then
+            Select Case materia.Regresa_EdoMateria
+                Case EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3 : Return True
+            End Select
+        End If
+        Return DS_kardex.Tables(0).Select("clave_materia = " & CInt(clave) & " AND estado_materia = 'A'").Length > 0
+    End Function
+
+    ''' <summary>Shows the requisites the subject lacks (list of MAT_REGRESAR).</summary>
+    Private Sub Mostrar_Materias_Requisito_Faltantes(ByVal lista As ArrayList, ByRef tiene_requisitos As Boolean, ByVal valida_nivel As VALIDA_NIVEL_PLAN_ESTUDIO,
+                                                     ByVal aplicoCorte As Boolean, ByVal lConsejo As ArrayList, ByVal proceso As PROCESO_REALIZAR, ByVal requisitosValidados As Boolean)
+        tiene_requisitos = lista IsNot Nothing AndAlso lista.Count > 0
+        If Not tiene_requisitos OrElse requisitosValidados Then Exit Sub
+        MessageBox.Show(Regresa_Materias_Faltantes_o_Nuevas(lista, "Faltan las materias requisito:"), "REQUISITOS", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    End Sub
+
+    ''' <summary>
+    ''' The requisite check of Validar_Inscripcion_Materia: True when the requisites are approved
+    ''' or the council authorized the subject (rpeAutoriza set by Valida_Existe_Autorizacion).
+    ''' </summary>
+    Private Function Valida_Requistos_Materia(ByRef lista As ArrayList, ByVal valida_nivel As VALIDA_NIVEL_PLAN_ESTUDIO, ByRef modalidad As TIPO_MODALIDAD_PRE, ByRef bandera_valida As Boolean,
+                                              ByVal proceso_final As PROCESO_FINAL_REALIZAR, ByVal responsable As Boolean, ByVal a1 As Object, ByVal a2 As Object, ByVal aplicoCorte As Boolean,
+                                              ByRef tiene_requisitos As Boolean, ByRef msg_autorizacion As String, ByVal mostro_mensaje As Boolean, ByVal opcion As OPCION_PREINSCRIPCION,
+                                              ByRef lista_rev As ArrayList, ByRef abrira_plan As Boolean, ByVal caso_regular As Boolean, ByVal caso_adelantado As CASO_ALUMNO_ADELANTADO,
+                                              ByVal cadenaProceso As String, ByVal nombreMateria As String, ByVal casos2013 As CASOS_2013, ByVal esIngles As Boolean,
+                                              ByRef mostrarMsgRev As Boolean, ByVal caso_rev As CASOS_REVALIDACIONES_AUTORIZACIONES, ByRef rpeAutoriza As String) As Boolean
+        If BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_preinscrita) Then
+            lista = list_matrequisito
+            tiene_requisitos = False
+            bandera_valida = False
+            Return True
+        End If
+        lista = list_matrequisito
+        tiene_requisitos = True
+        bandera_valida = rpeAutoriza = ""
+        Return rpeAutoriza <> ""
+    End Function
+
+    ''' <summary>Council authorization of the selected subject (ForAll.Existe_Autorizacion_Revalidacion); sets rpeAutoriza.</summary>
+    Private Function Valida_Existe_Autorizacion(ByVal aplicoCorte As Boolean, ByRef msgNumeroOportunidad As String, ByRef casos2013 As CASOS_2013, ByRef casoRegular As Boolean,
+                                                ByRef esPasante As Boolean, ByRef rpeAutoriza As String, ByVal esUnica As Boolean, ByVal valida_nivel As VALIDA_NIVEL_PLAN_ESTUDIO) As Boolean
+        Dim modalidad As TIPO_MODALIDAD_PRE = TIPO_MODALIDAD_PRE.NINGUNO
+        Compartida.Existe_Autorizacion_Revalidacion(SqlConnection, cicloEscolarInscripcion, str_carrera, CShort(str_plan), CShort(generacion), str_clave, clave_materia_preinscrita,
+                                                    modalidad, msgNumeroOportunidad, lInscripcionXConsejoLocal, list_materias, rpeAutoriza)
+        casoRegular = Busca_Estado_Alumno() = "R"
+        Return rpeAutoriza <> ""
+    End Function
+
+    ''' <summary>
+    ''' Third attempt: True when the technical council authorized the subject, with its modality
+    ''' in tipo_modalidad; else mostrar_mensaje says why.
+    ''' </summary>
+    Private Function Buscar_Autorizacion_Tablas(ByRef mostrar_mensaje As String, ByRef bandera_msg As Boolean, ByRef aplico_corte As Boolean, ByRef mensaje As String, ByRef msg_aux As String,
+                                                ByRef tipo_modalidad As TIPO_MODALIDAD_PRE, ByVal clave As String, ByVal tercera_oportunidad As Boolean, ByVal opcion As OPCION_PREINSCRIPCION,
+                                                ByVal mostrar As Boolean, ByVal nivel As Short, ByVal ultimo_plan As Integer) As Boolean
+        Dim rpe As String = ""
+        Compartida.Existe_Autorizacion_Revalidacion(SqlConnection, cicloEscolarInscripcion, str_carrera, CShort(str_plan), CShort(generacion), str_clave, clave,
+                                                    tipo_modalidad, mensaje, lInscripcionXConsejoLocal, list_materias, rpe)
+        If rpe <> "" OrElse tipo_modalidad <> TIPO_MODALIDAD_PRE.NINGUNO Then
+            cadena_autorizada = rpe
+            Return True
+        End If
+        If mensaje <> "" Then
+            mostrar_mensaje = mensaje
+        ElseIf tercera_oportunidad Then
+            mostrar_mensaje = "No se puede inscribir la materia por 3RA. VEZ." & vbCrLf & "Es necesaria la autorización del CONSEJO TÉCNICO."
+        End If
+        bandera_msg = mostrar_mensaje <> ""
+        Return False
+    End Function
+
+    ''' <summary>The modality the subject was pre-enrolled with; NORMAL when it was not.</summary>
+    Private Function BuscaTipoModalidadPreInscripcion(ByVal clave As String) As Integer
+        If list_mat_preinscritas IsNot Nothing Then
+            For Each pre As MAT_PRE_INSCRITAA In list_mat_preinscritas
+                If pre.ClaveMateria = clave OrElse pre.ClaveMateriaPlan = clave Then Return pre.ModalidadPreinscripcion
+            Next
+        End If
+        Return TIPO_MODALIDAD_PRE.NORMAL
+    End Function
+
+    ''' <summary>The groups that keep the pre-enrolment (exit records "kardex reviewed").</summary>
+    Private Function Valida_Grupo_PreInscribir(ByVal grupos As String) As Boolean
+        Return Validar_Grupos(grupos)
+    End Function
+
+    ''' <summary>The groups allowed to authorize.</summary>
+    Private Function Es_Grupo_Valido_Autorizacion(ByVal grupos As String) As Boolean
+        Return grupos.Contains("supervisoresescolarvisual") OrElse grupos.Contains("grupo-computacion") OrElse grupos.Contains("coordinadoresposgrado") OrElse grupos.Contains("coordinadores-licenciatura")
+    End Function
+
+    ''' <summary>True when the subject has a request in the list of authorization requests.</summary>
+    Private Function Esta_lSolicitudesAutorizaciones(ByVal clave As String, ByVal lista As ArrayList) As Boolean
+        If lista Is Nothing Then Return False
+        For Each s As SOLICITUDES_AUTORIZACIONES In lista
+            If s.claveMateria = clave OrElse s.claveMateriaSolicitud = clave Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>States of a plan subject that let a revalidation found for it be recorded.</summary>
+    Private Function Valida_EdoMateria_Insertar_ListaRevalidaciones(ByVal edo As EDOMATERIAS) As PROCESOMATERIA
+        Select Case edo
+            Case EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3, EDOMATERIAS.CURSANDO, EDOMATERIAS.PRE_INSCRITA
+                Return PROCESOMATERIA.NO_INSERTAR
+        End Select
+        Return PROCESOMATERIA.INSERTAR
+    End Function
+
+    ''' <summary>"" when the revalidated subject can be taken normally; else why not (already approved or enrolled).</summary>
+    Private Function Es_Materia_RevalidadaNormal_Valida2(ByVal clave As String) As String
+        Dim indice As Short = 0
+        Dim materia As CBotonMateria = Regresa_ObjMateria(clave, indice)
+        If materia Is Nothing Then Return ""
+        If Valida_EdoMateria_Insertar_ListaRevalidaciones(materia.Regresa_EdoMateria) = PROCESOMATERIA.NO_INSERTAR Then
+            Return "La materia " & Compartida.Busca_Nombre_Materia2(clave, list_materias) & " ya fue " & RegresaTextoEstadoMateria(materia.Regresa_EdoMateria)
+        End If
+        Return ""
+    End Function
+
+    ''' <summary>Whether a revalidation may be chosen for the subject: not for an approved or in-course subject.</summary>
+    Private Function Es_Permitido_Elegir_Revalidacion(ByVal tipo_plan As AutorizacionesMaterias.FAutoriza.TIPO_PLAN, ByVal edo As EDOMATERIAS, ByVal clave As String,
+                                                      ByVal valida_nivel As VALIDA_NIVEL_PLAN_ESTUDIO) As Boolean
+        Return Valida_EdoMateria_Insertar_ListaRevalidaciones(edo) = PROCESOMATERIA.INSERTAR
+    End Function
+
+    ''' <summary>Faculty 015: the plan row of the subject when it is the only one of its line of knowledge at its level.</summary>
+    Private Function TieneUnaMateriaUnica(ByRef fila As DataRow) As Boolean
+        Dim filas() As DataRow = DS_datosAlumno.Tables(1).Select("clave_materia = " & CInt(clave_materia_preinscrita))
+        If filas.Length = 0 Then Return False
+        fila = filas(0)
+        Return DS_datosAlumno.Tables(1).Select("nivel = " & fila("nivel") & " AND linea_conocimiento = " & fila("linea_conocimiento")).Length = 1
+    End Function
+
+    ''' <summary>Records the authorization of the selected request (Actualiza_Autorizo_Aplico_AutorizacionAlumnos).</summary>
+    Private Function Actualiza_SolicitudAutorizacionBD() As Boolean
+        Dim ds As DataSet = Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
+                                          New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
+                                          New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo})
+        For Each r As DataRow In ds.Tables(0).Rows
+            If r("clave_materia_plan").ToString() = clave_materia_preinscrita Then
+                Dim msgError As String = "", justificacion As String = ""
+                Return C_SQL.Actualiza_Autorizo_Aplico_AutorizacionAlumnos_BD(str_clave, str_carrera, CShort(generacion), CShort(str_plan), cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo,
+                                                                              str_usuario, SqlConnection, msgError, CLng(r("id_autorizacion")), justificacion, str_usuario, autorizar_aplicar)
+            End If
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Marks the pre-enrolled subjects just authorized (lMateriasAutorizar) as authorized in the
+    ''' list and redraws them.
+    ''' </summary>
+    Private Function Autorizar_PreInscritas_en_Mapa(ByVal lPre As ArrayList, ByVal lRev As ArrayList, ByVal lAutorizar As ArrayList, ByVal aplica_reg As Short, ByVal carrera As String,
+                                                    ByVal lReq As ArrayList, ByVal facultad As String, ByVal lniveles As ArrayList, ByRef autorizo As Boolean, ByVal edoMateria As EDOMATERIAS) As Boolean
+        If lPre Is Nothing OrElse lAutorizar Is Nothing Then Return False
+        For i As Integer = 0 To lPre.Count - 1
+            Dim pre As MAT_PRE_INSCRITAA = lPre(i)
+            If lAutorizar.Contains(pre.ClaveMateria) Then
+                pre.Autorizada(1)
+                lPre(i) = pre
+                Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.PRE_INSCRITA, pre.ClaveMateria, carrera, 0, lReq, esta_pre_aut:=1, str_facultad:=facultad, lniveles_largos:=lniveles, edoMateriaOriginal:=edoMateria)
+                autorizo = True
+            End If
+        Next
+        Return autorizo
+    End Function
+
+    ''' <summary>
+    ''' The floating list of the student's authorization requests; the list of requests is read
+    ''' again so the map knows them.
+    ''' </summary>
+    Private Sub Mostrar_Dialogo_ListadoSolicitudAutorizaciones(ByVal conexion As SqlConnection, ByVal ciclo As String, ByVal periodo As String, ByVal plan As String, ByVal carrera As String,
+                                                               ByVal gen As Integer, ByVal clave As String, ByVal flotante As Boolean, ByVal transparencia As Boolean,
+                                                               ByVal lMaterias As ArrayList, ByRef lSolicitudes As ArrayList)
+        Dim ds As DataSet = Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(clave)},
+                                          New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = ciclo},
+                                          New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = periodo})
+        lSolicitudes = Insertar_lSolicitudesAutorizaciones(lSolicitudes, ds.Tables(0))
+    End Sub
+
+    ''' <summary>The label that says a mail is being sent (the correo group box).</summary>
+    Private Sub MostrarMensajeCorreoEnviando(ByVal visible As Boolean)
+        lbEsperando.Visible = visible
+        bCorreo.Enabled = Not visible
+    End Sub
+
+End Class
