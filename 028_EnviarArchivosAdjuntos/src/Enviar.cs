@@ -17,7 +17,7 @@ namespace EnviarArchivosAdjuntos
         private string password;
 
         /// <summary>
-        /// Uses the fixed sender account and password.
+        /// Uses the sender account and password of the settings.
         /// </summary>
         public Enviar()
         {

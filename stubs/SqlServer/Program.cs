@@ -412,7 +412,9 @@ sealed class Session(TcpClient client, string backend)
             using var rd = cmd.ExecuteReader();
             while (rd.Read()) if (rd.GetInt32(2) > 0) formal.Add((rd.GetString(0), rd.GetString(1)));
         }
-        if (formal.Count == 0 && Convert.ToInt64(new MySqlCommand("SELECT COUNT(*) FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA = DATABASE() AND ROUTINE_TYPE = 'PROCEDURE' AND ROUTINE_NAME = '" + name.Replace("'", "''") + "'", db).ExecuteScalar()) == 0)
+        var existe = new MySqlCommand("SELECT COUNT(*) FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA = DATABASE() AND ROUTINE_TYPE = 'PROCEDURE' AND ROUTINE_NAME = @n", db);
+        existe.Parameters.AddWithValue("@n", name);
+        if (formal.Count == 0 && Convert.ToInt64(existe.ExecuteScalar()) == 0)
             throw new TdsError(2812, $"Could not find stored procedure '{name}'.");
 
         var bound = new Param[formal.Count];

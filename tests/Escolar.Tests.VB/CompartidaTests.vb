@@ -1,4 +1,3 @@
-Imports System.Collections
 Imports System.Data.SqlClient
 Imports System.IO
 Imports Calcular_Ciclo_Periodo

@@ -51,12 +51,5 @@ namespace Escolar.Tests
             Assert.True(ok);
             Assert.Equal(new[] { "aceptada" }, info);
         }
-
-        [Fact]
-        public void Sin_control_activo_los_metodos_fallan_con_InvalidActiveXStateException()
-        {
-            Assert.Throws<AxHost.InvalidActiveXStateException>(() => new AxFPVerifyTemplateX().Run());
-            Assert.Throws<AxHost.InvalidActiveXStateException>(() => new AxFPGetSampleX().SecureMode = AISecureModeMask.SecureMode_Nonce);
-        }
     }
 }

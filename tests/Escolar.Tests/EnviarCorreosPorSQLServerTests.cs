@@ -38,12 +38,12 @@ namespace Escolar.Tests
 
             // Consulta, the part's query helper, reads the Database Mail log.
             var consulta = new Consulta(C);
-            DataTable dt = consulta.ejecutaConsulta("SELECT recipients, copy_recipients, body_format, sent_status FROM sysmail_allitems WHERE subject = '" + asunto + "'");
+            DataTable dt = consulta.ejecutaConsulta("SELECT subject, recipients, copy_recipients, body_format, sent_status FROM sysmail_allitems");
             Assert.Equal("", consulta.ERROR);
-            Assert.Single(dt.Rows);
-            Assert.Equal("alumno@example.org;tutor@example.org", dt.Rows[0]["recipients"]);
-            Assert.Equal("HTML", dt.Rows[0]["body_format"]);
-            Assert.Equal("sent", dt.Rows[0]["sent_status"]);
+            var fila = Assert.Single(dt.AsEnumerable(), r => (string)r["subject"] == asunto);
+            Assert.Equal("alumno@example.org;tutor@example.org", fila["recipients"]);
+            Assert.Equal("HTML", fila["body_format"]);
+            Assert.Equal("sent", fila["sent_status"]);
         }
 
         [Fact]
