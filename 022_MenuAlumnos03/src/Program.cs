@@ -1,4 +1,5 @@
 using System;
+using System.Configuration;
 using System.Windows.Forms;
 
 namespace Menu_Alumnos03
@@ -13,10 +14,11 @@ namespace Menu_Alumnos03
         {
             Application.EnableVisualStyles();
             Application.SetCompatibleTextRenderingDefault(false);
-            // The group ends in a space, so splitting on a space in
+            // The values come from App.config. The group ends in a space, so splitting on a space in
             // SS_CapturaDeHistorialDePlazasAsignadas gives "SupervisoresEscolarVisual", and
             // Tutorias picks "CoordinacionTutoria".
-            Application.Run(new FormPrueba("Data Source=203.0.113.45\\HABITAT;Initial Catalog=escolar;Integrated Security=True", "015", "SupervisoresEscolarVisual ", "USUARIO_PRUEBA"));
+            var s = ConfigurationManager.AppSettings;
+            Application.Run(new FormPrueba(ConfigurationManager.ConnectionStrings["conexion"].ConnectionString, s["id_dependencia"], s["grupo"], s["usuario"]));
         }
     }
 }
