@@ -78,15 +78,6 @@ namespace Ejemplos
                                       $"a llevar {niveles.GetNivelLlevar(clave, a[1], plan, generacion, area, ciclo)}, generación {niveles.GetNivelGeneracion(a[1], plan, area, generacion, ciclo)}");
                     break;
                 }
-                case "Calcular_Ciclo_Periodo":   // [meses_periodo=6] [fecha=hoy] [inscripcion=false]: the current period and the one before
-                {
-                    var r = new Calcular_Ciclo_Periodo.CiclosEscolaresFacade(Cadena()).GetCicloEscolarActualYAnterior(int.Parse(Arg(a, 0, "6")), a.Length > 1 ? DateTime.Parse(a[1]) : DateTime.Today, Arg(a, 2, "false") == "true");
-                    Console.WriteLine($"actual {r.CicloEscolarActual.Ciclo} {r.CicloEscolarActual.Periodo} ({r.CicloEscolarActual.DetalleMeses}), anterior {r.CicloEscolarAnterior.Ciclo} {r.CicloEscolarAnterior.Periodo} ({r.CicloEscolarAnterior.DetalleMeses})");
-                    break;
-                }
-                case "004":   // [id_dependencia] [grupo]: 012's menu opens it so ([menus-unidos]); Load checks the directory
-                    Application.Run(new ImpresionNombramiento.FormImpresionNombramiento(Cadena(), Arg(a, 0, "015"), Arg(a, 1, "SupervisoresEscolarVisual ")));
-                    break;
                 case "016":   // para [copia] [asunto] [cuerpo_html]: Database Mail; lands in the SMTP stand-in's folder
                 {
                     var correo = new EnviarCorreosPorSQLServer.EnviarCorreoSQL(Cadena(), false);
@@ -159,11 +150,6 @@ namespace Ejemplos
                     Console.WriteLine(System.IO.Path.GetFullPath(Arg(a, 0, "boleta.pdf")));
                     break;
                 }
-                case "014":   // [ciclo] [periodo] [autoridades] [nombres_autoridades]: 031's menu opens it so ([menus-unidos])
-                    // The form reads the dates it gets (dd/mm/yyyy) with the current culture: the program's is Mexican Spanish.
-                    System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("es-MX");
-                    Application.Run(new ConversacionProfesores.FormConversacionProfesores(Cadena(), Arg(a, 0, "2023-2024"), Arg(a, 1, "S1"), Arg(a, 2, "13"), Arg(a, 3, "COORDINACION:DI")));
-                    break;
                 case "037":   // clave_unica materia carrera plan ciclo periodo [grado] [tipo_examen]: the key(s) to enrol and the status
                 {
                     short estado = 0;
@@ -174,18 +160,8 @@ namespace Ejemplos
                 case "038":   // clave_unica carrera plan generacion [area]: saves the statistics row (EstadisticasCeneval)
                     Console.WriteLine(new EstadisticasCeneval.Calcular(a[0], a[1], short.Parse(a[2]), short.Parse(a[3]), short.Parse(Arg(a, 4, "0")), Cadena()).IniciaCalculo());
                     break;
-                case "001":   // [facultad]: 022's menu opens it so ([menus-unidos]); the cycles offered are today's and the one before
-                    Application.Run(new DatosPRONABE.FDatosPRONABE(Cadena(), Arg(a, 0, "015")));
-                    break;
-                case "006":   // [ciclo periodo rpe [actividades=si|no]]: with a professor it runs by itself; without, as 012's menu opens it
-                    Application.Run(a.Length >= 3 ? new HorarioCompletoProfesor.FormHorarioCompleto(Cadena(), a[0], a[1], a[2], Arg(a, 3, "si") == "si")
-                        : new ImpresionNombramiento.FormImpresionNombramientoAmbos(Cadena(), "015", "SupervisoresEscolarVisual "));
-                    break;
-                case "032":   // [id_dependencia] [grupo]: 012's menu opens it so ([menus-unidos]); Load checks the directory
-                    Application.Run(new ImpresionNombramiento.FormImpresionNombramientoTabla(Cadena(), Arg(a, 0, "015"), Arg(a, 1, "SupervisoresEscolarVisual ")));
-                    break;
-                case "026":   // [grupo]: 012's menu opens it so ([menus-unidos]); Load checks the directory
-                    Application.Run(new ListasAsistenciaProfesores.FormListasAsistenciaProfesores(Cadena(), Arg(a, 0, "SupervisoresEscolarVisual")));
+                case "006":   // ciclo periodo rpe [actividades=si|no]: with a professor preselected it runs by itself (012's menu opens it with none)
+                    Application.Run(new HorarioCompletoProfesor.FormHorarioCompleto(Cadena(), a[0], a[1], a[2], Arg(a, 3, "si") == "si"));
                     break;
                 default:
                     Console.Error.WriteLine("uso: Ejemplos <parte> [argumentos]");
