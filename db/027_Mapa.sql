@@ -149,6 +149,22 @@ CREATE TABLE IF NOT EXISTS AlumnosPre_Inscripciones (
   fecha DATETIME NULL,
   PRIMARY KEY (clave_unica, clave_materia, clave_ciclo_escolar, periodo)
 );
+-- The table may come from another part's file with fewer columns.
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS clave_plan_estudios INT NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS generacion INT NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS tipo_modalidad INT NOT NULL DEFAULT 4;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS nivel SMALLINT NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS tipo_materia SMALLINT NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS edo_preinscripcion INT NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS num_oportunidad SMALLINT NOT NULL DEFAULT 1;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS id_tipo_electiva INT NOT NULL DEFAULT 0;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS clave_materia_revalidacion_normal DECIMAL(5,0) NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS id_InscripcionxConsejoTecnico BIGINT NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS autorizada SMALLINT NOT NULL DEFAULT 0;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS autorizo VARCHAR(80) NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS preinscribio VARCHAR(50) NULL;
+ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS fecha DATETIME NULL;
 -- Stands for the table type of @param of AlumnosPre_Inscripciones_Inserta11 (ForAll.RegresaTablaParam).
 CREATE TABLE IF NOT EXISTS AlumnosPre_Inscripciones_Inserta11_param (valor VARCHAR(10));
 

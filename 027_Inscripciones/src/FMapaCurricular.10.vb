@@ -87,6 +87,7 @@ Partial Public Class FMapaCurricular
             band_salio_boton = True
             Me.Close()
         Else
+            band_salio_boton = True
             Me.Close()
         End If
     End Sub
@@ -138,6 +139,7 @@ Partial Public Class FMapaCurricular
             band_salio_boton = True
             Me.Close()
         Else
+            band_salio_boton = True
             Me.Close()
         End If
 

@@ -310,14 +310,19 @@ Partial Public Class FMapaCurricular
         If proceso = PROCESO_REALIZAR.INSCRITO AndAlso estadoMateria = EDOMATERIAS.CURSANDO Then
             CM_boton_Der = Inserta_CM_boton_Der(CM_boton_Der, "DAR DE BAJA", Color.DarkRed, 1)
         End If
-        If CM_boton_Der.Items(0).Text <> "" Then CM_boton_Der.Show(boton, e.Location)
+        If estadoMateria = EDOMATERIAS.PENDIENTE AndAlso (str_grupos.Contains("supervisoresescolarvisual") OrElse str_grupos.Contains("direccionescolarvisual")) Then
+            ' The subject's request is authorized from the menu (AutorizarSolicitud); only the
+            ' supervisors may also apply it.
+            CM_boton_Der.Items.Add("Solo AUTORIZAR SOLICITUD", Nothing, AddressOf AutorizarSolicitud)
+            If str_grupos.Contains("supervisoresescolarvisual") Then CM_boton_Der.Items.Add("AUTORIZAR Y APLICAR SOLICITUD", Nothing, AddressOf AutorizarSolicitud)
+        End If
+        If CM_boton_Der.Items(0).Text <> "" OrElse CM_boton_Der.Items.Count > 1 Then CM_boton_Der.Show(boton, e.Location)
     End Sub
 
-    ''' <summary>The menu as the designer made it: the process item and its two separators/extra items removed.</summary>
+    ''' <summary>The menu as the designer made it: the process item alone (the items added for the last subject removed).</summary>
     Private Sub Restablece_Menu()
         CM_boton_Der.Items.Clear()
         CM_boton_Der.Items.Add(tsm_menu_proceso)
-        CM_boton_Der.Items.Add(New ToolStripMenuItem(""))
         tsm_menu_proceso.ForeColor = Color.Black
     End Sub
 

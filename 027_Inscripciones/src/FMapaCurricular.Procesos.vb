@@ -115,6 +115,8 @@ Partial Public Class FMapaCurricular
                                                          CShort(generacion), CShort(str_plan), str_carrera, str_usuario, LOGAPLICACION.AUTORIZACIONES, TIPOS_PROCESOS.PREINSCRIBIR,
                                                          Compartida.RetornaLogTramite(proceso_calendario), LOGPROCESO.AUTORIZACION_ALUMNOS, proceso_calendario, idElectivaLibre, clave,
                                                          Compartida.RegresaTablaParam(New ArrayList), id_consejo) Then Exit Sub
+        ' The council's authorization used goes to the list the conditional mail (FCorreos) reports.
+        If id_consejo <> 0 Then Compartida.Insertar_lInscripcionxConsejoLocal_Insertar_lInscripcionxConsejo(lInscripcionxConsejo, lInscripcionXConsejoLocal)
         list_mat_preinscritas.Add(New MAT_PRE_INSCRITAA(clave, clave, modalidad, 0, CShort(oportunidad), idElectivaLibre, area))
         list_mat_preinscritasxsesion.Add(clave)
         hubo_cambios = 1
@@ -495,8 +497,8 @@ Partial Public Class FMapaCurricular
     End Function
 
     ''' <summary>
-    ''' The floating list of the student's authorization requests; the list of requests is read
-    ''' again so the map knows them.
+    ''' The floating list of the student's authorization requests (ListadoSolicitudAutorizaciones,
+    ''' one at a time); the list of requests is read again so the map knows them.
     ''' </summary>
     Private Sub Mostrar_Dialogo_ListadoSolicitudAutorizaciones(ByVal conexion As SqlConnection, ByVal ciclo As String, ByVal periodo As String, ByVal plan As String, ByVal carrera As String,
                                                                ByVal gen As Integer, ByVal clave As String, ByVal flotante As Boolean, ByVal transparencia As Boolean,
@@ -505,6 +507,10 @@ Partial Public Class FMapaCurricular
                                           New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = ciclo},
                                           New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = periodo})
         lSolicitudes = Insertar_lSolicitudesAutorizaciones(lSolicitudes, ds.Tables(0))
+        If objListadoSolicitudAutorizaciones IsNot Nothing AndAlso Not objListadoSolicitudAutorizaciones.IsDisposed Then objListadoSolicitudAutorizaciones.Close()
+        objListadoSolicitudAutorizaciones = New ListadoSolicitudAutorizaciones(conexion, ciclo, periodo, plan, carrera, CShort(gen), clave)
+        Dim msgError As String = objListadoSolicitudAutorizaciones.Muestra_Dlg(Me, flotante, False)
+        If msgError <> "" Then MessageBox.Show(msgError, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     ''' <summary>The label that says a mail is being sent (the correo group box).</summary>

@@ -88,6 +88,7 @@ Public Class LoginForm
                 Else
 
                     MessageBox.Show("La CONTRASEÑA o la CLAVE ALUMNO no es válido", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    If Cuenta_Oportunidad() Then Exit Sub
 
                     tb_contraseña.Text = ""
                     tb_contraseña.Refresh()
@@ -108,6 +109,7 @@ Public Class LoginForm
                     Validar_Datos_Usuario(tb_usuario.Text, grupo, usuario)
                 Else
                     MessageBox.Show("La CONTRASEÑA o la CLAVE ALUMNO no es válido", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    If Cuenta_Oportunidad() Then Exit Sub
 
                     tb_contraseña.Text = ""
                     tb_contraseña.Refresh()
@@ -136,6 +138,17 @@ Public Class LoginForm
         lab_verificar.Refresh()
 
     End Sub
+
+    ''' <summary>
+    ''' Counts a refused password; at the MAX-th the access is denied and the form closes (True).
+    ''' </summary>
+    Private Function Cuenta_Oportunidad() As Boolean
+        oportunidades += 1
+        If oportunidades < MAX Then Return False
+        MessageBox.Show("-- Acceso defendido para este sistema --", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        Me.Close()
+        Return True
+    End Function
 
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
         Me.Close()
@@ -441,12 +454,21 @@ Public Class LoginForm
 
         If (Not (ctrl_consulta_alumno_curricula Is Nothing)) AndAlso ctrl_consulta_alumno_curricula.Rows.Count > 0 Then
 
-            Dim f_mapa As New FMapaCurricular
+            ' The student's carrera, plan and generation go to the map, with the periods of today.
+            Dim alumno As DataRow = ctrl_consulta_alumno_curricula.Rows(0)
+            Dim ciclos As New Calcular_Ciclo_Periodo.CiclosEscolaresFacade(My.Settings.TMP_escolarConnectionString)
+            Dim ciclo_act As Calcular_Ciclo_Periodo.CicloEscolar = ciclos.GetCicloEscolarActualYAnterior(6, Date.Today, False).CicloEscolarActual
+            Dim ciclo_ins As Calcular_Ciclo_Periodo.CicloEscolar = ciclos.GetCicloEscolarActualYAnterior(6, Date.Today, True).CicloEscolarActual
+            Dim f_mapa As New FMapaCurricular(My.Settings.TMP_escolarConnectionString, alumno("clave_carrera").ToString(), CShort(alumno("clave_plan_estudios")), CShort(alumno("generacion")))
+            ' A student who gave a password opens the map authenticated; staff open it to enrol.
+            f_mapa.FMapaCurricular(clave_unica, grupo, usuario, alumno("clave_grado").ToString(), "INSCRIPCION", ciclo_act.Ciclo, ciclo_act.Periodo, ciclo_ins.Ciclo, ciclo_ins.Periodo,
+                                   If(bandera_validar_constrena, ForAll.APLICACION.WIN_AUTENTICA, ForAll.APLICACION.WIN_INSCRIP), "R"c, bandera_validar_constrena)
             ' The login form is hidden while the curriculum map is shown modally, and it is shown
             ' again after the map closes.
             Me.Visible = False
             Me.Update()
-            f_mapa.ShowDialog()
+            ' The map closes itself (disposed) when it finds no data for the student.
+            If Not f_mapa.IsDisposed Then f_mapa.ShowDialog()
 
             If Not (f_mapa Is Nothing) Then
                 f_mapa.Dispose()

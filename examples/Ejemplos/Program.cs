@@ -163,6 +163,10 @@ namespace Ejemplos
                 case "006":   // ciclo periodo rpe [actividades=si|no]: with a professor preselected it runs by itself (012's menu opens it with none)
                     Application.Run(new HorarioCompletoProfesor.FormHorarioCompleto(Cadena(), a[0], a[1], a[2], Arg(a, 3, "si") == "si"));
                     break;
+                case "021":   // clave_unica carrera plan generacion ciclo periodo [grupo] [usuario] [grado]: Normal opens the map (027) in staff mode, Paquetes the irregular enrolment
+                    new SeleccionaInscripcion.FSeleccionaInscripcion(a[0], Cadena(), a[1], short.Parse(a[2]), Arg(a, 6, "SupervisoresEscolarVisual"), Arg(a, 7, Environment.UserName),
+                        a[4], a[5], a[4], a[5], Arg(a, 8, "L"), false, short.Parse(a[3])).ShowDialog();
+                    break;
                 default:
                     Console.Error.WriteLine("uso: Ejemplos <parte> [argumentos]");
                     return 2;

@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports Inscripciones
 
-Namespace Escolar.Tests.VB
     ''' <summary>
     ''' 027's own helpers and a stand-in's answer reaching the map. Needs the SMTP stand-in
     ''' (127.0.0.1:2525, messages as .eml in /tmp/escolar-correo).
@@ -40,7 +39,7 @@ Namespace Escolar.Tests.VB
 
         <Fact>
         Public Sub LaRevalidacionElegidaLlegaAlMapa()
-            Using mapa As New FMapaCurricular
+            Using mapa As New FMapaCurricular("Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar", "T27", 2030S, 2028S)
                 Dim revalidadas As New ArrayList From {
                     New Compartida.ForAll.MAT_REV_USADAA("1001", "2001", Compartida.ForAll.EDOMATERIAS.REVALIDADA, 1, 1, False),
                     New Compartida.ForAll.MAT_REV_USADAA("1001", "2002", Compartida.ForAll.EDOMATERIAS.REVALIDADA, 1, 1, False)}
@@ -64,4 +63,3 @@ Namespace Escolar.Tests.VB
         End Sub
 
     End Class
-End Namespace

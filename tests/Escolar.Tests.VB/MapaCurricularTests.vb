@@ -1,0 +1,348 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports Compartida
+Imports Inscripciones
+
+' The enrolment map of 027 (FMapaCurricular) opened as 021 opens it (4-arg constructor, the init method,
+' Show), on a student these tests insert: 9027001 of career X27, plan 9027, subjects 90271-90276, period
+' 9027-9028/01. The right-click menu is driven as a user does: a right button press on the subject's
+' button (the map's MouseDown), then a click on the menu item. Dialogs are answered by Contestador.
+Public Class MapaCurricularTests
+    Implements IDisposable
+
+    Private Const Cadena As String = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar"
+    Private Const Alumno As Integer = 9027001
+    Private Const Ciclo As String = "9027-9028"
+    Private Const Periodo As String = "01"
+    Private ReadOnly contestador As New Contestador
+
+    Public Sub New()
+        Borrar()
+        Ejecutar("INSERT INTO Facultad (id_dependencia, facultad, correo_soporte) VALUES ('X27', 'FACULTAD PRUEBA 027', 'soporte@facultad.example')")
+        Ejecutar("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado, id_dependencia) VALUES ('X27', 'PRUEBA027', 'CARRERA PRUEBA 027', 'L', 'X27')")
+        Ejecutar("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion) VALUES ('X27', 9027, 0)")
+        Ejecutar("INSERT INTO Alumnos (clave_unica, nombre, apellido_paterno, clave_carrera, clave_plan_estudios, generacion, correo) VALUES (@p0, 'ANA', 'PRUEBA', 'X27', 9027, 2024, 'ana027@facultad.example')", Alumno)
+        Dim materias = {({90271, "CALCULO", 1}), ({90272, "FISICA", 1}), ({90273, "QUIMICA", 1}), ({90274, "DIBUJO", 1}), ({90275, "ALGEBRA", 2}), ({90276, "TESIS", 4})}
+        For Each m In materias
+            Ejecutar("INSERT INTO Materias (clave_materia, nombre) VALUES (@p0, @p1)", m(0), "PRUEBA027 " & CStr(m(1)))
+            Ejecutar("INSERT INTO MateriasxPlan (clave_carrera, clave_plan_estudios, area_especializacion, clave_materia, nivel, clave_area, clave_departamento, linea_conocimiento) VALUES ('X27', 9027, 0, @p0, @p1, 1, 1, @p2)",
+                     m(0), m(2), CInt(m(0)) - 90270)
+        Next
+        ' 90271 passed; 90275 failed twice (third attempt next); 90273 pre-enrolled; 90274 enrolled in A01.
+        Ejecutar("INSERT INTO Kardex (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, calificacion, numero_oportunidad, estado_materia, clave_tipo_examen) VALUES " &
+                 "(@p0, 90271, '9025-9026', '01', 'X27', 9027, '9', 1, 'A', 1), (@p0, 90275, '9025-9026', '01', 'X27', 9027, '4', 1, 'R', 1), (@p0, 90275, '9026-9027', '01', 'X27', 9027, '5', 2, 'R', 1)", Alumno)
+        Ejecutar("INSERT INTO AlumnosPre_Inscripciones (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, autorizada) VALUES (@p0, 90273, @p1, @p2, 'X27', 9027, 2024, 1)", Alumno, Ciclo, Periodo)
+        Ejecutar("INSERT INTO Inscripciones (clave_unica, clave_ciclo_escolar, periodo, clave_materia, clave_grupo, clave_carrera, clave_plan_estudios, generacion, edo_inscripcion, clave_materia_plan) VALUES (@p0, @p1, @p2, 90274, 'A01', 'X27', 9027, 2024, 2, 90274)", Alumno, Ciclo, Periodo)
+        ' Group A01 is full, B01 has room.
+        For Each m In {90273, 90274}
+            Ejecutar("INSERT INTO Grupos (clave_ciclo_escolar, periodo, clave_materia, clave_grupo, rpe_profesor, cupo, inscritos) VALUES (@p0, @p1, @p2, 'A01', 1, 1, 1), (@p0, @p1, @p2, 'B01', 1, 30, 0)", Ciclo, Periodo, m)
+        Next
+        Ejecutar("INSERT INTO CalendarioProcesos (id_proceso, fecha_inicio, fecha_fin, descripcion) VALUES (18, @p0, @p1, 'PRUEBA027')", Date.Today.AddDays(-1), Date.Today.AddDays(2))
+        Ejecutar("INSERT INTO PagosInscripcion (clave_unica, clave_ciclo_escolar, periodo, numero_pago) VALUES (@p0, @p1, @p2, 'P027')", Alumno, Ciclo, Periodo)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        contestador.Dispose()
+        Borrar()
+    End Sub
+
+    Private Sub Borrar()
+        Ejecutar("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA027'")
+        Ejecutar("DELETE FROM MotivoAsuntoAutorizacionAlumnos WHERE id_autorizacion IN (SELECT id_autorizacion FROM AutorizacionAlumnos WHERE clave_unica = @p0)", Alumno)
+        Ejecutar("DELETE c FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno)
+        Ejecutar("DELETE FROM EnvioCorreoCondicional WHERE correo = 'ana027@facultad.example'")
+        For Each t In {"Kardex", "AlumnosPre_Inscripciones", "Inscripciones", "AutorizacionAlumnos", "PagosInscripcion", "InscripcionxConsejoTecnico", "DatosCalificacionesEliminadas", "Alumnos"}
+            Ejecutar("DELETE FROM " & t & " WHERE clave_unica = @p0", Alumno)
+        Next
+        Ejecutar("DELETE FROM Grupos WHERE clave_ciclo_escolar = @p0", Ciclo)
+        Ejecutar("DELETE FROM MateriasxPlan WHERE clave_carrera = 'X27'")
+        Ejecutar("DELETE FROM Materias WHERE clave_materia BETWEEN 90271 AND 90276")
+        Ejecutar("DELETE FROM PlanesEstudios WHERE clave_carrera = 'X27'")
+        Ejecutar("DELETE FROM Carreras WHERE clave_carrera = 'X27'")
+        Ejecutar("DELETE FROM Facultad WHERE id_dependencia = 'X27'")
+    End Sub
+
+    Private Shared Function Ejecutar(sql As String, ParamArray valores As Object()) As DataTable
+        Using cn As New SqlConnection(Cadena), cmd As New SqlCommand(sql, cn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Dim t As New DataTable
+            cn.Open()
+            t.Load(cmd.ExecuteReader())
+            Return t
+        End Using
+    End Function
+
+    ' ---- the map as 021 opens it, and what a user does on it ----
+
+    Private Function Abrir(proceso As String) As FMapaCurricular
+        Dim f As New FMapaCurricular(Cadena, "X27", 9027S, 2024S)
+        f.FMapaCurricular(Alumno.ToString(), "SupervisoresEscolarVisual", "usuario027", "L", proceso, Ciclo, Periodo, Ciclo, Periodo,
+                          ForAll.APLICACION.SUPERVISORES_VISUAL, "R"c, False)
+        contestador.Abiertas.Add(f)
+        If Not f.IsDisposed Then f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Campo(f As Object, nombre As String) As Object
+        Dim t = f.GetType()
+        While t IsNot Nothing
+            Dim c = t.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+            If c IsNot Nothing Then Return c.GetValue(f)
+            Dim p = t.GetProperty(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+            If p IsNot Nothing Then Return p.GetValue(f)
+            t = t.BaseType
+        End While
+        Return Nothing
+    End Function
+
+    ' The state of a subject's button (the CBotonMateria in Array_materias whose button is named by its key).
+    Private Shared Function Estado(f As FMapaCurricular, clave As Integer) As ForAll.EDOMATERIAS
+        For Each m As Object In CType(Campo(f, "Array_materias"), Collection)
+            If m.Regresa_Boton.Name = clave.ToString() Then Return CType(m.Regresa_EdoMateria, ForAll.EDOMATERIAS)
+        Next
+        Throw New InvalidOperationException("no button for " & clave)
+    End Function
+
+    ' Right button on the subject's button: the items the menu shows.
+    Private Shared Function Menu(f As FMapaCurricular, clave As Integer) As List(Of ToolStripItem)
+        Dim boton = CType(f.Controls.Find(clave.ToString(), True)(0), Button)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(boton, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+        Dim cm = CType(Campo(f, "CM_boton_Der"), ContextMenuStrip)
+        Dim items = cm.Items.Cast(Of ToolStripItem)().Where(Function(i) i.Text <> "").ToList()
+        cm.Close()
+        Return items
+    End Function
+
+    Private Shared Sub Elegir(f As FMapaCurricular, clave As Integer, texto As String)
+        Dim items = Menu(f, clave)
+        Dim item = items.FirstOrDefault(Function(i) i.Text = texto)
+        Assert.True(item IsNot Nothing, "menu of " & clave & ": " & String.Join(" | ", items.Select(Function(i) i.Text)))
+        item.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Grupo(materia As Integer) As String
+        Dim t = Ejecutar("SELECT clave_grupo, edo_inscripcion FROM Inscripciones WHERE clave_unica = @p0 AND clave_materia = @p1", Alumno, materia)
+        Return If(t.Rows.Count = 0, "", t.Rows(0)(0).ToString() & "/" & t.Rows(0)(1).ToString())
+    End Function
+
+    ' ---- tests ----
+
+    <Fact>
+    Public Sub El_plan_del_alumno_se_dibuja_con_un_boton_por_materia_en_su_estado()
+        Dim f = Abrir("INSCRIPCION")
+        Assert.Equal(6, CType(Campo(f, "Array_materias"), Collection).Count)
+        Assert.Equal(ForAll.EDOMATERIAS.APROBADA_1, Estado(f, 90271))
+        Assert.Equal(ForAll.EDOMATERIAS.SIN_DEFINIR, Estado(f, 90272))
+        Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90273))
+        Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90274))
+        Assert.Equal(ForAll.EDOMATERIAS.RECURSAR, Estado(f, 90275))
+        ' The menu offers what the process allows on each state.
+        Assert.Equal({"INSCRIBIR MATERIA", "Ver Horarios"}, Menu(f, 90273).Select(Function(i) i.Text).ToArray())
+        Assert.Equal({"CAMBIAR DE GRUPO", "DAR DE BAJA"}, Menu(f, 90274).Select(Function(i) i.Text).ToArray())
+        Assert.Empty(contestador.Avisos)
+    End Sub
+
+    <Fact>
+    Public Sub Preinscribir_una_materia_la_registra_y_la_dibuja_preinscrita()
+        Dim f = Abrir("PREINSCRIPCION")
+        Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
+        Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90272 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
+        Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
+        Assert.Empty(contestador.Avisos)
+    End Sub
+
+    <Fact>
+    Public Sub Inscribir_en_grupo_rechaza_el_grupo_lleno_y_acepta_uno_con_cupo()
+        Dim f = Abrir("INSCRIPCION")
+        contestador.Grupo = "A01"
+        Elegir(f, 90273, "INSCRIBIR MATERIA")
+        Assert.Contains("LLENO", contestador.Avisos.Single())
+        Assert.Equal("", Grupo(90273))
+        contestador.Grupo = "B01"
+        Elegir(f, 90273, "INSCRIBIR MATERIA")
+        Assert.Equal("B01/2", Grupo(90273))
+        Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90273))
+    End Sub
+
+    <Fact>
+    Public Sub Cambiar_de_grupo_y_dar_de_baja()
+        Dim f = Abrir("INSCRIPCION")
+        contestador.Grupo = "B01"
+        Elegir(f, 90274, "CAMBIAR DE GRUPO")
+        Assert.Equal("B01/2", Grupo(90274))
+        Assert.Equal(1, Ejecutar("SELECT inscritos FROM Grupos WHERE clave_ciclo_escolar = @p0 AND clave_materia = 90274 AND clave_grupo = 'B01'", Ciclo).Rows(0)(0))
+        Elegir(f, 90274, "DAR DE BAJA")
+        Assert.Equal("", Grupo(90274))
+        Assert.Equal(ForAll.EDOMATERIAS.SIN_DEFINIR, Estado(f, 90274))
+    End Sub
+
+    <Fact>
+    Public Sub Solicitar_alta_y_autorizar_la_solicitud_desde_el_menu()
+        Dim f = Abrir("INSCRIPCION")
+        Elegir(f, 90272, "SOLICITAR ALTA DE MATERIA")
+        Assert.Contains("Solicitada como Alta", contestador.Avisos.Single())
+        Assert.Equal("000/" & CInt(ForAll.EDO_INSCRIPCION.SIN_INSCRIBIR), Grupo(90272))
+        Assert.Equal(ForAll.EDOMATERIAS.PENDIENTE, Estado(f, 90272))
+        f.Close()
+
+        ' A request of the student for 90275 is authorized by the supervisor from the subject's menu.
+        Ejecutar("INSERT INTO AutorizacionAlumnos (clave_unica, clave_carrera, generacion, clave_plan_estudios, clave_ciclo_escolar, periodo, clave_materia_plan, clave_materia_solicitud, clave_grupo, id_asunto, id_motivo, fecha_autorizacion) VALUES (@p0, 'X27', 2024, 9027, @p1, @p2, 90275, 90275, 'B01', 1, 1, NOW())", Alumno, Ciclo, Periodo)
+        f = Abrir("INSCRIPCION")
+        Assert.Equal(ForAll.EDOMATERIAS.PENDIENTE, Estado(f, 90275))
+        Elegir(f, 90275, "Solo AUTORIZAR SOLICITUD")
+        Assert.Equal("usuario027", Ejecutar("SELECT autorizo FROM AutorizacionAlumnos WHERE clave_unica = @p0 AND clave_materia_plan = 90275", Alumno).Rows(0)(0))
+        Assert.Contains(f.OwnedForms, Function(o) TypeOf o Is ListadoSolicitudAutorizaciones)
+    End Sub
+
+    <Fact>
+    Public Sub Reglas_tercera_oportunidad_nivel_no_permitido_y_fuera_del_calendario()
+        Dim f = Abrir("PREINSCRIPCION")
+        ' Third attempt without the council's authorization.
+        Elegir(f, 90275, "PRE-INSCRIBIR MATERIA")
+        Assert.Contains("3RA. VEZ", contestador.Avisos.Last())
+        ' A level beyond the next one of the lowest level not yet passed.
+        Elegir(f, 90276, "PRE-INSCRIBIR MATERIA")
+        Assert.Contains("nivel 4", contestador.Avisos.Last())
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia IN (90275, 90276)", Alumno).Rows(0)(0))
+        f.Close()
+
+        ' With no calendar process today the map does not open.
+        Ejecutar("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA027'")
+        contestador.Avisos.Clear()
+        f = Abrir("PREINSCRIPCION")
+        Assert.Contains("No existe calendario de procesos", contestador.Avisos.First())
+        Assert.False(f.Visible AndAlso Not f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Tercera_oportunidad_autorizada_se_preinscribe_y_entra_en_el_correo_condicional()
+        Ejecutar("INSERT INTO InscripcionxConsejoTecnico (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, id_tipoCondicional, id_tipo_modalidad, rpe_autoriza) VALUES (@p0, 90275, @p1, @p2, 'X27', 9027, 2024, 3, 4, 1)", Alumno, Ciclo, Periodo)
+        Dim f = Abrir("PREINSCRIPCION")
+        Elegir(f, 90275, "PRE-INSCRIBIR MATERIA")
+        Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno).Rows(0)(0))
+        Contestador.Pulsar(CType(Campo(f, "bCorreo"), Button))
+        Application.DoEvents()
+        Assert.Contains("PRUEBA027 ALGEBRA", contestador.Correo)
+        Assert.Empty(contestador.Avisos)
+    End Sub
+
+    <Fact>
+    Public Sub Eliminar_calificaciones_las_borra_con_respaldo()
+        Dim dt As New DataTable
+        For Each c In {"es_parcial", "clave_tipo_examen", "numero_parcial", "mes", "calificacion", "fecha_acta", "id_tipo_modalidad"}
+            dt.Columns.Add(c, If(c = "calificacion" OrElse c = "fecha_acta", GetType(String), GetType(Short)))
+        Next
+        dt.Rows.Add(0S, 1S, 0S, 0S, "4", "", 1S)
+        Dim elimina As New FElimina_Calificaciones("supervisoresescolarvisual")
+        Assert.True(elimina.Eliminar_VersionDirecta(Alumno.ToString(), "90275", "A01", 2024S, 9027S, "X27", "usuario027", "1", "9025-9026", "01", "1", dt,
+                                                   New SqlConnection(Cadena), ""))
+        ' The first failure is gone and backed up.
+        Dim kardex = Ejecutar("SELECT clave_ciclo_escolar FROM Kardex WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno)
+        Assert.Equal("9026-9027", kardex.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).Single())
+        Assert.Equal("4", Ejecutar("SELECT c.calificacion FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno).Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Salir_sin_guardar_cierra_y_la_X_pregunta_como_salir()
+        Dim f = Abrir("INSCRIPCION")
+        CType(Campo(f, "salir_sin_guardar_ToolStripMenuItem"), ToolStripItem).PerformClick()
+        Application.DoEvents()
+        Assert.Equal(0, contestador.Cierres)
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+
+        f = Abrir("INSCRIPCION")
+        contestador.Salida = "b_cancelar"
+        f.Close()
+        Application.DoEvents()
+        Assert.Equal(1, contestador.Cierres)
+        Assert.True(f.Visible)
+        contestador.Salida = "chb_salir_guardando"
+        f.Close()
+        For i = 1 To 5 : Application.DoEvents() : Next
+        Assert.Equal(2, contestador.Cierres)
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.Empty(contestador.Avisos)
+    End Sub
+End Class
+
+' Answers the dialogs the map opens, as a user would: message boxes are closed (text kept in Avisos);
+' FGrupos gets Grupo chosen; FormCerrar gets the box or button named by Salida; the authorization
+' dialog is accepted; the conditional-mail window's grid text is kept in Correo and it is closed.
+Friend Class Contestador
+    Implements IDisposable
+
+    Public ReadOnly Avisos As New List(Of String)
+    Public ReadOnly Abiertas As New List(Of Form)
+    Public Grupo As String = ""
+    Public Salida As String = "chb_salir_guardando"
+    Public Cierres As Integer
+    Public Correo As String = ""
+    Private ReadOnly reloj As New Timer With {.Interval = 50}
+    Private ReadOnly vistas As New HashSet(Of Form)
+    Private ReadOnly esperando As New HashSet(Of Form)
+
+    Public Sub New()
+        AddHandler reloj.Tick, AddressOf Contestar
+        reloj.Start()
+    End Sub
+
+    Private Shared Function Hallar(Of T As Control)(f As Form, nombre As String) As T
+        Return CType(f.Controls.Find(nombre, True)(0), T)
+    End Function
+
+    ' The button's click as the user's (PerformClick does nothing on a button not yet laid out).
+    Public Shared Sub Pulsar(b As Button)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
+    Private Sub Contestar(sender As Object, e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse vistas.Contains(f) Then Continue For
+            ' A window is answered on the tick after the one that first saw it (once loaded), and
+            ' outside this tick, so the message boxes its answer opens are answered too.
+            If Not esperando.Remove(f) Then
+                esperando.Add(f)
+                Continue For
+            End If
+            vistas.Add(f)
+            f.BeginInvoke(New Action(Sub() Responder(f)))
+        Next
+    End Sub
+
+    Private Sub Responder(f As Form)
+        Select Case f.GetType().Name
+            Case "MessageBoxForm"
+                Avisos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.Close()
+            Case "FGrupos"
+                Hallar(Of ComboBox)(f, "ComboBox1").SelectedItem = Grupo
+                Pulsar(Hallar(Of Button)(f, "Button1"))
+            Case "FormCerrar"
+                Cierres += 1
+                Dim c = f.Controls.Find(Salida, True)(0)
+                If TypeOf c Is CheckBox Then
+                    CType(c, CheckBox).CheckState = CheckState.Checked
+                    Pulsar(Hallar(Of Button)(f, "b_salir"))
+                Else
+                    Pulsar(CType(c, Button))
+                End If
+            Case "FAutorizaciondeSolicitudesAutorizacionAlumnos"
+                Pulsar(CType(f.GetType().GetField("bAutorizar", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button))
+            Case "FCorreos"
+                Dim dgv = Hallar(Of DataGridView)(f, "dgvCorreos")
+                Correo = String.Join(" ", dgv.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).Select(Function(c) CStr(If(c.Value, "").ToString())))
+                f.Close()
+        End Select
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        reloj.Dispose()
+        For Each f In Abiertas
+            If Not f.IsDisposed Then f.Dispose()
+        Next
+    End Sub
+End Class
