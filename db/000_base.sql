@@ -21,19 +21,6 @@
 --     CREATE TABLE IF NOT EXISTS, procedures with CREATE OR REPLACE PROCEDURE between DELIMITER lines.
 
 -- 011 MuestraInfoTitulacion: a graduate's degree data and examiners.
-CREATE TABLE IF NOT EXISTS Carreras (
-  clave_carrera CHAR(3) NOT NULL PRIMARY KEY,
-  nombrecorto VARCHAR(30) NOT NULL,
-  nombre VARCHAR(150) NOT NULL
-);
-
-CREATE TABLE IF NOT EXISTS Profesores (
-  rpe_profesor DECIMAL(5,0) NOT NULL PRIMARY KEY,
-  abreviatura VARCHAR(10) NULL,
-  nombre VARCHAR(50) NOT NULL,
-  apellido_paterno VARCHAR(50) NULL,
-  apellido_materno VARCHAR(50) NULL
-);
 
 CREATE TABLE IF NOT EXISTS TipoTitulacionTesis (
   id_tipo_titulacion_tesis INT NOT NULL PRIMARY KEY,

@@ -1,28 +1,4 @@
 -- 002 InscribirCursoBasico: a student's basic-course package, enrolled subject by subject.
-CREATE TABLE IF NOT EXISTS AlumnosCarreras (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_carrera CHAR(3) NOT NULL,
-  activo CHAR(1) NOT NULL DEFAULT '1'
-);
-ALTER TABLE AlumnosCarreras ADD COLUMN IF NOT EXISTS no_paquete SMALLINT NULL;
-ALTER TABLE AlumnosCarreras ADD COLUMN IF NOT EXISTS no_taller SMALLINT NULL;
-
-CREATE TABLE IF NOT EXISTS Materias (
-  clave_materia DECIMAL(5,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL
-);
-
--- A group of a subject in a cycle and period, with its professor and capacity.
-CREATE TABLE IF NOT EXISTS Grupos (
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_grupo VARCHAR(3) NOT NULL,
-  rpe_profesor DECIMAL(5,0) NOT NULL,
-  cupo INT NOT NULL,
-  inscritos INT NOT NULL DEFAULT 0,
-  PRIMARY KEY (clave_ciclo_escolar, periodo, clave_materia, clave_grupo)
-);
 
 -- The groups that make up each package (TALLER rows belong to the workshop of that number).
 CREATE TABLE IF NOT EXISTS PaquetesGrupos (
@@ -35,25 +11,6 @@ CREATE TABLE IF NOT EXISTS PaquetesGrupos (
   clave_grupo VARCHAR(3) NOT NULL,
   tipo VARCHAR(10) NOT NULL DEFAULT 'MATERIA',
   nivel SMALLINT NOT NULL
-);
-
--- A student's enrolled subjects (also read by 013 Consulta_InscripcionesxClaveUnica4).
-CREATE TABLE IF NOT EXISTS Inscripciones (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_grupo VARCHAR(3) NOT NULL,
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios INT NOT NULL,
-  generacion INT NULL,
-  num_oportunidad INT NULL,
-  rpe_profesor DECIMAL(5,0) NULL,
-  nivel_materia SMALLINT NULL,
-  tipo_modalidad INT NULL,
-  clave_paquete VARCHAR(2) NULL,
-  usuario VARCHAR(50) NULL,
-  fecha DATETIME NULL
 );
 
 DELIMITER //

@@ -1,16 +1,4 @@
--- 013 VerificaEmpalmes: the schedules of a student's enrolled subjects (tables Inscripciones, Grupos, Materias: db/002).
-CREATE TABLE IF NOT EXISTS HorariosGrupos (
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_grupo VARCHAR(3) NOT NULL,
-  dias VARCHAR(7) NOT NULL,               -- one character per day, e.g. '135'
-  hora_inicio DECIMAL(4,2) NOT NULL,
-  hora_final DECIMAL(4,2) NOT NULL,
-  vigencia_inicial DATETIME NULL,
-  vigencia_final DATETIME NULL,
-  modular BIT NOT NULL DEFAULT 0
-);
+-- 013 VerificaEmpalmes: the schedules of a student's enrolled subjects (tables Inscripciones, Grupos, Materias, HorariosGrupos: 000_tablas.sql).
 
 DELIMITER //
 -- Table 0: one row per schedule of each enrolled subject (-1 alone on error); table 1: their names.

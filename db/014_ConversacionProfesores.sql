@@ -15,8 +15,6 @@ CREATE TABLE IF NOT EXISTS ConversacionProfesor (
   KEY (clave_ciclo_escolar, periodo, id_autoridad_cargo, rpe_profesor)
 );
 
-ALTER TABLE Profesores ADD COLUMN IF NOT EXISTS fotografia LONGBLOB NULL;
-
 DELIMITER //
 -- The open conversations of an authority in a period (one row per professor), oldest last message first:
 -- the professor's photo (a blank 1x1 picture when there is none), RPE, name, when the last message was

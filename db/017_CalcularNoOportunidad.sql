@@ -1,19 +1,6 @@
 -- 017_CalcularNoOportunidad: a student's kardex rows for one subject, from which CCalcularNoOportunidad works
 -- out the next attempt number. clave_tipo_examen: 1 ordinario, 2 extraordinario, 3 titulo, 4 regularizacion,
 -- 5 pasantia; calificacion is a grade or NP/SD/NA/AC/NADA; estado_materia 'A' passed, 'R' failed.
-CREATE TABLE IF NOT EXISTS Kardex (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL
-);
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_plan_estudios DECIMAL(4,0) NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_tipo_examen SMALLINT NOT NULL DEFAULT 1;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS numero_oportunidad SMALLINT NOT NULL DEFAULT 1;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS calificacion VARCHAR(5) NOT NULL DEFAULT 'NP';
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS estado_materia CHAR(1) NOT NULL DEFAULT 'R';
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS examen_acreditacion BIT NOT NULL DEFAULT 0;
 
 -- The temporary kardex: grades captured but not yet published to Kardex.
 CREATE TABLE IF NOT EXISTS Kardex_tmp (

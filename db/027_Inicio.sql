@@ -1,21 +1,5 @@
 -- 027 LoginForm: the grades-consultation password of a student (ConsultaC) and the student's carrera, plan
--- and generation (Consulta_Carrera_Plan_Generacion). Shared tables: Alumnos (001), Carreras (000).
-CREATE TABLE IF NOT EXISTS Alumnos (
-  clave_unica DECIMAL(7,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(50) NOT NULL
-);
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS clave_plan_estudios DECIMAL(4,0) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS generacion DECIMAL(4,0) NULL;
--- The password the student uses to consult grades.
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS contrasena_consulta VARCHAR(50) NULL;
-
-CREATE TABLE IF NOT EXISTS Carreras (
-  clave_carrera CHAR(3) NOT NULL PRIMARY KEY,
-  nombrecorto VARCHAR(30) NOT NULL,
-  nombre VARCHAR(150) NOT NULL
-);
-ALTER TABLE Carreras ADD COLUMN IF NOT EXISTS clave_grado CHAR(1) NULL;
+-- and generation (Consulta_Carrera_Plan_Generacion). Shared tables: Alumnos, Carreras (000_tablas.sql).
 
 DELIMITER //
 -- One row when the student's grades password is that one; none otherwise.

@@ -1,29 +1,6 @@
 -- 027_Inscripciones: what its typed data set escolarDataSet reads (FElimina_Calificaciones: kinds of
 -- authorization and the professors who may authorize deleting grades; FMaterias: the subjects of a plan and
--- the options of its electives). Shared tables: Profesores (000), Materias (001, 002, 004), MateriasxPlan (034, 037).
-CREATE TABLE IF NOT EXISTS Profesores (
-  rpe_profesor DECIMAL(5,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(50) NOT NULL,
-  apellido_paterno VARCHAR(50) NULL,
-  apellido_materno VARCHAR(50) NULL
-);
-
-CREATE TABLE IF NOT EXISTS Materias (
-  clave_materia DECIMAL(5,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL
-);
-
--- clave_tipo_materia 4, 6 and 7 are electives (FMaterias.TIPOSM: 4 complementaria, 5 opción de una
--- complementaria, 6 libre, 7 profundización).
-CREATE TABLE IF NOT EXISTS MateriasxPlan (
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios DECIMAL(4,0) NOT NULL,
-  area_especializacion DECIMAL(3,0) NOT NULL DEFAULT 0,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  nivel SMALLINT NOT NULL,
-  clave_tipo_materia SMALLINT NOT NULL DEFAULT 1,
-  PRIMARY KEY (clave_carrera, clave_plan_estudios, area_especializacion, clave_materia)
-);
+-- the options of its electives). Shared tables: Profesores, Materias, MateriasxPlan (000_tablas.sql).
 
 CREATE TABLE IF NOT EXISTS TiposAutorizacionMaterias (
   clave_tipo_autorizacion INT NOT NULL PRIMARY KEY,

@@ -2,69 +2,6 @@
 -- departments, colours and requisites, the kardex, pre-enrolments, groups, and the processes
 -- the map runs (pre-enrol, enrol, change group, drop, alta request, kardex reviewed).
 
-CREATE TABLE IF NOT EXISTS Alumnos (
-  clave_unica DECIMAL(7,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(50) NOT NULL
-);
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS apellido_paterno VARCHAR(40) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS apellido_materno VARCHAR(40) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS clave_plan_estudios DECIMAL(4,0) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS clave_area_especializacion DECIMAL(3,0) NOT NULL DEFAULT 0;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS generacion DECIMAL(4,0) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS tipo_ingreso VARCHAR(20) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS condicion CHAR(1) NOT NULL DEFAULT 'R';
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS correo VARCHAR(80) NULL;
-ALTER TABLE Alumnos ADD COLUMN IF NOT EXISTS fotografia LONGBLOB NULL;
-
-CREATE TABLE IF NOT EXISTS Carreras (
-  clave_carrera CHAR(3) NOT NULL PRIMARY KEY,
-  nombrecorto VARCHAR(30) NOT NULL,
-  nombre VARCHAR(150) NOT NULL
-);
-ALTER TABLE Carreras ADD COLUMN IF NOT EXISTS clave_grado CHAR(1);
-ALTER TABLE Carreras ADD COLUMN IF NOT EXISTS id_dependencia CHAR(3) NULL;
-
-CREATE TABLE IF NOT EXISTS Facultad (
-  id_dependencia CHAR(3) NOT NULL PRIMARY KEY,
-  facultad VARCHAR(50) NOT NULL
-);
-ALTER TABLE Facultad ADD COLUMN IF NOT EXISTS dir_pagina_alumnos VARCHAR(200) NULL;
-ALTER TABLE Facultad ADD COLUMN IF NOT EXISTS correo_soporte VARCHAR(80) NULL;
-
-CREATE TABLE IF NOT EXISTS PlanesEstudios (
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios DECIMAL(4,0) NOT NULL,
-  area_especializacion DECIMAL(3,0) NOT NULL DEFAULT 0,
-  PRIMARY KEY (clave_carrera, clave_plan_estudios, area_especializacion)
-);
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS periodo_lectivo CHAR(1);
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS pos_dibuja_materia_x SMALLINT NOT NULL DEFAULT 15;
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS niveles_largos VARCHAR(20) NULL;
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS orden_areas VARCHAR(60) NULL;
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS orden_departamentos VARCHAR(60) NULL;
-
-CREATE TABLE IF NOT EXISTS Materias (
-  clave_materia DECIMAL(5,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL
-);
-ALTER TABLE Materias ADD COLUMN IF NOT EXISTS horas SMALLINT NOT NULL DEFAULT 0;
-ALTER TABLE Materias ADD COLUMN IF NOT EXISTS creditos SMALLINT NOT NULL DEFAULT 0;
-ALTER TABLE Materias ADD COLUMN IF NOT EXISTS acepta_literales BIT NOT NULL DEFAULT 0;
-
-CREATE TABLE IF NOT EXISTS MateriasxPlan (
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios DECIMAL(4,0) NOT NULL,
-  area_especializacion DECIMAL(3,0) NOT NULL DEFAULT 0,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  nivel SMALLINT NOT NULL,
-  clave_tipo_materia SMALLINT NOT NULL DEFAULT 1,
-  PRIMARY KEY (clave_carrera, clave_plan_estudios, area_especializacion, clave_materia)
-);
-ALTER TABLE MateriasxPlan ADD COLUMN IF NOT EXISTS clave_area DECIMAL(3,0) NOT NULL DEFAULT 0;
-ALTER TABLE MateriasxPlan ADD COLUMN IF NOT EXISTS clave_departamento DECIMAL(3,0) NOT NULL DEFAULT 0;
-ALTER TABLE MateriasxPlan ADD COLUMN IF NOT EXISTS linea_conocimiento SMALLINT NOT NULL DEFAULT 1;
-
 CREATE TABLE IF NOT EXISTS MateriasRequisito (
   clave_carrera CHAR(3) NOT NULL,
   clave_plan_estudios DECIMAL(4,0) NOT NULL,
@@ -84,48 +21,6 @@ CREATE TABLE IF NOT EXISTS DepartamentosMapa (
   color_fondo_departamento VARCHAR(11) NULL,
   color_letra_departamento VARCHAR(11) NULL
 );
-
-CREATE TABLE IF NOT EXISTS Kardex (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL
-);
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS calificacion VARCHAR(5) NOT NULL DEFAULT 'NP';
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_plan_estudios DECIMAL(4,0) NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS numero_oportunidad SMALLINT NOT NULL DEFAULT 1;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS estado_materia CHAR(1) NOT NULL DEFAULT 'R';
-
-CREATE TABLE IF NOT EXISTS Grupos (
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_grupo VARCHAR(3) NOT NULL,
-  rpe_profesor DECIMAL(5,0) NOT NULL,
-  PRIMARY KEY (clave_ciclo_escolar, periodo, clave_materia, clave_grupo)
-);
-ALTER TABLE Grupos ADD COLUMN IF NOT EXISTS cupo INT NOT NULL DEFAULT 0;
-ALTER TABLE Grupos ADD COLUMN IF NOT EXISTS inscritos INT NOT NULL DEFAULT 0;
-
-CREATE TABLE IF NOT EXISTS Inscripciones (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_grupo VARCHAR(3) NOT NULL,
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios INT NOT NULL
-);
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS generacion INT NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS num_oportunidad INT NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS nivel_materia SMALLINT NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS tipo_modalidad INT NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS clave_paquete VARCHAR(2) NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS usuario VARCHAR(50) NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS fecha DATETIME NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS edo_inscripcion INT NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS clave_materia_plan DECIMAL(5,0) NULL;
 
 CREATE TABLE IF NOT EXISTS AlumnosPre_Inscripciones (
   clave_unica DECIMAL(7,0) NOT NULL,
@@ -149,22 +44,6 @@ CREATE TABLE IF NOT EXISTS AlumnosPre_Inscripciones (
   fecha DATETIME NULL,
   PRIMARY KEY (clave_unica, clave_materia, clave_ciclo_escolar, periodo)
 );
--- The table may come from another part's file with fewer columns.
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS clave_plan_estudios INT NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS generacion INT NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS tipo_modalidad INT NOT NULL DEFAULT 4;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS nivel SMALLINT NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS tipo_materia SMALLINT NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS edo_preinscripcion INT NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS num_oportunidad SMALLINT NOT NULL DEFAULT 1;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS id_tipo_electiva INT NOT NULL DEFAULT 0;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS clave_materia_revalidacion_normal DECIMAL(5,0) NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS id_InscripcionxConsejoTecnico BIGINT NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS autorizada SMALLINT NOT NULL DEFAULT 0;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS autorizo VARCHAR(80) NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS preinscribio VARCHAR(50) NULL;
-ALTER TABLE AlumnosPre_Inscripciones ADD COLUMN IF NOT EXISTS fecha DATETIME NULL;
 -- Stands for the table type of @param of AlumnosPre_Inscripciones_Inserta11 (ForAll.RegresaTablaParam).
 CREATE TABLE IF NOT EXISTS AlumnosPre_Inscripciones_Inserta11_param (valor VARCHAR(10));
 
@@ -175,25 +54,6 @@ CREATE TABLE IF NOT EXISTS AlumnosRevisoKardex (
   clave_carrera CHAR(3) NOT NULL,
   fecha DATETIME NULL,
   PRIMARY KEY (clave_unica, clave_ciclo_escolar, periodo, clave_carrera)
-);
-
-CREATE TABLE IF NOT EXISTS CalendarioProcesos (
-  id_proceso INT NOT NULL,
-  fecha_inicio DATETIME NOT NULL,
-  fecha_fin DATETIME NOT NULL,
-  descripcion VARCHAR(100) NULL
-);
-
-CREATE TABLE IF NOT EXISTS materiasrevalidaciones (
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios DECIMAL(4,0) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_materia_revalidada DECIMAL(5,0) NOT NULL
-);
-
-CREATE TABLE IF NOT EXISTS TiposElectiva (
-  id_tipo_electiva INT NOT NULL PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL
 );
 
 DELIMITER //

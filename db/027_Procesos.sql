@@ -3,19 +3,6 @@
 -- (FCorreos), deleting grades with their backup (FElimina_Calificaciones, CSQL), grade fields (FMatxCalif),
 -- the exit survey (FEncuesta), and the map's group/plan/grade queries.
 
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_tipo_examen SMALLINT NOT NULL DEFAULT 1;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS fecha_acta DATETIME NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS id_tipo_modalidad INT NOT NULL DEFAULT 1;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS generacion INT NULL;
-
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS solicito VARCHAR(50) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS id_tipo_modalidad INT NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS clave_materia_antes DECIMAL(5,0) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS solicitud_fuera_fechas BIT NOT NULL DEFAULT 0;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS aplico VARCHAR(50) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS cancelo VARCHAR(50) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS justificacion_cancelacion VARCHAR(300) NULL;
-
 CREATE TABLE IF NOT EXISTS MotivoAsuntoAutorizacionAlumnos (
   idAsuntoXautorizacion BIGINT AUTO_INCREMENT PRIMARY KEY,
   id_autorizacion BIGINT NOT NULL,
@@ -23,12 +10,6 @@ CREATE TABLE IF NOT EXISTS MotivoAsuntoAutorizacionAlumnos (
   id_asunto INT NOT NULL,
   clave_grupo VARCHAR(3) NULL,
   grupo_saturado BIT NOT NULL DEFAULT 0
-);
-
-CREATE TABLE IF NOT EXISTS CiclosEscolares (
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  PRIMARY KEY (clave_ciclo_escolar, periodo)
 );
 
 -- Partial grades of a subject in a period (numero_parcial 1..6).

@@ -1,51 +1,7 @@
 -- 030 Valida_Ultimo_Nivel: the last level of a plan and the credits a student needs to take it.
--- Shared tables: Materias (001, 002, 027), MateriasxPlan (027, 034, 038; clave_tipo_materia 1 = mandatory,
--- any other = optional), PlanesEstudios (001, 003, 034), Kardex (001, 017; estado_materia 'A' = passed),
--- Inscripciones (001, Compartida), AlumnosPre_Inscripciones (027_Mapa: the pre-enrolled subjects).
-CREATE TABLE IF NOT EXISTS Materias (
-  clave_materia DECIMAL(5,0) NOT NULL PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL
-);
-ALTER TABLE Materias ADD COLUMN IF NOT EXISTS creditos SMALLINT NOT NULL DEFAULT 0;
-
-CREATE TABLE IF NOT EXISTS MateriasxPlan (
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios DECIMAL(4,0) NOT NULL,
-  area_especializacion DECIMAL(3,0) NOT NULL DEFAULT 0,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  nivel SMALLINT NOT NULL,
-  clave_tipo_materia SMALLINT NOT NULL DEFAULT 1,
-  PRIMARY KEY (clave_carrera, clave_plan_estudios, area_especializacion, clave_materia)
-);
-
-CREATE TABLE IF NOT EXISTS PlanesEstudios (
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios DECIMAL(4,0) NOT NULL,
-  area_especializacion DECIMAL(3,0) NOT NULL DEFAULT 0,
-  PRIMARY KEY (clave_carrera, clave_plan_estudios, area_especializacion)
-);
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS creditos_obligatorios DECIMAL(4,0) NULL;
-ALTER TABLE PlanesEstudios ADD COLUMN IF NOT EXISTS creditos_optativos_cursar DECIMAL(4,0) NULL;
-
-CREATE TABLE IF NOT EXISTS Kardex (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL
-);
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_carrera CHAR(3) NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS clave_plan_estudios DECIMAL(4,0) NULL;
-ALTER TABLE Kardex ADD COLUMN IF NOT EXISTS estado_materia CHAR(1) NOT NULL DEFAULT 'R';
-
-CREATE TABLE IF NOT EXISTS Inscripciones (
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL,
-  clave_materia DECIMAL(5,0) NOT NULL,
-  clave_grupo VARCHAR(3) NOT NULL,
-  clave_carrera CHAR(3) NOT NULL,
-  clave_plan_estudios INT NOT NULL
-);
+-- Shared tables: Materias, MateriasxPlan (clave_tipo_materia 1 = mandatory, any other = optional),
+-- PlanesEstudios, Kardex (estado_materia 'A' = passed), Inscripciones (000_tablas.sql),
+-- AlumnosPre_Inscripciones (027_Mapa: the pre-enrolled subjects).
 
 DELIMITER //
 -- The highest level of the plan (column nivel); no row when the plan has no subjects.

@@ -1,28 +1,6 @@
 -- 032 ImprimeDetalleNombramientoProfes: the detail of a professor's appointment proposal, one staged line per
--- subject group or activity. The lines come from DetalleNombramientoProfesor (db/006), which also adds the detail
--- columns to the staging table ImprimeMapasDeHorarios; the professor list, periods and ImprimeMapasDeHorarios_Borra
--- from db/004.
-CREATE TABLE IF NOT EXISTS ImprimeMapasDeHorarios (
-  id BIGINT NOT NULL,
-  clave_ciclo_escolar VARCHAR(9) NULL,
-  periodo VARCHAR(2) NULL,
-  rpe_profesor DECIMAL(5,0) NULL
-);
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS clave_habitat VARCHAR(5) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS clave_grupo VARCHAR(3) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS nombre_materia_actividad TEXT NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS dias VARCHAR(7) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS hora_inicio DECIMAL(4,2) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS hora_final DECIMAL(4,2) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS clave_salon VARCHAR(5) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS tipo_nombramiento TEXT NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS nombre_sustituye TEXT NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS motivo TEXT NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS nombre_profesor TEXT NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS horas_definitivas VARCHAR(3) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS horas_esta_propuesta VARCHAR(3) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS diferencia_horas VARCHAR(3) NULL;
-ALTER TABLE ImprimeMapasDeHorarios ADD COLUMN IF NOT EXISTS desc_periodo TEXT NULL;
+-- subject group or activity. The lines come from DetalleNombramientoProfesor (db/006), staged in
+-- ImprimeMapasDeHorarios (000_tablas.sql); the professor list, periods and ImprimeMapasDeHorarios_Borra from db/004.
 
 DELIMITER //
 -- A professor's name and definitive weekly hours for S1 (horas_periodo1) and S2 (horas_periodo2).

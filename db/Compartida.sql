@@ -1,9 +1,6 @@
 -- Compartida.ForAll: the enrolment rules 027/021/030 share (enrolled subjects, inscription payment,
 -- calendar processes, council and revalidation authorizations, requests, kardex attempts).
 
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS edo_inscripcion INT NULL;
-ALTER TABLE Inscripciones ADD COLUMN IF NOT EXISTS clave_materia_plan DECIMAL(5,0) NULL;
-
 CREATE TABLE IF NOT EXISTS PagosInscripcion (
   clave_unica DECIMAL(7,0) NOT NULL,
   clave_ciclo_escolar CHAR(9) NOT NULL,
@@ -11,14 +8,6 @@ CREATE TABLE IF NOT EXISTS PagosInscripcion (
   numero_pago VARCHAR(20) NOT NULL,
   fecha_pago DATETIME NULL,
   PRIMARY KEY (clave_unica, clave_ciclo_escolar, periodo)
-);
-
--- id_proceso = ForAll.PROCESO_CALENDARIO; a date outside every row is PROCESO_CALENDARIO.NULO.
-CREATE TABLE IF NOT EXISTS CalendarioProcesos (
-  id_proceso INT NOT NULL,
-  fecha_inicio DATETIME NOT NULL,
-  fecha_fin DATETIME NOT NULL,
-  descripcion VARCHAR(100) NULL
 );
 
 -- id_tipoCondicional = ForAll.TIPOSCONDICION.
@@ -45,34 +34,6 @@ CREATE TABLE IF NOT EXISTS InscripcionxConsejoTecnico (
   rpe_autoriza DECIMAL(5,0) NULL,
   clave_materia_recursar DECIMAL(5,0) NULL
 );
-
--- id_tipo_electiva: 0 none, 1 by revalidation, others a kind of elective (its name shown in upper case).
-CREATE TABLE IF NOT EXISTS TiposElectiva (
-  id_tipo_electiva INT NOT NULL PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL
-);
-
-CREATE TABLE IF NOT EXISTS AutorizacionAlumnos (
-  id_autorizacion BIGINT AUTO_INCREMENT PRIMARY KEY,
-  clave_unica DECIMAL(7,0) NOT NULL,
-  clave_carrera CHAR(3) NOT NULL,
-  generacion INT NOT NULL,
-  clave_plan_estudios INT NOT NULL,
-  clave_ciclo_escolar CHAR(9) NOT NULL,
-  periodo CHAR(2) NOT NULL
-);
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS fecha_autorizacion DATETIME NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS clave_materia_plan DECIMAL(5,0) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS clave_materia_solicitud DECIMAL(5,0) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS clave_grupo VARCHAR(3) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS observaciones VARCHAR(300) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS id_asunto INT NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS id_motivo INT NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS id_tipo_electiva INT NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS autorizo VARCHAR(50) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS grupo_saturado BIT NOT NULL DEFAULT 0;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS justificacion_rechazo VARCHAR(300) NULL;
-ALTER TABLE AutorizacionAlumnos ADD COLUMN IF NOT EXISTS orden_sobrecupo INT NULL;
 
 DELIMITER //
 

@@ -38,13 +38,7 @@ CREATE USER IF NOT EXISTS 'escolar'@'127.0.0.1' IDENTIFIED BY 'escolar';
 GRANT ALL ON escolar.* TO 'escolar'@'localhost';
 GRANT ALL ON escolar.* TO 'escolar'@'127.0.0.1';
 SQL
-    # A file that extends the tables of a file loaded after it (027's files and Compartida's) fails the
-    # first time; the files are re-runnable, so those are loaded again once the others are in.
-    pendientes=""
     for f in $(ls db/*.sql | sort); do
-        mysql -uroot escolar < "$f" 2>/dev/null || pendientes="$pendientes $f"
-    done
-    for f in $pendientes; do
         mysql -uroot escolar < "$f" || { echo "loading $f failed" >&2; return 1; }
     done
 }

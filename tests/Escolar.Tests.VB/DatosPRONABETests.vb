@@ -134,5 +134,9 @@ Public Class DatosPRONABETests
     Public Sub Dispose() Implements IDisposable.Dispose
         reloj.Dispose()
         forma.Dispose()
+        ' The periods made from today's date would be every other test's current period.
+        Dim y = Date.Today.Year
+        Sql("DELETE FROM CiclosEscolares WHERE (clave_ciclo_escolar = @p0 AND periodo IN ('S1', 'S2')) OR (clave_ciclo_escolar = @p1 AND periodo = 'S1')",
+            $"{y - 1}-{y}", $"{y}-{y + 1}")
     End Sub
 End Class

@@ -38,6 +38,7 @@ Public Class InscripcionesInicioTests
         Sql("DELETE FROM MateriasxPlan WHERE clave_carrera = 'T2L'")
         Sql("DELETE FROM Materias WHERE clave_materia BETWEEN 92751 AND 92753")
         Sql("DELETE FROM CiclosEscolares WHERE clave_ciclo_escolar IN ('T2L-00001', 'T2L-00002')")
+        Sql("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA T2L'")
         Sql("INSERT INTO Facultad (id_dependencia, facultad) VALUES ('T2L', 'FACULTAD DE PRUEBA')")
         Sql("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado, id_dependencia) VALUES ('T2L', 'PRUEBA', 'CARRERA DE PRUEBA', 'L', 'T2L')")
         Sql("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion, periodo_lectivo) VALUES ('T2L', 2040, 0, 'S')")
@@ -49,12 +50,16 @@ Public Class InscripcionesInicioTests
         Sql("INSERT INTO CiclosEscolares (clave_ciclo_escolar, periodo, fecha_inicio, fecha_fin, meses_periodo, ciclo_meses) VALUES " &
             "('T2L-00001', 'S1', @p0, @p1, 6, 'PRUEBA'), ('T2L-00002', 'S1', @p2, @p3, 6, 'PRUEBA')",
             Date.Today.AddDays(-400), Date.Today.AddDays(-250), Date.Today.AddDays(-100), Date.Today.AddDays(100))
+        ' The map closes itself without a calendar process covering today.
+        Sql("INSERT INTO CalendarioProcesos (id_proceso, fecha_inicio, fecha_fin, descripcion) VALUES (18, @p0, @p1, 'PRUEBA T2L')",
+            Date.Today.AddDays(-1), Date.Today.AddDays(2))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If directorioOriginal IsNot Nothing Then File.WriteAllText(Directorio, directorioOriginal)
         ' The two periods around today would be every other test's current period.
         Sql("DELETE FROM CiclosEscolares WHERE clave_ciclo_escolar IN ('T2L-00001', 'T2L-00002')")
+        Sql("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA T2L'")
     End Sub
 
     ' The test process's user in the directory, with the given groups; the student's portal account.

@@ -14,7 +14,7 @@ namespace Escolar.Tests
     // teaches FISICA (92601) group 01 on Monday and Wednesday 7-9 in room B26 and has ASESORIAS (activity 92601) on
     // Monday 10-11, in the school period the form takes at start-up. The week is the one two weeks before today.
     // The form starts as timerCargando_Tick leaves it after the directory check ([directorio]), for a supervisor.
-    public class ListasAsistenciaProfesoresTests
+    public class ListasAsistenciaProfesoresTests : IDisposable
     {
         const BindingFlags Todo = BindingFlags.NonPublic | BindingFlags.Instance;
         static readonly DateTime Lunes = DateTime.Today.AddDays(-(((int)DateTime.Today.DayOfWeek + 6) % 7) - 14);
@@ -42,6 +42,9 @@ namespace Escolar.Tests
             Bd.Ejecuta("INSERT INTO Salones (clave_salon, nombre_salon, edificio, piso) VALUES ('B26', 'AULA B26', 'B', '1')");
             Bd.Ejecuta("INSERT INTO JustificacionesInasistenciasProfesores (id_motivo, descripcion_motivo) VALUES (92, 'COMISION 026')");
         }
+
+        // The period around today would be every other test's current period.
+        public void Dispose() => Bd.Ejecuta("DELETE FROM CiclosEscolares WHERE clave_ciclo_escolar = 'T026-2699'");
 
         // The form after start-up, with the week's schedule put in the period it took.
         static FormListasAsistenciaProfesores Forma()

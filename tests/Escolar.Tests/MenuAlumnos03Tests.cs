@@ -9,9 +9,17 @@ using static Escolar.Tests.Herramientas_Abiertas;
 namespace Escolar.Tests
 {
     [Collection("Herramientas")]
-    public class MenuAlumnos03Tests
+    public class MenuAlumnos03Tests : IDisposable
     {
         const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+
+        // The periods Datos_PRONABE makes from today's date would be every other test's current period.
+        public void Dispose()
+        {
+            int y = DateTime.Today.Year;
+            Bd.Ejecuta("DELETE FROM CiclosEscolares WHERE (clave_ciclo_escolar = @p0 AND periodo IN ('S1', 'S2')) OR (clave_ciclo_escolar = @p1 AND periodo = 'S1')",
+                $"{y - 1}-{y}", $"{y}-{y + 1}");
+        }
 
         [Theory]
         [InlineData("SS_CondicionesParaCursar", typeof(CapturasSS.FormCondicionesParaCursar))]

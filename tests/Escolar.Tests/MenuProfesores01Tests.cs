@@ -10,9 +10,18 @@ namespace Escolar.Tests
     // The prints and the attendance lists are parts 004, 032, 006 and 026. The prints check the user's directory
     // groups on Load and close for others: root is a supervisor in the directory stand-in's users file.
     [Collection("Herramientas")]
-    public class MenuProfesores01Tests
+    public class MenuProfesores01Tests : IDisposable
     {
         const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+
+        // 004's Load reads the faculty from Facultad (its first row).
+        public MenuProfesores01Tests()
+        {
+            Bd.Ejecuta("DELETE FROM Facultad WHERE id_dependencia = '015'");
+            Bd.Ejecuta("INSERT INTO Facultad (id_dependencia, facultad) VALUES ('015', 'FACULTAD 015')");
+        }
+
+        public void Dispose() => Bd.Ejecuta("DELETE FROM Facultad WHERE id_dependencia = '015'");
         // AdministradoresDocentes is read as SupervisoresEscolarVisual.
         const string G = "AdministradoresDocentes Profesores ";
         const string gS = "SupervisoresEscolarVisual Profesores ";
