@@ -1,7 +1,6 @@
 using System;
 using System.IO;
 using System.Reflection;
-using System.Runtime.InteropServices;
 using System.Security.Principal;
 using System.Windows.Forms;
 using ImprimeMapaDeHorarioDelProfesor;
@@ -9,8 +8,8 @@ using Xunit;
 
 namespace Escolar.Tests
 {
-    // The directory (stubs/Directorio on 127.0.0.1:3890) and the Windows sign-in (stubs/InicioSesion) on this
-    // machine, both reading the users file that these tests fill; scripts/servicios.sh starts them.
+    // The directory (stubs/Directorio on 127.0.0.1:3890, started by scripts/servicios.sh) reading the users
+    // file that this test fills; 027's sign-in is tested through its LoginForm (InscripcionesInicioTests).
     public class DirectorioTests : IDisposable
     {
         const string Usuarios = "/tmp/escolar-directorio.txt";
@@ -57,31 +56,5 @@ namespace Escolar.Tests
 
         static string Campo(Form f, string nombre) =>
             (string)typeof(FormImprimeHorarioProfesor).GetField(nombre, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f);
-
-        // 027 LoginForm's declarations (Declare Auto ... Lib "Advapi32.dll" / Lib " kernel32.dll "), mapped
-        // to the sign-in stand-in by the dllmap lines in App.config as in 027's App.config.
-        enum LogonType { LOGON32_LOGON_INTERACTIVE = 2 }
-
-        [DllImport("Advapi32.dll", CharSet = CharSet.Auto)]
-        static extern int LogonUser(string lpszUsername, string lpszDomain, string lpszPassword, LogonType dwLogonType, int dwLogonProvider, ref IntPtr phToken);
-
-        [DllImport(" kernel32.dll ", CharSet = CharSet.Auto)]
-        static extern bool CloseHandle(IntPtr hObject);
-
-        // The sign-in accepts a user of the directory with the right password and refuses a wrong one,
-        // judged as 027 judges it: by the token handle.
-        [Fact]
-        public void LogonUser_AceptaSoloLaContrasenaDelUsuario()
-        {
-            File.WriteAllText(Usuarios, "a123456:Secreta1:Alumnos\n");
-            IntPtr token = IntPtr.Zero;
-            LogonUser("a123456", "FH0", "Secreta1", LogonType.LOGON32_LOGON_INTERACTIVE, 0, ref token);
-            Assert.NotEqual(IntPtr.Zero, token);
-            Assert.True(CloseHandle(token));
-
-            token = IntPtr.Zero;
-            LogonUser("a123456", "FH0", "secreta1", LogonType.LOGON32_LOGON_INTERACTIVE, 0, ref token);
-            Assert.Equal(IntPtr.Zero, token);
-        }
     }
 }
