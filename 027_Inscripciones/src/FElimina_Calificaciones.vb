@@ -638,11 +638,11 @@ Partial Public Class FElimina_Calificaciones
          sqlda.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave", SqlDbType.Int, 7))
          sqlda.SelectCommand.Parameters("@clave").Value = clave_unica
          sqlda.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@plan", SqlDbType.Int, 4))
-         sqlda.SelectCommand.Parameters("@plan").Value = Me.plan
+         sqlda.SelectCommand.Parameters("@plan").Value = clavePlanEstudios
          sqlda.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@generacion", SqlDbType.Int, 4))
          sqlda.SelectCommand.Parameters("@generacion").Value = generacion
          sqlda.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
-         sqlda.SelectCommand.Parameters("@carrera").Value = Me.carrera
+         sqlda.SelectCommand.Parameters("@carrera").Value = claveCarrera
          sqlda.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_materia", SqlDbType.Int, 5))
          sqlda.SelectCommand.Parameters("@clave_materia").Value = clave_materia
 

@@ -29,6 +29,8 @@ Partial Public Class FMapaCurricular
         list_mat_solicita_alta = New ArrayList : list_matinscritas_preinscritas = New ArrayList
         list_mat_electivas_opcion = New ArrayList : lelectviasxdpto = New ArrayList : lmateriaselectivas = New ArrayList
         lInscripcionxConsejo = New ArrayList : lInscripcionXConsejoLocal = New ArrayList
+        ' With no process (-1) the menu's item opens the request dialog; the item reports Pressed during its MouseDown.
+        AddHandler tsm_menu_proceso.MouseDown, AddressOf Mostrar_Dialogo_FSolicitudAutorizaciones
         ' The groups arrive as the directory gives them (SupervisoresEscolarVisual); every test
         ' of the map compares them in lower case.
         str_grupos = If(str_grupos, "").ToLower()
@@ -301,6 +303,8 @@ Partial Public Class FMapaCurricular
             edo_menu = If(estadoMateria = EDOMATERIAS.CURSANDO, EDOMATERIAS.INSCRITA, If(estadoMateria = EDOMATERIAS.PRE_INSCRITA, EDOMATERIAS.PREINSCRITO_ACEPTADO, EDOMATERIAS.NO_PREINSCRITO))
         End If
         Restablece_Menu()
+        ' The request dialog is the only process on a map with none (case 5 of Mostrar_Dialogo_FSolicitudAutorizaciones).
+        If obj_proceso_realizar = -1 Then obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.SOLICITAR_AUTORIZACION
         Ajustar_Menu_Auxiliar(CM_boton_Der, tsm_menu_proceso, proceso, edo_menu, obj_usuarios, obj_edo_inscripcion_insertado, If(obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION, TIPO_PERIODO_PREINSCRIPCION.ACTIVO, bandera_periodo_preinscripcion),
                               materia_preinscrita, str_grupos, mensaje, clave_tipo_materiaGG)
         If proceso = PROCESO_REALIZAR.PREINSCRITO AndAlso CM_boton_Der.Items.Count = 1 AndAlso tsm_menu_proceso.Text = "" Then

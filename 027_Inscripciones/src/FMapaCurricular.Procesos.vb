@@ -38,6 +38,8 @@ Partial Public Class FMapaCurricular
             Exit Sub
         End If
 
+        ' With no process the item only opens the request dialog (on its MouseDown).
+        If obj_proceso_realizar = -1 Then Exit Sub
         Select Case obj_tipo_proceso
             Case TIPOS_PROCESOS.PREINSCRIBIR
                 PreInscribe_Materia(TIPO_MODALIDAD_PRE.NORMAL)

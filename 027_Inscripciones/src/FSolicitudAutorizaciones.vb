@@ -1200,7 +1200,7 @@ AQUI:
                                               DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
         dgvAutorizaciones = Configura_Columna(dgvAutorizaciones, "CambioElectiva", "Cambio_Electiva", False, False, False, DataGridViewContentAlignment.MiddleCenter,
                                               DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
-        dgvAutorizaciones = Configura_Columna(dgvAutorizaciones, "Clave_Materia_Antes", "Clave_Materia_Antes", False, False, False, DataGridViewContentAlignment.MiddleCenter,
+        dgvAutorizaciones = Configura_Columna(dgvAutorizaciones, "clave_materia_antes", "Clave_Materia_Antes", False, False, False, DataGridViewContentAlignment.MiddleCenter,
                                               DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
         dgvAutorizaciones = Configura_Columna(dgvAutorizaciones, "grupo_saturado", "grupo_saturado", False, False, False, DataGridViewContentAlignment.MiddleCenter,
                                               DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)

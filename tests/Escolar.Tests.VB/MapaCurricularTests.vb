@@ -196,6 +196,22 @@ Public Class MapaCurricularTests
         Elegir(f, 90275, "Solo AUTORIZAR SOLICITUD")
         Assert.Equal("usuario027", Ejecutar("SELECT autorizo FROM AutorizacionAlumnos WHERE clave_unica = @p0 AND clave_materia_plan = 90275", Alumno).Rows(0)(0))
         Assert.Contains(f.OwnedForms, Function(o) TypeOf o Is ListadoSolicitudAutorizaciones)
+        f.Close()
+
+        ' With no process open (-1), a mouse click on the menu's item opens the request dialog and records nothing.
+        contestador.Avisos.Clear()
+        f = Abrir("")
+        Dim boton = CType(f.Controls.Find("90276", True)(0), Button)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(boton, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+        Dim cm = CType(Campo(f, "CM_boton_Der"), ContextMenuStrip)
+        Dim centro = New Drawing.Point(cm.Items(0).Bounds.X + 5, cm.Items(0).Bounds.Y + 5)
+        For Each evento In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            GetType(ToolStrip).GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cm, {New MouseEventArgs(If(evento = "OnMouseMove", MouseButtons.None, MouseButtons.Left), 1, centro.X, centro.Y, 0)})
+        Next
+        Application.DoEvents()
+        Assert.Contains(f.OwnedForms, Function(o) TypeOf o Is FSolicitudAutorizaciones)
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90276", Alumno).Rows(0)(0))
+        Assert.Empty(contestador.Avisos)
     End Sub
 
     <Fact>
@@ -240,9 +256,9 @@ Public Class MapaCurricularTests
         Dim elimina As New FElimina_Calificaciones("supervisoresescolarvisual")
         Assert.True(elimina.Eliminar_VersionDirecta(Alumno.ToString(), "90275", "A01", 2024S, 9027S, "X27", "usuario027", "1", "9025-9026", "01", "1", dt,
                                                    New SqlConnection(Cadena), ""))
-        ' The first failure is gone and backed up.
-        Dim kardex = Ejecutar("SELECT clave_ciclo_escolar FROM Kardex WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno)
-        Assert.Equal("9026-9027", kardex.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).Single())
+        ' The first failure is gone and backed up; the one left is renumbered as the first attempt.
+        Dim kardex = Ejecutar("SELECT clave_ciclo_escolar, numero_oportunidad FROM Kardex WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno)
+        Assert.Equal("9026-9027/1", kardex.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & "/" & r(1).ToString()).Single())
         Assert.Equal("4", Ejecutar("SELECT c.calificacion FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno).Rows(0)(0))
     End Sub
 
