@@ -100,6 +100,19 @@ Public Class DatosPRONABETests
         ' The extra subject failed counts in both averages and makes the student irregular.
         Assert.Equal($"|10|{periodo}|7.33|7.33|0|1|2", Renglon("9000102"))
         Assert.Equal("|10|10|8.00|8.00|1|2|2", Renglon("9000103"))
+
+        ' Exportar sends the grid to a workbook (the Excel stand-in saves it in EXCEL_STANDIN_DIR).
+        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "pronabe_" & Guid.NewGuid().ToString("N"))).FullName
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", carpeta)
+        Try
+            Control(Of Button)(forma, "b_exportar").PerformClick()
+        Finally
+            Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
+        End Try
+        Dim hoja = New OfficeOpenXml.ExcelPackage(New IO.FileInfo(IO.Directory.GetFiles(carpeta, "*.xlsx").Single())).Workbook.Worksheets(1)
+        Assert.Equal("DATOS PRONABE", hoja.Cells(2, 1).Text)
+        Dim filas = Enumerable.Range(4, 3).Select(Function(r) String.Join("|", Enumerable.Range(1, 30).Select(Function(c) hoja.Cells(r, c).Text)))
+        Assert.Contains(filas, Function(f) f.Contains("9000103"))
     End Sub
 
     <Fact>
