@@ -7,7 +7,7 @@ Imports Administracion_DLLS
 Public Class AdministracionDLLSTests
     Implements IDisposable
 
-    Private Const Cadena As String = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar"
+    Private Shared ReadOnly Cadena As String = Conexion
     Private Const Servidor As String = "127.0.0.1,1433"
     Private Const Pre As String = "PRUEBA10\"
     Private ReadOnly Logins As String() = {Pre & "ana010", Pre & "luis010", "web010"}

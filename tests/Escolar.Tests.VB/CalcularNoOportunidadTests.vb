@@ -3,7 +3,8 @@ Imports Calcular_No_Oportunidad
 
 ' Rows of the tests in the database behind the SQL Server stand-in (also used by the 037 and 038 tests).
 Friend Module BdPruebas
-    Friend Const Conexion As String = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar"
+    ' The SQL Server stand-in, as the test project's App.config names it.
+    Friend ReadOnly Conexion As String = Global.System.Configuration.ConfigurationManager.ConnectionStrings("escolar").ConnectionString
 
     Friend Function Sql(consulta As String, ParamArray valores() As Object) As DataTable
         Using cn As New SqlConnection(Conexion), da As New SqlDataAdapter(consulta, cn)

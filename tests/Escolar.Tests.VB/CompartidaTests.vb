@@ -7,7 +7,7 @@ Imports Compartida
 ' through the SQL Server stand-in (db/Compartida.sql), and the list rules they rest on.
 Public Class CompartidaTests
 
-    Private Const Cadena As String = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar"
+    Private Shared ReadOnly Cadena As String = Conexion
     Private Const Alumno As String = "9902701"
     Private Const Carrera As String = "T27"
     Private Const Plan As Short = 2030

@@ -39,7 +39,7 @@ Imports Inscripciones
 
         <Fact>
         Public Sub LaRevalidacionElegidaLlegaAlMapa()
-            Using mapa As New FMapaCurricular("Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar", "T27", 2030S, 2028S)
+            Using mapa As New FMapaCurricular(Conexion, "T27", 2030S, 2028S)
                 Dim revalidadas As New ArrayList From {
                     New Compartida.ForAll.MAT_REV_USADAA("1001", "2001", Compartida.ForAll.EDOMATERIAS.REVALIDADA, 1, 1, False),
                     New Compartida.ForAll.MAT_REV_USADAA("1001", "2002", Compartida.ForAll.EDOMATERIAS.REVALIDADA, 1, 1, False)}

@@ -11,7 +11,7 @@ Imports Inscripciones
 Public Class InscripcionesInicioTests
     Implements IDisposable
 
-    Private Const Cadena As String = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar"
+    Private Shared ReadOnly Cadena As String = Conexion
     Private Const Directorio As String = "/tmp/escolar-directorio.txt"
     Private ReadOnly directorioOriginal As String = If(File.Exists(Directorio), File.ReadAllText(Directorio), Nothing)
     Private ReadOnly usuario As String = Environment.UserName

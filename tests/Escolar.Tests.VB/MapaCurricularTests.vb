@@ -10,7 +10,7 @@ Imports Inscripciones
 Public Class MapaCurricularTests
     Implements IDisposable
 
-    Private Const Cadena As String = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar"
+    Private Shared ReadOnly Cadena As String = Conexion
     Private Const Alumno As Integer = 9027001
     Private Const Ciclo As String = "9027-9028"
     Private Const Periodo As String = "01"

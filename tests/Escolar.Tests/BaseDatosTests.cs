@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.Configuration;
 using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
@@ -16,7 +15,7 @@ namespace Escolar.Tests
     // stand-in that scripts/servicios.sh starts. Each test deletes and inserts its own rows.
     public class BaseDatosTests
     {
-        static readonly string C = ConfigurationManager.ConnectionStrings["escolar"].ConnectionString;
+        static readonly string C = Bd.Cadena;
         const Enumeradores.TipoResultado Tabla = Enumeradores.TipoResultado.DataTable;
 
         static Dictionary<string, object> P(decimal alumno) => new Dictionary<string, object> { { "@u", alumno } };

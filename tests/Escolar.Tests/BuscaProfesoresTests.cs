@@ -13,7 +13,7 @@ namespace Escolar.Tests
             Bd.Ejecuta("DELETE FROM Profesores WHERE rpe_profesor IN (91451, 91452)");
             Bd.Ejecuta("INSERT INTO Profesores (rpe_profesor, abreviatura, nombre, apellido_paterno, apellido_materno) VALUES " +
                        "(91451, 'MTRO.', 'JOSE', 'ZAVALETA', 'NUÑEZ'), (91452, NULL, 'JOSEFA', 'ZAVALETA', 'ORTIZ')");
-            using (var f = new FormBuscaProfesores(InscribirCursoBasicoTests.Cadena))
+            using (var f = new FormBuscaProfesores(Bd.Cadena))
             {
                 int hallados = 0;
                 f.Shown += (s, e) =>

@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.Configuration;
 using Calcular_Ciclo_Periodo;
 using SqlHelper;
 using Xunit;
@@ -11,7 +10,7 @@ namespace Escolar.Tests
     // stand-in: semesters of 2090-2091 to 2092-2093 and a short summer period VE 2090-2091.
     public class CalcularCicloPeriodoTests
     {
-        internal static readonly string C = ConfigurationManager.ConnectionStrings["escolar"].ConnectionString;
+        internal static readonly string C = Bd.Cadena;
 
         internal static void Sql(string sql, params object[] valores)
         {

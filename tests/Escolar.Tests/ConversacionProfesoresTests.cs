@@ -33,7 +33,7 @@ namespace Escolar.Tests
 
         static FormConversacionProfesores Abre(string autoridades, string nombres)
         {
-            var f = new FormConversacionProfesores(InscribirCursoBasicoTests.Cadena, Ciclo, "S1", autoridades, nombres);
+            var f = new FormConversacionProfesores(Bd.Cadena, Ciclo, "S1", autoridades, nombres);
             f.Show();
             EsperaLista(f);
             return f;

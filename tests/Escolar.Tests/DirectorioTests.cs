@@ -34,7 +34,7 @@ namespace Escolar.Tests
             Bd.Ejecuta("DELETE FROM Facultad WHERE id_dependencia = '911'");
             Bd.Ejecuta("INSERT INTO Facultad (id_dependencia, facultad) VALUES ('911', 'DIRECTORIO')");
             File.WriteAllText(Usuarios, Cuenta + ":clave:Profesores,SupervisoresEscolarVisual\n");
-            using (var f = new FormImprimeHorarioProfesor(InscribirCursoBasicoTests.Cadena))
+            using (var f = new FormImprimeHorarioProfesor(Bd.Cadena))
             {
                 f.Show();
                 Assert.False(f.IsDisposed);
@@ -45,7 +45,7 @@ namespace Escolar.Tests
             }
 
             File.WriteAllText(Usuarios, Cuenta + ":clave:Profesores,Alumnos\n");
-            using (var f = new FormImprimeHorarioProfesor(InscribirCursoBasicoTests.Cadena))
+            using (var f = new FormImprimeHorarioProfesor(Bd.Cadena))
             {
                 f.Show();
                 Application.DoEvents();

@@ -1,5 +1,4 @@
 using System;
-using System.Configuration;
 using System.Data;
 using System.IO;
 using System.Linq;
@@ -12,7 +11,7 @@ namespace Escolar.Tests
     // to the SMTP stand-in; both are started by scripts/servicios.sh.
     public class EnviarCorreosPorSQLServerTests
     {
-        static readonly string C = ConfigurationManager.ConnectionStrings["escolar"].ConnectionString;
+        static readonly string C = Bd.Cadena;
 
         /// <summary>The message the SMTP stand-in stored with this subject, or null.</summary>
         internal static string Correo(string asunto) =>

@@ -50,7 +50,7 @@ namespace Escolar.Tests
         // preselected, starts the second, which generates the report by itself.
         static (escolarDataSet.ImprimeDataTable, Control) Automatico(string profesor, bool actividades)
         {
-            var f = new FormHorarioCompleto(InscribirCursoBasicoTests.Cadena, Ciclo, "S1", profesor, actividades);
+            var f = new FormHorarioCompleto(Bd.Cadena, Ciclo, "S1", profesor, actividades);
             Llama(f, "timerInicia_Tick", null, System.EventArgs.Empty);
             Assert.EndsWith("~" + Ciclo + "~S1", ((ComboBox)f.Controls.Find("comboBoxPeriodo", true)[0]).SelectedItem.ToString());
             Assert.EndsWith("~" + profesor, ((ComboBox)f.Controls.Find("comboBoxProfesor", true)[0]).SelectedItem.ToString());

@@ -46,7 +46,7 @@ namespace Escolar.Tests
         // "Generar": the report's table and the viewer's grid of it.
         static (escolarDataSet.ImprimeDataTable, DataGridView) Genera(string profesor)
         {
-            var f = new FormDetalleNombramientoProfesor(InscribirCursoBasicoTests.Cadena);
+            var f = new FormDetalleNombramientoProfesor(Bd.Cadena);
             foreach (var m in new[] { "formateaReportViewer", "llenaPeriodos", "llenaListaDeMaestros" })
                 typeof(FormDetalleNombramientoProfesor).GetMethod(m, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, null);
             Elige(f, "comboBoxPeriodo", "~" + Ciclo + "~S1");

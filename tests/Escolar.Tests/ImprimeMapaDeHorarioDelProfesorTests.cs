@@ -47,7 +47,7 @@ namespace Escolar.Tests
         // one ("SIGUIENTE SEMESTRE") 2093-2094 S2, faculty 904.
         static FormImprimeHorarioProfesor Forma()
         {
-            var f = new FormImprimeHorarioProfesor(InscribirCursoBasicoTests.Cadena);
+            var f = new FormImprimeHorarioProfesor(Bd.Cadena);
             foreach (var c in new[] { ("g_id_dependencia", "904"), ("g_clave_ciclo_escolar_act", Ciclo), ("g_periodo_act", "S1"),
                                       ("g_clave_ciclo_escolar_sig", Ciclo), ("g_periodo_sig", "S2") })
                 typeof(FormImprimeHorarioProfesor).GetField(c.Item1, BindingFlags.NonPublic | BindingFlags.Instance).SetValue(f, c.Item2);

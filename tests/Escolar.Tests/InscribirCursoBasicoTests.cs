@@ -1,4 +1,5 @@
 using System;
+using System.Configuration;
 using System.Data.SqlClient;
 using System.Linq;
 using System.Reflection;
@@ -13,7 +14,6 @@ namespace Escolar.Tests
     // 9000203 has no package.
     public class InscribirCursoBasicoTests
     {
-        internal const string Cadena = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
         const string Ciclo = "2099-2100", Periodo = "S1", Carrera = "902";
 
         public InscribirCursoBasicoTests()
@@ -34,7 +34,7 @@ namespace Escolar.Tests
                            "VALUES (@p0, @p1, @p2, 2099, @p3, @p4, @p5, 'MATERIA', 1)", Ciclo, Periodo, Carrera, p.Item1, p.Item2, p.Item3);
         }
 
-        static FInscribir Forma(string clave_unica) => new FInscribir(clave_unica, 2099, Ciclo, Periodo, 2099, Cadena, Carrera, "", "PRUEBA");
+        static FInscribir Forma(string clave_unica) => new FInscribir(clave_unica, 2099, Ciclo, Periodo, 2099, Bd.Cadena, Carrera, "", "PRUEBA");
 
         static string Grupos(string clave_unica) =>
             string.Join(" ", Bd.Lista("SELECT clave_materia, clave_grupo FROM Inscripciones WHERE clave_unica = @p0 AND clave_ciclo_escolar = @p1 ORDER BY clave_materia", clave_unica, Ciclo));
@@ -70,6 +70,9 @@ namespace Escolar.Tests
     // Rows the tests put in and read back, through the stand-in; values go in as @p0, @p1, ...
     static class Bd
     {
+        // The SQL Server stand-in, as the test project's App.config names it.
+        public static readonly string Cadena = ConfigurationManager.ConnectionStrings["escolar"].ConnectionString;
+
         static SqlCommand Comando(SqlConnection cn, string sql, object[] valores)
         {
             var cmd = new SqlCommand(sql, cn);
@@ -79,7 +82,7 @@ namespace Escolar.Tests
 
         public static void Ejecuta(string sql, params object[] valores)
         {
-            using (var cn = new SqlConnection(InscribirCursoBasicoTests.Cadena))
+            using (var cn = new SqlConnection(Bd.Cadena))
             {
                 cn.Open();
                 Comando(cn, sql, valores).ExecuteNonQuery();
@@ -89,7 +92,7 @@ namespace Escolar.Tests
         // Each row as its columns joined with "/".
         public static string[] Lista(string sql, params object[] valores)
         {
-            using (var cn = new SqlConnection(InscribirCursoBasicoTests.Cadena))
+            using (var cn = new SqlConnection(Bd.Cadena))
             {
                 cn.Open();
                 using (var r = Comando(cn, sql, valores).ExecuteReader())

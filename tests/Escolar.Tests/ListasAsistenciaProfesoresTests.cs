@@ -49,7 +49,7 @@ namespace Escolar.Tests
         // The form after start-up, with the week's schedule put in the period it took.
         static FormListasAsistenciaProfesores Forma()
         {
-            var f = new FormListasAsistenciaProfesores(InscribirCursoBasicoTests.Cadena, "SUPERVISORESESCOLARVISUAL");
+            var f = new FormListasAsistenciaProfesores(Bd.Cadena, "SUPERVISORESESCOLARVISUAL");
             f.Show();
             ((Timer)Campo(f, "timerCargando")).Stop();         // what it starts is done here, after the directory check
             Llama(f, "cargaParametros");

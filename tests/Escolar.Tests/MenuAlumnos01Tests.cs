@@ -11,7 +11,7 @@ namespace Escolar.Tests
     [Collection("Herramientas")]
     public class MenuAlumnos01Tests
     {
-        const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+        static readonly string C = Bd.Cadena;
 
         static Alumnos01 Menu(string grupo, string carrera = "") => new Alumnos01(C, "015", grupo, "usr1", carrera);
 

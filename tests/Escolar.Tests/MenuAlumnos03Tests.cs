@@ -11,7 +11,7 @@ namespace Escolar.Tests
     [Collection("Herramientas")]
     public class MenuAlumnos03Tests : IDisposable
     {
-        const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+        static readonly string C = Bd.Cadena;
 
         // The periods Datos_PRONABE makes from today's date would be every other test's current period.
         public void Dispose()

@@ -9,7 +9,7 @@ namespace Escolar.Tests
     [Collection("Herramientas")]
     public class MenuGrupos01Tests
     {
-        const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+        static readonly string C = Bd.Cadena;
         // gD: AdministradoresDocentes read as supervisors; gA: AdministradoresAlumnos read as supervisors.
         const string G = "AdministradoresDocentes AdministradoresAlumnos ";
         const string gD = "SupervisoresEscolarVisual AdministradoresAlumnos ";

@@ -29,7 +29,7 @@ namespace Escolar.Tests
     [Collection("Herramientas")]
     public class MenuGrupos02Tests
     {
-        const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+        static readonly string C = Bd.Cadena;
 
         [Theory]
         [InlineData("SIIA_ListadoParaCapturas", typeof(ListaCapturasSIIA.FormListaCapturasSIIA))]

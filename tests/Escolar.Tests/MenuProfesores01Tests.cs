@@ -12,7 +12,7 @@ namespace Escolar.Tests
     [Collection("Herramientas")]
     public class MenuProfesores01Tests : IDisposable
     {
-        const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+        static readonly string C = Bd.Cadena;
 
         // 004's Load reads the faculty from Facultad (its first row).
         public MenuProfesores01Tests()

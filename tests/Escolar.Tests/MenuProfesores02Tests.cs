@@ -10,7 +10,7 @@ namespace Escolar.Tests
     [Collection("Herramientas")]
     public class MenuProfesores02Tests
     {
-        const string C = "Data Source=127.0.0.1,1433;Initial Catalog=escolar;User ID=escolar;Password=escolar";
+        static readonly string C = Bd.Cadena;
 
         [Theory]
         [InlineData("HistorialDeHoras_PorPeriodoPromediosYActividades", typeof(Profesores_HistorialHoras.FormProfesores_HistorialHoras))]

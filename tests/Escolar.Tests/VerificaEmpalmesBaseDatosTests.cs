@@ -25,7 +25,7 @@ namespace Escolar.Tests
         }
 
         static string Empalme(string inicio, string fin, string dias) =>
-            new CVerificaEmpalmes(InscribirCursoBasicoTests.Cadena).Verifica_Empalme(inicio, fin, dias, "9001301", Ciclo, Periodo, 1, 2099, Carrera, 2099, "", "", false);
+            new CVerificaEmpalmes(Bd.Cadena).Verifica_Empalme(inicio, fin, dias, "9001301", Ciclo, Periodo, 1, 2099, Carrera, 2099, "", "", false);
 
         [Fact]
         public void Verifica_Empalme_da_la_materia_inscrita_que_se_empalma()
