@@ -6,6 +6,8 @@ cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build Escolar.sln -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
 [ -x scripts/servicios.sh ] && { scripts/servicios.sh || { echo "0 passed, 1 failed"; exit 1; }; }
+# The tests start from the shipped directory users (root in SupervisoresEscolarVisual).
+cp stubs/Directorio/usuarios.txt /tmp/escolar-directorio.txt
 xunit=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 pasaron=0; fallaron=0; rc=0
 for dll in tests/Escolar.Tests/bin/Debug/Escolar.Tests.dll tests/Escolar.Tests.VB/bin/Debug/Escolar.Tests.VB.dll; do
