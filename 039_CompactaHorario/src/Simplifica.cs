@@ -155,6 +155,10 @@ namespace CompactaHorario
 			string[] Lhorario = separaTokens(horario.TrimEnd());
 			string[] Lsalon = separaTokens(salon.TrimEnd());
 			
+			//hay veces en que es mas advantajoso insertar un salon 
+			for (int s = 0; s < Lsalon.Length; s++)
+				Lsalon[s] = Lsalon[0];
+			
 			ArrayList crssphoras; //Container de Horas separadas poe dia
 			ArrayList crssphgpos; //Container de Horas Gipo
 			creaListasHorario(out crssphoras, out crssphgpos);

@@ -15,12 +15,12 @@ namespace Escolar.Tests
         }
 
         [Fact]
-        public void Quita_empalmes_y_conserva_el_salon_de_cada_hora()
+        public void Quita_empalmes_y_da_a_cada_hora_el_primer_salon()
         {
             var s = new Simplifica("2 2 4", "07:00-09:00 08:00-09:00 10:00-11:00", "A1 A1 B2");
             Assert.Equal("2\r\n4", s.DIAS);
             Assert.Equal("07:00-09:00\r\n10:00-11:00", s.HORAS);
-            Assert.Equal("A1\r\nB2", s.SALONES);
+            Assert.Equal("A1\r\nA1", s.SALONES);
         }
     }
 }
