@@ -82,7 +82,12 @@ CREATE TABLE IF NOT EXISTS AutorizacionAlumnos (
   justificacion_cancelacion VARCHAR(300) NULL
 );
 
--- id_proceso = ForAll.PROCESO_CALENDARIO; a date outside every row is PROCESO_CALENDARIO.NULO.
+-- id_proceso = ForAll.PROCESO_CALENDARIO; a date outside every row is PROCESO_CALENDARIO.NULO. The login opens
+-- 027's map in the process of today's row (the latest started): 1 pre-enrolment, 2 pre-enrolment of new
+-- students, 3 pre-enrolment with revalidations (the map offers to authorize pre-enrolments), 4 enrolment,
+-- 5 re-enrolment (a click on a subject shows its grades; staff may delete them), 6 enrolment of subjects
+-- without attempts (faculty 015's students answer a survey on leaving), 18 requests (no process: the
+-- subject's menu opens the request dialog; requests made outside an 18 row are out of dates).
 CREATE TABLE IF NOT EXISTS CalendarioProcesos (
   id_proceso INT NOT NULL,
   fecha_inicio DATETIME NOT NULL,

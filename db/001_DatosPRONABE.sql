@@ -38,7 +38,7 @@ BEGIN
   SELECT a.curp,
          CONCAT_WS(' ', a.apellido_paterno, a.apellido_materno, a.nombre) AS `nombre del alumno`,
          '' AS `clave del plantel`,
-         IFNULL((SELECT f.facultad FROM Facultad f ORDER BY f.id_dependencia LIMIT 1), '') AS `nombre del plantel`,
+         IFNULL((SELECT f.facultad FROM Facultad f WHERE f.id_dependencia = c.id_dependencia), '') AS `nombre del plantel`,
          IFNULL(c.clave_pronabe, c.clave_carrera) AS `clave de la carrera`,
          c.nombre AS `nombre de la carrera`,
          p.total_periodos AS `total de periodos`,

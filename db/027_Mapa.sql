@@ -188,7 +188,7 @@ END //
 
 -- Enrolment in a group: 1 enrolled, 2 the group is full, -1 no such group.
 CREATE OR REPLACE PROCEDURE Inscribe_Materia_Alumno(IN clave_unica INT, IN clave_materia INT, IN ciclo CHAR(9), IN periodo CHAR(2),
-    IN carrera CHAR(3), IN plan INT, IN generacion INT, IN clave_grupo CHAR(3), IN tipo_modalidad INT, IN usuario VARCHAR(50))
+    IN carrera CHAR(3), IN plan INT, IN generacion INT, IN clave_grupo CHAR(3), IN tipo_modalidad INT, IN usuario VARCHAR(50), IN num_oportunidad INT)
 BEGIN
   DECLARE v_cupo INT DEFAULT NULL;
   DECLARE v_inscritos INT;
@@ -201,10 +201,8 @@ BEGIN
   ELSE
     INSERT INTO Inscripciones (clave_unica, clave_ciclo_escolar, periodo, clave_materia, clave_grupo, clave_carrera, clave_plan_estudios,
            generacion, num_oportunidad, tipo_modalidad, usuario, fecha, edo_inscripcion, clave_materia_plan)
-    SELECT clave_unica, ciclo, periodo, clave_materia, clave_grupo, carrera, plan, generacion, COALESCE(MAX(p.num_oportunidad), 1),
-           tipo_modalidad, usuario, NOW(), 2, clave_materia
-      FROM (SELECT 1) x LEFT JOIN AlumnosPre_Inscripciones p ON p.clave_unica = clave_unica AND p.clave_materia = clave_materia
-                                                          AND p.clave_ciclo_escolar = ciclo AND p.periodo = periodo;
+    VALUES (clave_unica, ciclo, periodo, clave_materia, clave_grupo, carrera, plan, generacion, GREATEST(num_oportunidad, 1),
+           tipo_modalidad, usuario, NOW(), 2, clave_materia);
     UPDATE Grupos g SET g.inscritos = g.inscritos + 1
      WHERE g.clave_materia = clave_materia AND g.clave_grupo = clave_grupo AND g.clave_ciclo_escolar = ciclo AND g.periodo = periodo;
     SELECT 1 AS resultado;
@@ -268,6 +266,10 @@ BEGIN
            generacion, num_oportunidad, tipo_modalidad, fecha, edo_inscripcion, clave_materia_plan)
     VALUES (clave_unica, ciclo, periodo, clave_materia, clave_grupo, clave_carrera, plan, generacion, NULLIF(oportunidad, 0), tipo_modalidad,
             NOW(), edo_inscripcion, clave_materia);
+    -- The request staff authorize (asunto 1, alta de materia), pending until then.
+    INSERT INTO AutorizacionAlumnos (clave_unica, clave_carrera, generacion, clave_plan_estudios, clave_ciclo_escolar, periodo, clave_materia_plan,
+           clave_materia_solicitud, clave_grupo, observaciones, id_asunto, id_motivo, id_tipo_electiva, id_tipo_modalidad)
+    VALUES (clave_unica, clave_carrera, generacion, plan, ciclo, periodo, clave_materia, clave_materia, clave_grupo, '', 1, 0, 0, tipo_modalidad);
     SELECT 1 AS resultado;
   END IF;
 END //

@@ -156,10 +156,21 @@ CREATE OR REPLACE PROCEDURE Actualiza_Autorizo_Aplico_AutorizacionAlumnos(IN cla
     IN clave_plan_estudios INT, IN clave_ciclo_escolar CHAR(9), IN periodo CHAR(2), IN id BIGINT, IN autorizo VARCHAR(50),
     IN justificacion_rechazo VARCHAR(300), IN aplico VARCHAR(50), IN autorizar_aplicar BIT)
 BEGIN
+  DECLARE hecho INT;
   UPDATE AutorizacionAlumnos a SET a.autorizo = autorizo, a.justificacion_rechazo = NULLIF(justificacion_rechazo, ''),
-         a.aplico = IF(autorizar_aplicar = 1, aplico, a.aplico)
+         a.aplico = IF(autorizar_aplicar = 1, aplico, a.aplico), a.fecha_autorizacion = NOW()
    WHERE a.id_autorizacion = id AND a.clave_unica = clave_unica AND a.clave_ciclo_escolar = clave_ciclo_escolar AND a.periodo = periodo;
-  SELECT IF(ROW_COUNT() > 0, 1, 0) AS resultado;
+  SET hecho = ROW_COUNT();
+  -- An alta requested on the map (its enrolment row waits as requested, 3, or not enrolled, 8): rejected, the
+  -- row goes; authorized, it is approved (4); authorized and applied, enrolled (2).
+  DELETE i FROM Inscripciones i JOIN AutorizacionAlumnos a ON a.id_autorizacion = id AND a.id_asunto = 1 AND i.clave_unica = a.clave_unica
+     AND i.clave_materia = a.clave_materia_solicitud AND i.clave_ciclo_escolar = a.clave_ciclo_escolar AND i.periodo = a.periodo
+   WHERE i.edo_inscripcion IN (3, 8) AND COALESCE(justificacion_rechazo, '') <> '';
+  UPDATE Inscripciones i JOIN AutorizacionAlumnos a ON a.id_autorizacion = id AND a.id_asunto = 1 AND i.clave_unica = a.clave_unica
+     AND i.clave_materia = a.clave_materia_solicitud AND i.clave_ciclo_escolar = a.clave_ciclo_escolar AND i.periodo = a.periodo
+     SET i.edo_inscripcion = IF(autorizar_aplicar = 1, 2, 4)
+   WHERE i.edo_inscripcion IN (3, 8);
+  SELECT IF(hecho > 0, 1, 0) AS resultado;
 END //
 
 -- Cancels a request. 1 done, 0 not found.
@@ -212,15 +223,31 @@ BEGIN
    ORDER BY mp.clave_plan_estudios DESC LIMIT 1;
 END //
 
--- The student's kardex grades of a subject (or the subject it was revalidated by) in a period.
+-- The grades of a subject (or the subject it was revalidated by) up to the period, one row a grade as the
+-- grades window (FMatxCalif) groups them by group, cycle and period: es_parcial 0 the kardex's finals,
+-- 1 the partials (exam type 6), each with the group the student was enrolled in and its professor.
 CREATE OR REPLACE PROCEDURE Consulta_Datos_Calificaciones(IN clave_unica INT, IN clave_materia INT, IN clave_materia_revalidacion INT,
     IN ciclo CHAR(9), IN periodo CHAR(2), IN generacion INT, IN plan INT, IN carrera CHAR(3))
 BEGIN
-  SELECT k.clave_materia, k.clave_tipo_examen, k.calificacion, k.numero_oportunidad, k.estado_materia, k.fecha_acta, k.id_tipo_modalidad
-    FROM Kardex k
-   WHERE k.clave_unica = clave_unica AND k.clave_materia IN (clave_materia, COALESCE(clave_materia_revalidacion, clave_materia))
-     AND k.clave_ciclo_escolar = ciclo AND k.periodo = periodo
-   ORDER BY k.clave_tipo_examen;
+  SELECT c.es_parcial, COALESCE(i.clave_grupo, '') AS claveGrupo, c.clave_ciclo_escolar AS cicloEscolar, c.periodo,
+         COALESCE(CONCAT_WS(' ', p.nombre, p.apellido_paterno, p.apellido_materno), '') AS profesor,
+         CAST(COALESCE(g.rpe_profesor, 0) AS CHAR) AS rpeProfesor, CAST(c.tipo_examen AS DECIMAL(2,0)) AS tipoExamen,
+         c.numero_parcial AS numeroParcial, c.calificacion, CAST(c.tipo_modalidad AS CHAR) AS tipoModalidad, '0' AS mesRegularizacion
+    FROM (SELECT 0 AS es_parcial, k.clave_materia, k.clave_ciclo_escolar, k.periodo, k.clave_tipo_examen AS tipo_examen, 0 AS numero_parcial,
+                 k.calificacion, k.id_tipo_modalidad AS tipo_modalidad
+            FROM Kardex k
+           WHERE k.clave_unica = clave_unica AND k.clave_materia IN (clave_materia, COALESCE(clave_materia_revalidacion, clave_materia))
+          UNION ALL
+          SELECT 1, x.clave_materia, x.clave_ciclo_escolar, x.periodo, 6, x.numero_parcial, x.calificacion, 1
+            FROM Parciales x
+           WHERE x.clave_unica = clave_unica AND x.clave_materia IN (clave_materia, COALESCE(clave_materia_revalidacion, clave_materia))) c
+    LEFT JOIN Inscripciones i ON i.clave_unica = clave_unica AND i.clave_materia = c.clave_materia
+                             AND i.clave_ciclo_escolar = c.clave_ciclo_escolar AND i.periodo = c.periodo
+    LEFT JOIN Grupos g ON g.clave_ciclo_escolar = i.clave_ciclo_escolar AND g.periodo = i.periodo
+                      AND g.clave_materia = i.clave_materia AND g.clave_grupo = i.clave_grupo
+    LEFT JOIN Profesores p ON p.rpe_profesor = g.rpe_profesor
+   WHERE c.clave_ciclo_escolar < ciclo OR (c.clave_ciclo_escolar = ciclo AND c.periodo <= periodo)
+   ORDER BY c.clave_ciclo_escolar, c.periodo, c.es_parcial, c.tipo_examen, c.numero_parcial;
 END //
 
 CREATE OR REPLACE PROCEDURE Regresa_CiclosEscolares()
@@ -261,13 +288,14 @@ BEGIN
    WHERE k.clave_unica = clave AND k.clave_materia = clave_materia AND k.clave_ciclo_escolar = ciclo AND k.periodo = periodo;
 END //
 
--- T0 (0,0) -1 on error; T1 the act date, modality and exam type of the subject's grades in the period.
+-- T0 (0,0) -1 on error; T1 the act date ('' when none), modality and exam type of the subject's grades in the period.
 CREATE OR REPLACE PROCEDURE Consulta_ModalidadActaxClaveUnica2(IN clave_unica INT, IN clave_materia INT, IN clave_materia_rev INT, IN ciclo CHAR(9),
     IN periodo CHAR(2), IN plan INT, IN carrera CHAR(3), IN generacion INT)
 BEGIN
   SELECT COUNT(*) AS registros FROM Kardex k
    WHERE k.clave_unica = clave_unica AND k.clave_materia IN (clave_materia, clave_materia_rev) AND k.clave_ciclo_escolar = ciclo AND k.periodo = periodo;
-  SELECT k.clave_tipo_examen, k.fecha_acta, k.id_tipo_modalidad FROM Kardex k
+  SELECT CAST(k.clave_tipo_examen AS DECIMAL(2,0)) AS clave_tipo_examen, COALESCE(DATE_FORMAT(k.fecha_acta, '%Y-%m-%d'), '') AS fecha_acta,
+         k.id_tipo_modalidad FROM Kardex k
    WHERE k.clave_unica = clave_unica AND k.clave_materia IN (clave_materia, clave_materia_rev) AND k.clave_ciclo_escolar = ciclo AND k.periodo = periodo
    ORDER BY k.clave_tipo_examen;
 END //

@@ -109,7 +109,7 @@ END //
 
 -- ForAll.Consulta_Datos_AutorizacionAlumnos_BD2: a student's requests of the period for the summary mail.
 CREATE OR REPLACE PROCEDURE Consulta_Datos_AutorizacionAlumnos2(IN clave_unica INT, IN carrera CHAR(3), IN generacion INT, IN plan INT,
-                                                               IN ciclo CHAR(9), IN periodo CHAR(2), IN solo_pendientes BIT)
+                                                               IN ciclo CHAR(9), IN periodo CHAR(2), IN con_resueltas BIT)
 BEGIN
   -- 0 requests
   SELECT a.clave_materia_plan, a.id_autorizacion, mp.nombre AS materia, ms.nombre AS materia_solicitud, a.id_tipo_electiva,
@@ -121,7 +121,7 @@ BEGIN
     LEFT JOIN TiposElectiva te ON te.id_tipo_electiva = a.id_tipo_electiva
    WHERE a.clave_unica = clave_unica AND a.clave_carrera = carrera AND a.generacion = generacion
      AND a.clave_plan_estudios = plan AND a.clave_ciclo_escolar = ciclo AND a.periodo = periodo
-     AND (solo_pendientes = 0 OR COALESCE(a.autorizo, '') = '')
+     AND (con_resueltas = 1 OR COALESCE(a.autorizo, '') = '')
    ORDER BY a.id_autorizacion;
   -- 1 schedule of the requested groups
   SELECT a.id_autorizacion, p.nombre AS profesor, h.clave_grupo, h.hora_inicio, h.hora_final, h.dias

@@ -47,7 +47,7 @@ Public Class FAutorizaciondeSolicitudesAutorizacionAlumnos
     Public Function MostrarDialogo(ByRef pendiente As Boolean, ByRef estatus As Integer, ByVal proceso As Compartida.ForAll.PROCESO_CALENDARIO) As Boolean
         Dim [error] As String = ""
         Dim ds As DataSet = New Compartida.ForAll().Consulta_Datos_AutorizacionAlumnos_BD2(clave, carrera, generacion, CShort(plan), ciclo, periodo,
-                                                                                       New SqlConnection(My.Settings.TMP_escolarConnectionString), [error], True)
+                                                                                       New SqlConnection(My.Settings.TMP_escolarConnectionString), [error], False)
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then
             If [error] <> "" Then MessageBox.Show([error], "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return True

@@ -164,7 +164,7 @@ Partial Public Class FElimina_Calificaciones
          ' Verificar si hay calificación para mostrar
          If Not String.IsNullOrEmpty(calificacion) Then
             ' TipoModalidadP must hold a number, or CShort throws.
-            Mostrar_Datos_Parciales(objetoEncontrado, i, calificacion, ldat_calif, CShort(row.Cells("TipoModalidadP").Value.ToString))
+            Mostrar_Datos_Parciales(objetoEncontrado, i, calificacion, ldat_calif, CShort(row.Cells("tipoModalidadP").Value.ToString))
             Oculta_Controles_Parciales(objetoEncontrado)
             no_calificaciones_parciales += 1
          Else
@@ -183,7 +183,7 @@ Partial Public Class FElimina_Calificaciones
 
       Dim objetoEncontrado = LObjetosxCalificacion.FirstOrDefault(Function(o) o.campo = nombreCelda)
       Dim calificacion = row.Cells(nombreCelda).Value.ToString.Trim
-      Dim modalidad = CShort(row.Cells("TipoModalidadP").Value.ToString)
+      Dim modalidad = CShort(row.Cells("tipoModalidadP").Value.ToString)
 
       If objetoEncontrado.id <> 0 Then
          ' Queued as examen 9 with parcial 1, the same id the checkbox list uses for the average.

@@ -36,13 +36,17 @@ Partial Public Class FMapaCurricular
         Me.tipo_alumno = tipo_alumno
         Me.aplicacion_alumnos = aplicacion_alumnos
 
+        ' The names of the calendar's processes (PROCESO_CALENDARIO) as the login passes them; any other
+        ' (the requests period, no process) opens the map with none.
         Select Case proceso
-            Case "PREINSCRIPCION", "PRE_INSCRIPCION"
+            Case "PREINSCRIPCION", "PRE_INSCRIPCION", "PREINSCRIPCION_NUEVOS", "PREINSCRIPCION_REVALIDACIONES"
                 obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION
             Case "INSCRIPCION"
                 obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR
             Case "REINSCRIPCION"
                 obj_proceso_realizar = PROCESO_REALIZAR.REINSCRIPCION
+            Case "INSCRIPCION_MATERIAS_NO_OPORTUNIDAD"
+                obj_proceso_realizar = PROCESO_REALIZAR.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD
             Case Else
                 obj_proceso_realizar = CType(-1, PROCESO_REALIZAR)
         End Select

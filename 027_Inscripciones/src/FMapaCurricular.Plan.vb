@@ -21,6 +21,7 @@ Partial Public Class FMapaCurricular
         If C_SQL Is Nothing Then C_SQL = New CSQL
         If panel2 Is Nothing Then panel2 = lbOptativas
         If OBJ_AJUSTAR_NIVEL Is Nothing Then OBJ_AJUSTAR_NIVEL = New Ajustar_Nivel.CAjustarNivel
+        If OBJ_ULTIMO_NIVEL Is Nothing Then OBJ_ULTIMO_NIVEL = New Valida_Ultimo_Nivel.UltimoNivel
         Array_materias = New Collection
         ReDim col_fondo(16, 11)
         lpos_areas = New ArrayList : lpos_dptos = New ArrayList
@@ -63,6 +64,8 @@ Partial Public Class FMapaCurricular
             Exit Sub
         End If
         SolicitudFueraFechas = Not ValidaFechaSolicitudes(dtCalendario)
+        idTipoProceso = Compartida.RetornaProcesoCalendarioActual(SqlConnection, Date.Today)
+        bandera_periodo_preinscripcion = Regresa_Tipo_Periodo_Preinscripcion(idTipoProceso)
 
         Carga_Listas_Alumno(msgError)
         If msgError <> "" Then MessageBox.Show(msgError, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -81,6 +84,20 @@ Partial Public Class FMapaCurricular
         Me.Text = "MAPA CURRICULAR  " & str_clave & "  " & nombre
         gbCorreoConfirmado.Visible = str_facultad = "015"
     End Sub
+
+    ''' <summary>
+    ''' The period type the map's processes read: the regular period when the map enrols, else the
+    ''' pre-enrolment of today's calendar process (ACTIVO when it is none).
+    ''' </summary>
+    Private Function Regresa_Tipo_Periodo_Preinscripcion(ByVal proceso As PROCESO_CALENDARIO) As TIPO_PERIODO_PREINSCRIPCION
+        If obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR Then Return TIPO_PERIODO_PREINSCRIPCION.REGULAR_NORMAL
+        Select Case proceso
+            Case PROCESO_CALENDARIO.PREINSCRIPCION : Return TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION
+            Case PROCESO_CALENDARIO.PREINSCRIPCION_NUEVOS : Return TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION_NUEVOS
+            Case PROCESO_CALENDARIO.PREINSCRIPCION_REVALIDACIONES : Return TIPO_PERIODO_PREINSCRIPCION.CON_REVALIDACIONES
+        End Select
+        Return TIPO_PERIODO_PREINSCRIPCION.ACTIVO
+    End Function
 
     ''' <summary>
     ''' DS_datosAlumno (Consulta_Datos_Mapa_Alumno, 16 tables) and DS_kardex (Consulta_Kardex_Alumno);
@@ -274,6 +291,7 @@ Partial Public Class FMapaCurricular
         materia.Asigna_Edo_Inscripcion(edo_inscripcion)
         boton.BackColor = Regresa_Color_Departamento(CShort(r("clave_departamento")))
         AddHandler boton.MouseDown, AddressOf Boton_Materia_MouseDown
+        AddHandler boton.Click, AddressOf Boton_Materia_Click
         ToolTip_info.SetToolTip(boton, r("nombre").ToString() & vbCrLf & RegresaTextoEstadoMateria(edo))
         panel2.Controls.Add(boton)
         Array_materias.Add(materia)
@@ -300,7 +318,14 @@ Partial Public Class FMapaCurricular
         If obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION Then proceso = PROCESO_REALIZAR.PREINSCRITO
         Dim edo_menu As EDOMATERIAS = estadoMateria
         If proceso = PROCESO_REALIZAR.INSCRITO Then
-            edo_menu = If(estadoMateria = EDOMATERIAS.CURSANDO, EDOMATERIAS.INSCRITA, If(estadoMateria = EDOMATERIAS.PRE_INSCRITA, EDOMATERIAS.PREINSCRITO_ACEPTADO, EDOMATERIAS.NO_PREINSCRITO))
+            ' In course: enrolled; pre-enrolled: accepted; passed: its own state, which has no process item;
+            ' any other: not pre-enrolled (its alta may be requested).
+            Select Case estadoMateria
+                Case EDOMATERIAS.CURSANDO : edo_menu = EDOMATERIAS.INSCRITA
+                Case EDOMATERIAS.PRE_INSCRITA : edo_menu = EDOMATERIAS.PREINSCRITO_ACEPTADO
+                Case EDOMATERIAS.APROBADA, EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3, EDOMATERIAS.APROBADA_NORMAL, EDOMATERIAS.APROBADA_REVALIDADA
+                Case Else : edo_menu = EDOMATERIAS.NO_PREINSCRITO
+            End Select
         End If
         Restablece_Menu()
         ' The request dialog is the only process on a map with none (case 5 of Mostrar_Dialogo_FSolicitudAutorizaciones).
@@ -321,6 +346,51 @@ Partial Public Class FMapaCurricular
             If str_grupos.Contains("supervisoresescolarvisual") Then CM_boton_Der.Items.Add("AUTORIZAR Y APLICAR SOLICITUD", Nothing, AddressOf AutorizarSolicitud)
         End If
         If CM_boton_Der.Items(0).Text <> "" OrElse CM_boton_Der.Items.Count > 1 Then CM_boton_Der.Show(boton, e.Location)
+    End Sub
+
+    ''' <summary>
+    ''' A click on a subject where the map runs neither pre-enrolment nor enrolment (the tooltip says
+    ''' CALIFICACIONES) shows its grades (FMatxCalif, from Consulta_Datos_CalificacionesBD: the window's
+    ''' tables of subject, revalidations, professors, partials and finals). When grades were deleted or
+    ''' inserted there, the kardex is read again and the subject redrawn.
+    ''' </summary>
+    Private Sub Boton_Materia_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION OrElse obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR Then Exit Sub
+        Dim clave As String = DirectCast(sender, Button).Name
+        Selecciona_Materia(clave)
+        Dim msgError As String = ""
+        Dim dt As DataTable = Consulta_Datos_CalificacionesBD(SqlConnection, str_clave, clave, clave, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, msgError,
+                                                              CShort(generacion), CShort(str_plan), str_carrera)
+        If dt Is Nothing Then
+            MessageBox.Show(msgError, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        Dim ds As New DataSet
+        Dim materia As DataTable = ds.Tables.Add("MATERIA")
+        materia.Columns.Add("nombreMateria") : materia.Columns.Add("claveMateria")
+        materia.Rows.Add(materia_preinscrita, clave)
+        Dim revalidaciones As DataTable = ds.Tables.Add("DATOSREVALIDACIONES")
+        For Each c As String In {"claveCicloEscolar", "periodo", "claveMateriaRevalidada", "nombreMateriaRevalidada", "modoRevalidacion"}
+            revalidaciones.Columns.Add(c)
+        Next
+        ds.Tables.Add(dt.DefaultView.ToTable("PROFESORES", True, "claveGrupo", "cicloEscolar", "periodo", "profesor", "rpeProfesor"))
+        ds.Tables.Add(New DataView(dt, "es_parcial = 1", "", DataViewRowState.CurrentRows).ToTable("PARCIALES"))
+        ds.Tables.Add(New DataView(dt, "es_parcial = 0", "", DataViewRowState.CurrentRows).ToTable("FINALES"))
+        Dim parciales As Object = dt.Compute("MAX(numeroParcial)", "es_parcial = 1")
+        Dim calificaciones As New FMatxCalif
+        Dim recargar As Short = calificaciones.Regresa_informacion_materia(clave, ds, list_matrevalidadas, list_materias, list_mat_revalidadas_encontrada, str_plan, str_carrera, area,
+                                                                          SqlConnection, str_clave, area_especializacion, str_usuario, str_grupos, obj_proceso_realizar, Me,
+                                                                          departamento, nivelServicioSocial, nivel_preinscrita, If(IsDBNull(parciales), 0S, CShort(parciales)),
+                                                                          str_usuario, CShort(generacion), aplicacion_alumnos, str_clave_grado, str_facultad, materia_preinscrita,
+                                                                          DT_Ingles, False, clave_tipo_materiaGG)
+        calificaciones.Dispose()
+        If recargar <> 1 Then Exit Sub
+        DS_kardex = Llena_DataSet("Consulta_Kardex_Alumno", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
+                                  New SqlParameter("@carrera", SqlDbType.Char, 3) With {.Value = str_carrera},
+                                  New SqlParameter("@plan", SqlDbType.Int) With {.Value = CInt(str_plan)})
+        Dim indice As Short = 0, aut As Short = 0, edo_ins As EDO_INSCRIPCION
+        Dim edo As EDOMATERIAS = Regresa_Edo_Materia_Inicial(clave, aut, edo_ins)
+        Cambia_Edo_Materia(Regresa_ObjMateria(clave, indice), clave, list_matrequisito, edo, aut, edo_ins, lniveles_largos, estadoMateria)
     End Sub
 
     ''' <summary>The menu as the designer made it: the process item alone (the items added for the last subject removed).</summary>

@@ -140,10 +140,16 @@ Partial Public Class FMapaCurricular
         Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
     End Sub
 
-    ''' <summary>Enrols the pre-enrolled subject in the group the student chooses (Inscribe_Materia_Alumno).</summary>
+    ''' <summary>
+    ''' Enrols the pre-enrolled subject in the group the student chooses (Inscribe_Materia_Alumno), with
+    ''' the modality and attempt of its pre-enrolment or, where that has none, the next attempt (017).
+    ''' </summary>
     Private Sub Inscribe_Materia()
         Dim clave As String = clave_materia_inscribir_preinscribir
         If Not Valida_Proceso_Materia() Then Exit Sub
+        Dim clave_inscribir As String = clave, modalidad As TIPO_MODALIDAD_PRE = TIPO_MODALIDAD_PRE.NORMAL, autorizada As Short = 0, oportunidad As Short = 0
+        If Regresa_Clave_Modalidad_Autorizada_Materia_Inscribir(obj_proceso_realizar, list_mat_preinscritas, clave, clave_inscribir, modalidad, autorizada, oportunidad,
+                                                                CShort(generacion), idElectivaLibre) = -1 Then Exit Sub
         Dim grupo As String = Selecciona_Grupo(clave, False)
         If grupo = "" Then Exit Sub
         Dim msgError As String = ""
@@ -153,8 +159,9 @@ Partial Public Class FMapaCurricular
         End If
         Dim parametros As List(Of SqlParameter) = Parametros_Materia(clave)
         parametros.Add(New SqlParameter("@clave_grupo", SqlDbType.Char, 3) With {.Value = grupo})
-        parametros.Add(New SqlParameter("@tipo_modalidad", SqlDbType.Int) With {.Value = BuscaTipoModalidadPreInscripcion(clave)})
+        parametros.Add(New SqlParameter("@tipo_modalidad", SqlDbType.Int) With {.Value = modalidad})
         parametros.Add(New SqlParameter("@usuario", SqlDbType.VarChar, 50) With {.Value = str_usuario})
+        parametros.Add(New SqlParameter("@num_oportunidad", SqlDbType.Int) With {.Value = oportunidad})
         Select Case Ejecuta_Escalar("Inscribe_Materia_Alumno", parametros)
             Case 1
                 obj_tipo_proceso = TIPOS_PROCESOS.INSCRIBIR
@@ -233,9 +240,7 @@ Partial Public Class FMapaCurricular
         End If
         Dim dlg As New FGrupos
         dlg.Text = Compartida.Busca_Nombre_Materia2(clave, list_materias)
-        For Each r As DataRow In dt.Rows
-            dlg.ComboBox1.Items.Add(r("clave_grupo").ToString().Trim())
-        Next
+        dlg.Carga_Grupos(dt.Rows)
         Dim grupo As String = dlg.Muestra_Dialogo()
         dlg.Dispose()
         If solo_ver OrElse grupo = "" Then Return ""
@@ -276,17 +281,20 @@ Partial Public Class FMapaCurricular
 
     ''' <summary>
     ''' The checks before a process on the selected subject: the student's own processes only
-    ''' inside the calendar, the subject's level, its requisites and a service-social pre-enrolment.
+    ''' inside the calendar, a subject of the last level (030: its credits), its requisites and a
+    ''' service-social pre-enrolment.
     ''' </summary>
     Private Function Valida_Proceso_Materia() As Boolean
         If aplicacion_alumnos AndAlso (dtCalendario Is Nothing OrElse dtCalendario.Rows.Count = 0) Then
             MessageBox.Show("El proceso está FUERA DEL CALENDARIO", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
-        Dim nivel_permitido As Short = Regresa_Nivel_Permitido()
-        If nivel_preinscrita > nivel_permitido Then
-            MessageBox.Show("No es posible llevar materias del nivel " & nivel_preinscrita & vbCrLf & "El nivel máximo permitido es " & nivel_permitido,
-                            "NIVEL NO PERMITIDO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Dim mostrar_mensaje As Boolean = False, mensaje As String = ""
+        If Not OBJ_ULTIMO_NIVEL.Es_Ultimo_Nivel2(nivel_preinscrita, str_carrera, clave_materia_inscribir_preinscribir, str_clave, CShort(str_plan), cicloEscolarInscripcion.Ciclo,
+                                                 cicloEscolarInscripcion.Periodo, If(obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION, Valida_Ultimo_Nivel.UltimoNivel.PROCESO_FINAL_REALIZAR.I_PRE_INSCRIPCION,
+                                                 Valida_Ultimo_Nivel.UltimoNivel.PROCESO_FINAL_REALIZAR.I_INSCRIPCION), mostrar_mensaje, str_facultad, SqlConnection, False, mensaje,
+                                                 CShort(generacion), lInscripcionXConsejoLocal) Then
+            If mostrar_mensaje Then MessageBox.Show(mensaje, "ULTIMO NIVEL", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
         If Not BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_inscribir_preinscribir) Then
@@ -295,20 +303,6 @@ Partial Public Class FMapaCurricular
             Return False
         End If
         Return Not Validar_Pre_Inscrito_Servicio_Social(obj_proceso_realizar, nivel_preinscrita, DS_datosAlumno.Tables(12))
-    End Function
-
-    ''' <summary>The lowest level with a subject not yet approved, plus one: how far a student may go ahead.</summary>
-    Private Function Regresa_Nivel_Permitido() As Short
-        Dim nivel_min As Short = Short.MaxValue
-        For Each m As CBotonMateria In Array_materias
-            Select Case m.Regresa_EdoMateria
-                Case EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3
-                Case Else
-                    If m.Regresa_Nivel < nivel_min Then nivel_min = m.Regresa_Nivel
-            End Select
-        Next
-        If nivel_min = Short.MaxValue Then Return nivel_min
-        Return CShort(nivel_min + 1)
     End Function
 
     ''' <summary>
@@ -411,9 +405,12 @@ Partial Public Class FMapaCurricular
         Return TIPO_MODALIDAD_PRE.NORMAL
     End Function
 
-    ''' <summary>The groups that keep the pre-enrolment (exit records "kardex reviewed").</summary>
+    ''' <summary>
+    ''' Whether leaving a pre-enrolment records "kardex reviewed": for the student and the staff who
+    ''' pre-enrol; the computing group (grupo-computacion) only leaves.
+    ''' </summary>
     Private Function Valida_Grupo_PreInscribir(ByVal grupos As String) As Boolean
-        Return Validar_Grupos(grupos)
+        Return Not grupos.Contains("grupo-computacion")
     End Function
 
     ''' <summary>The groups allowed to authorize.</summary>
@@ -511,7 +508,7 @@ Partial Public Class FMapaCurricular
         lSolicitudes = Insertar_lSolicitudesAutorizaciones(lSolicitudes, ds.Tables(0))
         If objListadoSolicitudAutorizaciones IsNot Nothing AndAlso Not objListadoSolicitudAutorizaciones.IsDisposed Then objListadoSolicitudAutorizaciones.Close()
         objListadoSolicitudAutorizaciones = New ListadoSolicitudAutorizaciones(conexion, ciclo, periodo, plan, carrera, CShort(gen), clave)
-        Dim msgError As String = objListadoSolicitudAutorizaciones.Muestra_Dlg(Me, flotante, False)
+        Dim msgError As String = objListadoSolicitudAutorizaciones.Muestra_Dlg(Me, flotante, True)
         If msgError <> "" Then MessageBox.Show(msgError, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 

@@ -539,8 +539,7 @@ Public Class FMatxCalif
         DGVCalificaciones.Columns("claveGrupo").Visible = False
         DGVCalificaciones.Columns("mesRegularizacion").Visible = False
         DGVCalificaciones.Columns("tipoModalidadP").Visible = False
-        ' DataGridView column lookup by name ignores case, so this hides tipoModalidadK.
-        DGVCalificaciones.Columns("tipoModalidadk").Visible = False
+        DGVCalificaciones.Columns("tipoModalidadK").Visible = False
     End Sub
 
     Private Sub AjustarColumnasConPorcentaje()

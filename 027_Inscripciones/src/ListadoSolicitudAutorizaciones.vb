@@ -26,12 +26,12 @@ Public Class ListadoSolicitudAutorizaciones
     End Sub
 
     ''' <summary>
-    ''' Loads the requests (only those still unresolved with solo_pendientes) and shows them,
+    ''' Loads the requests (those already resolved too with con_resueltas) and shows them,
     ''' owned by the map when flotante, modal otherwise. "" or the error's message.
     ''' </summary>
-    Public Function Muestra_Dlg(ByVal duenio As Form, ByVal flotante As Boolean, ByVal solo_pendientes As Boolean) As String
+    Public Function Muestra_Dlg(ByVal duenio As Form, ByVal flotante As Boolean, ByVal con_resueltas As Boolean) As String
         Dim [error] As String = ""
-        Dim ds As DataSet = New Compartida.ForAll().Consulta_Datos_AutorizacionAlumnos_BD2(clave, carrera, generacion, CShort(plan), ciclo, periodo, conexion, [error], solo_pendientes)
+        Dim ds As DataSet = New Compartida.ForAll().Consulta_Datos_AutorizacionAlumnos_BD2(clave, carrera, generacion, CShort(plan), ciclo, periodo, conexion, [error], con_resueltas)
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return If([error] = "", "No fue posible consultar las solicitudes", [error])
         Solicitudes = ds.Tables(0)
         dgvSolicitudes.DataSource = Solicitudes

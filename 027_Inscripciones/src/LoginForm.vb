@@ -460,8 +460,10 @@ Public Class LoginForm
             Dim ciclo_act As Calcular_Ciclo_Periodo.CicloEscolar = ciclos.GetCicloEscolarActualYAnterior(6, Date.Today, False).CicloEscolarActual
             Dim ciclo_ins As Calcular_Ciclo_Periodo.CicloEscolar = ciclos.GetCicloEscolarActualYAnterior(6, Date.Today, True).CicloEscolarActual
             Dim f_mapa As New FMapaCurricular(My.Settings.TMP_escolarConnectionString, alumno("clave_carrera").ToString(), CShort(alumno("clave_plan_estudios")), CShort(alumno("generacion")))
-            ' A student who gave a password opens the map authenticated; staff open it to enrol.
-            f_mapa.FMapaCurricular(clave_unica, grupo, usuario, alumno("clave_grado").ToString(), "INSCRIPCION", ciclo_act.Ciclo, ciclo_act.Periodo, ciclo_ins.Ciclo, ciclo_ins.Periodo,
+            ' A student who gave a password opens the map authenticated, staff unauthenticated; both in the
+            ' process of today's calendar (CalendarioProcesos).
+            Dim proceso As ForAll.PROCESO_CALENDARIO = New ForAll().RetornaProcesoCalendarioActual(sqlconexion, Date.Today)
+            f_mapa.FMapaCurricular(clave_unica, grupo, usuario, alumno("clave_grado").ToString(), proceso.ToString(), ciclo_act.Ciclo, ciclo_act.Periodo, ciclo_ins.Ciclo, ciclo_ins.Periodo,
                                    If(bandera_validar_constrena, ForAll.APLICACION.WIN_AUTENTICA, ForAll.APLICACION.WIN_INSCRIP), "R"c, bandera_validar_constrena)
             ' The login form is hidden while the curriculum map is shown modally, and it is shown
             ' again after the map closes.

@@ -204,14 +204,15 @@ Partial Public Class ForAll
     End Sub
 
     ''' <summary>
-    ''' The student's authorization requests of the period, for the summary mail: 0 requests with
+    ''' The student's authorization requests of the period (the pending ones, or with con_resueltas those
+    ''' already resolved too, as the summary mail lists them with their status): 0 requests with
     ''' subject, motive and matter; 1 schedule of the requested groups; 2 the student; 3 subjects
     ''' requested; 4 revalidated subjects' names; 5 schedule of the enrolled groups; 6 subject types.
     ''' [error] gets the message of a failure (Nothing is returned then).
     ''' </summary>
     Public Function Consulta_Datos_AutorizacionAlumnos_BD2(ByVal clave_unica As String, ByVal carrera As String, ByVal generacion As Short, ByVal plan As Short,
                                                           ByVal ciclo As String, ByVal periodo As String, ByVal conexion As SqlConnection,
-                                                          ByRef [error] As String, ByVal solo_pendientes As Boolean) As DataSet
+                                                          ByRef [error] As String, ByVal con_resueltas As Boolean) As DataSet
         Try
             Return Ejecuta_Procedimiento(conexion, "Consulta_Datos_AutorizacionAlumnos2",
                                          P("@clave_unica", SqlDbType.Int, CInt(clave_unica)),
@@ -220,7 +221,7 @@ Partial Public Class ForAll
                                          P("@plan", SqlDbType.Int, CInt(plan)),
                                          P("@ciclo", SqlDbType.Char, ciclo),
                                          P("@periodo", SqlDbType.Char, periodo),
-                                         P("@solo_pendientes", SqlDbType.Bit, solo_pendientes))
+                                         P("@con_resueltas", SqlDbType.Bit, con_resueltas))
         Catch ex As Exception
             [error] = ex.Message
             Return Nothing

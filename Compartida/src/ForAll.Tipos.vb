@@ -295,9 +295,21 @@ Partial Public Class ForAll
         EXTEMPORANEO = 2
     End Enum
 
-    ''' <summary>id_proceso of table CalendarioProcesos; NULO = no process today (sent as NULL).</summary>
+    ''' <summary>
+    ''' id_proceso of table CalendarioProcesos; NULO = no process today (sent as NULL). The login opens
+    ''' the map in the process of today's row: the three pre-enrolments (of students, of new students,
+    ''' with revalidations), enrolment, re-enrolment, enrolment of subjects without attempts; in the
+    ''' requests period (SOLICITUDES) the map runs no process and the subject's menu opens the request.
+    ''' </summary>
     Public Enum PROCESO_CALENDARIO
         NULO = 0
+        PREINSCRIPCION = 1
+        PREINSCRIPCION_NUEVOS = 2
+        PREINSCRIPCION_REVALIDACIONES = 3
+        INSCRIPCION = 4
+        REINSCRIPCION = 5
+        INSCRIPCION_MATERIAS_NO_OPORTUNIDAD = 6
+        SOLICITUDES = 18
     End Enum
 
     Public Enum MODALIDAD

@@ -3,10 +3,11 @@ Imports System.Reflection
 Imports Compartida
 Imports Inscripciones
 
-' The enrolment map of 027 (FMapaCurricular) opened as 021 opens it (4-arg constructor, the init method,
-' Show), on a student these tests insert: 9027001 of career X27, plan 9027, subjects 90271-90276, period
-' 9027-9028/01. The right-click menu is driven as a user does: a right button press on the subject's
-' button (the map's MouseDown), then a click on the menu item. Dialogs are answered by Contestador.
+' The enrolment map of 027 (FMapaCurricular) opened as the login opens it: in the process of today's
+' calendar row (CalendarioProcesos, which each test inserts), for staff; on a student these tests insert:
+' 9027001 of career X27, plan 9027, subjects 90271-90276, period 9027-9028/01. The right-click menu is
+' driven as a user does: a right button press on the subject's button (the map's MouseDown), then a click
+' on the menu item. Dialogs are answered by Contestador.
 Public Class MapaCurricularTests
     Implements IDisposable
 
@@ -20,11 +21,11 @@ Public Class MapaCurricularTests
         Borrar()
         Ejecutar("INSERT INTO Facultad (id_dependencia, facultad, correo_soporte) VALUES ('X27', 'FACULTAD PRUEBA 027', 'soporte@facultad.example')")
         Ejecutar("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado, id_dependencia) VALUES ('X27', 'PRUEBA027', 'CARRERA PRUEBA 027', 'L', 'X27')")
-        Ejecutar("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion) VALUES ('X27', 9027, 0)")
+        Ejecutar("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion, creditos_obligatorios, creditos_optativos_cursar) VALUES ('X27', 9027, 0, 20, 0)")
         Ejecutar("INSERT INTO Alumnos (clave_unica, nombre, apellido_paterno, clave_carrera, clave_plan_estudios, generacion, correo) VALUES (@p0, 'ANA', 'PRUEBA', 'X27', 9027, 2024, 'ana027@facultad.example')", Alumno)
         Dim materias = {({90271, "CALCULO", 1}), ({90272, "FISICA", 1}), ({90273, "QUIMICA", 1}), ({90274, "DIBUJO", 1}), ({90275, "ALGEBRA", 2}), ({90276, "TESIS", 4})}
         For Each m In materias
-            Ejecutar("INSERT INTO Materias (clave_materia, nombre) VALUES (@p0, @p1)", m(0), "PRUEBA027 " & CStr(m(1)))
+            Ejecutar("INSERT INTO Materias (clave_materia, nombre, creditos) VALUES (@p0, @p1, 4)", m(0), "PRUEBA027 " & CStr(m(1)))
             Ejecutar("INSERT INTO MateriasxPlan (clave_carrera, clave_plan_estudios, area_especializacion, clave_materia, nivel, clave_area, clave_departamento, linea_conocimiento) VALUES ('X27', 9027, 0, @p0, @p1, 1, 1, @p2)",
                      m(0), m(2), CInt(m(0)) - 90270)
         Next
@@ -34,10 +35,9 @@ Public Class MapaCurricularTests
         Ejecutar("INSERT INTO AlumnosPre_Inscripciones (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, autorizada) VALUES (@p0, 90273, @p1, @p2, 'X27', 9027, 2024, 1)", Alumno, Ciclo, Periodo)
         Ejecutar("INSERT INTO Inscripciones (clave_unica, clave_ciclo_escolar, periodo, clave_materia, clave_grupo, clave_carrera, clave_plan_estudios, generacion, edo_inscripcion, clave_materia_plan) VALUES (@p0, @p1, @p2, 90274, 'A01', 'X27', 9027, 2024, 2, 90274)", Alumno, Ciclo, Periodo)
         ' Group A01 is full, B01 has room.
-        For Each m In {90273, 90274}
+        For Each m In {90273, 90274, 90275}
             Ejecutar("INSERT INTO Grupos (clave_ciclo_escolar, periodo, clave_materia, clave_grupo, rpe_profesor, cupo, inscritos) VALUES (@p0, @p1, @p2, 'A01', 1, 1, 1), (@p0, @p1, @p2, 'B01', 1, 30, 0)", Ciclo, Periodo, m)
         Next
-        Ejecutar("INSERT INTO CalendarioProcesos (id_proceso, fecha_inicio, fecha_fin, descripcion) VALUES (18, @p0, @p1, 'PRUEBA027')", Date.Today.AddDays(-1), Date.Today.AddDays(2))
         Ejecutar("INSERT INTO PagosInscripcion (clave_unica, clave_ciclo_escolar, periodo, numero_pago) VALUES (@p0, @p1, @p2, 'P027')", Alumno, Ciclo, Periodo)
     End Sub
 
@@ -51,15 +51,16 @@ Public Class MapaCurricularTests
         Ejecutar("DELETE FROM MotivoAsuntoAutorizacionAlumnos WHERE id_autorizacion IN (SELECT id_autorizacion FROM AutorizacionAlumnos WHERE clave_unica = @p0)", Alumno)
         Ejecutar("DELETE c FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno)
         Ejecutar("DELETE FROM EnvioCorreoCondicional WHERE correo = 'ana027@facultad.example'")
-        For Each t In {"Kardex", "AlumnosPre_Inscripciones", "Inscripciones", "AutorizacionAlumnos", "PagosInscripcion", "InscripcionxConsejoTecnico", "DatosCalificacionesEliminadas", "Alumnos"}
+        For Each t In {"Kardex", "AlumnosPre_Inscripciones", "Inscripciones", "AutorizacionAlumnos", "PagosInscripcion", "InscripcionxConsejoTecnico", "DatosCalificacionesEliminadas", "AlumnosRevisoKardex", "Alumnos"}
             Ejecutar("DELETE FROM " & t & " WHERE clave_unica = @p0", Alumno)
         Next
         Ejecutar("DELETE FROM Grupos WHERE clave_ciclo_escolar = @p0", Ciclo)
         Ejecutar("DELETE FROM MateriasxPlan WHERE clave_carrera = 'X27'")
         Ejecutar("DELETE FROM Materias WHERE clave_materia BETWEEN 90271 AND 90276")
         Ejecutar("DELETE FROM PlanesEstudios WHERE clave_carrera = 'X27'")
+        Ejecutar("DELETE FROM CamposCalificacion WHERE clave_carrera = 'X27'")
         Ejecutar("DELETE FROM Carreras WHERE clave_carrera = 'X27'")
-        Ejecutar("DELETE FROM Facultad WHERE id_dependencia = 'X27'")
+        Ejecutar("DELETE FROM Facultad WHERE id_dependencia IN ('X27', '015') AND facultad LIKE '%PRUEBA 027'")
     End Sub
 
     Private Shared Function Ejecutar(sql As String, ParamArray valores As Object()) As DataTable
@@ -74,12 +75,19 @@ Public Class MapaCurricularTests
         End Using
     End Function
 
-    ' ---- the map as 021 opens it, and what a user does on it ----
+    ' ---- the map as the login opens it, and what a user does on it ----
 
-    Private Function Abrir(proceso As String) As FMapaCurricular
+    ' Today's calendar holds the process; the login passes it to the map (LoginForm.Validar_Datos_Usuario).
+    Private Function Abrir(proceso As ForAll.PROCESO_CALENDARIO) As FMapaCurricular
+        Ejecutar("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA027'")
+        Ejecutar("INSERT INTO CalendarioProcesos (id_proceso, fecha_inicio, fecha_fin, descripcion) VALUES (@p0, @p1, @p2, 'PRUEBA027')", CInt(proceso), Date.Today.AddDays(-1), Date.Today.AddDays(2))
+        Dim hoy As ForAll.PROCESO_CALENDARIO
+        Using con As New SqlConnection(Cadena)
+            hoy = New ForAll().RetornaProcesoCalendarioActual(con, Date.Today)
+        End Using
         Dim f As New FMapaCurricular(Cadena, "X27", 9027S, 2024S)
-        f.FMapaCurricular(Alumno.ToString(), "SupervisoresEscolarVisual", "usuario027", "L", proceso, Ciclo, Periodo, Ciclo, Periodo,
-                          ForAll.APLICACION.SUPERVISORES_VISUAL, "R"c, False)
+        f.FMapaCurricular(Alumno.ToString(), "SupervisoresEscolarVisual", "usuario027", "L", hoy.ToString(), Ciclo, Periodo, Ciclo, Periodo,
+                          ForAll.APLICACION.WIN_INSCRIP, "R"c, False)
         contestador.Abiertas.Add(f)
         If Not f.IsDisposed Then f.Show()
         Application.DoEvents()
@@ -133,22 +141,23 @@ Public Class MapaCurricularTests
 
     <Fact>
     Public Sub El_plan_del_alumno_se_dibuja_con_un_boton_por_materia_en_su_estado()
-        Dim f = Abrir("INSCRIPCION")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
         Assert.Equal(6, CType(Campo(f, "Array_materias"), Collection).Count)
         Assert.Equal(ForAll.EDOMATERIAS.APROBADA_1, Estado(f, 90271))
         Assert.Equal(ForAll.EDOMATERIAS.SIN_DEFINIR, Estado(f, 90272))
         Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90273))
         Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90274))
         Assert.Equal(ForAll.EDOMATERIAS.RECURSAR, Estado(f, 90275))
-        ' The menu offers what the process allows on each state.
+        ' The menu offers what the process allows on each state; a passed subject, nothing.
         Assert.Equal({"INSCRIBIR MATERIA", "Ver Horarios"}, Menu(f, 90273).Select(Function(i) i.Text).ToArray())
         Assert.Equal({"CAMBIAR DE GRUPO", "DAR DE BAJA"}, Menu(f, 90274).Select(Function(i) i.Text).ToArray())
+        Assert.Empty(Menu(f, 90271))
         Assert.Empty(contestador.Avisos)
     End Sub
 
     <Fact>
     Public Sub Preinscribir_una_materia_la_registra_y_la_dibuja_preinscrita()
-        Dim f = Abrir("PREINSCRIPCION")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
         Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90272 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
         Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
@@ -157,20 +166,26 @@ Public Class MapaCurricularTests
 
     <Fact>
     Public Sub Inscribir_en_grupo_rechaza_el_grupo_lleno_y_acepta_uno_con_cupo()
-        Dim f = Abrir("INSCRIPCION")
+        ' 90275, failed twice, pre-enrolled without its attempt (0): it is enrolled in the next one (017).
+        Ejecutar("INSERT INTO AlumnosPre_Inscripciones (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, autorizada, num_oportunidad) VALUES (@p0, 90275, @p1, @p2, 'X27', 9027, 2024, 1, 0)", Alumno, Ciclo, Periodo)
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
         contestador.Grupo = "A01"
         Elegir(f, 90273, "INSCRIBIR MATERIA")
         Assert.Contains("LLENO", contestador.Avisos.Single())
         Assert.Equal("", Grupo(90273))
+        ' The chooser lists the subject's groups only.
+        Assert.Equal({"A01", "B01"}, contestador.Grupos)
         contestador.Grupo = "B01"
         Elegir(f, 90273, "INSCRIBIR MATERIA")
         Assert.Equal("B01/2", Grupo(90273))
         Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90273))
+        Elegir(f, 90275, "INSCRIBIR MATERIA")
+        Assert.Equal(3, CInt(Ejecutar("SELECT num_oportunidad FROM Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno).Rows(0)(0)))
     End Sub
 
     <Fact>
     Public Sub Cambiar_de_grupo_y_dar_de_baja()
-        Dim f = Abrir("INSCRIPCION")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
         contestador.Grupo = "B01"
         Elegir(f, 90274, "CAMBIAR DE GRUPO")
         Assert.Equal("B01/2", Grupo(90274))
@@ -181,26 +196,59 @@ Public Class MapaCurricularTests
     End Sub
 
     <Fact>
-    Public Sub Solicitar_alta_y_autorizar_la_solicitud_desde_el_menu()
-        Dim f = Abrir("INSCRIPCION")
+    Public Sub Inscribir_por_dias_y_horas_inscribe_las_preinscritas_y_las_dibuja_en_curso()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        contestador.Grupo = "B01"
+        CType(Campo(f, "ts_inscribir_mapa_horario"), ToolStripItem).PerformClick()
+        Application.DoEvents()
+        Assert.StartsWith("B01/", Grupo(90273))
+        Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90273))
+        Assert.Empty(contestador.Avisos)
+        ' With nothing pre-enrolled the map says so.
+        Ejecutar("DELETE FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0", Alumno)
+        f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        CType(Campo(f, "ts_inscribir_mapa_horario"), ToolStripItem).PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"NO TIENE MATERIAS PRE-INSCRITAS"}, contestador.Avisos)
+    End Sub
+
+    <Fact>
+    Public Sub Una_alta_pedida_en_el_mapa_la_autoriza_el_personal_en_el_mismo_mapa()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
         Elegir(f, 90272, "SOLICITAR ALTA DE MATERIA")
         Assert.Contains("Solicitada como Alta", contestador.Avisos.Single())
         Assert.Equal("000/" & CInt(ForAll.EDO_INSCRIPCION.SIN_INSCRIBIR), Grupo(90272))
         Assert.Equal(ForAll.EDOMATERIAS.PENDIENTE, Estado(f, 90272))
-        f.Close()
-
-        ' A request of the student for 90275 is authorized by the supervisor from the subject's menu.
-        Ejecutar("INSERT INTO AutorizacionAlumnos (clave_unica, clave_carrera, generacion, clave_plan_estudios, clave_ciclo_escolar, periodo, clave_materia_plan, clave_materia_solicitud, clave_grupo, id_asunto, id_motivo, fecha_autorizacion) VALUES (@p0, 'X27', 2024, 9027, @p1, @p2, 90275, 90275, 'B01', 1, 1, NOW())", Alumno, Ciclo, Periodo)
-        f = Abrir("INSCRIPCION")
-        Assert.Equal(ForAll.EDOMATERIAS.PENDIENTE, Estado(f, 90275))
-        Elegir(f, 90275, "Solo AUTORIZAR SOLICITUD")
-        Assert.Equal("usuario027", Ejecutar("SELECT autorizo FROM AutorizacionAlumnos WHERE clave_unica = @p0 AND clave_materia_plan = 90275", Alumno).Rows(0)(0))
+        Elegir(f, 90272, "Solo AUTORIZAR SOLICITUD")
+        Assert.Equal("usuario027", Ejecutar("SELECT autorizo FROM AutorizacionAlumnos WHERE clave_unica = @p0 AND clave_materia_plan = 90272", Alumno).Rows(0)(0))
+        Assert.Equal("000/" & CInt(ForAll.EDO_INSCRIPCION.Aprovada), Grupo(90272))
         Assert.Contains(f.OwnedForms, Function(o) TypeOf o Is ListadoSolicitudAutorizaciones)
-        f.Close()
+    End Sub
 
-        ' With no process open (-1), a mouse click on the menu's item opens the request dialog and records nothing.
-        contestador.Avisos.Clear()
-        f = Abrir("")
+    <Fact>
+    Public Sub Autorizar_y_aplicar_inscribe_la_alta_y_el_correo_la_lista_con_su_estatus()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        Elegir(f, 90272, "SOLICITAR ALTA DE MATERIA")
+        Dim antes = Date.Now.AddSeconds(-1)
+        Elegir(f, 90272, "AUTORIZAR Y APLICAR SOLICITUD")
+        Assert.Equal("000/" & CInt(ForAll.EDO_INSCRIPCION.INSCRITA), Grupo(90272))
+        Dim correo = Correos(antes).Single(Function(c) c.Contains("ana027@facultad.example"))
+        Assert.Contains("PRUEBA027 FISICA", correo)
+        Assert.Contains("ACEPTADA", correo)
+    End Sub
+
+    ' The mails the SMTP stand-in stored since the time given, their HTML decoded.
+    Private Shared Function Correos(desde As Date) As IEnumerable(Of String)
+        Return IO.Directory.GetFiles("/tmp/escolar-correo", "*.eml").Where(Function(a) IO.File.GetLastWriteTime(a) >= desde).Select(
+            Function(a)
+                Dim partes = IO.File.ReadAllText(a).Split({vbCrLf & vbCrLf, vbLf & vbLf}, 2, StringSplitOptions.None)
+                Return partes(0) & Text.Encoding.UTF8.GetString(Convert.FromBase64String(partes(1).Trim()))
+            End Function)
+    End Function
+
+    <Fact>
+    Public Sub Sin_proceso_el_menu_de_la_materia_abre_la_solicitud_de_autorizacion()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.SOLICITUDES)
         Dim boton = CType(f.Controls.Find("90276", True)(0), Button)
         GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(boton, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
         Dim cm = CType(Campo(f, "CM_boton_Der"), ContextMenuStrip)
@@ -215,35 +263,71 @@ Public Class MapaCurricularTests
     End Sub
 
     <Fact>
-    Public Sub Reglas_tercera_oportunidad_nivel_no_permitido_y_fuera_del_calendario()
-        Dim f = Abrir("PREINSCRIPCION")
-        ' Third attempt without the council's authorization.
+    Public Sub Tercera_oportunidad_sin_autorizacion_y_sin_calendario()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
         Elegir(f, 90275, "PRE-INSCRIBIR MATERIA")
         Assert.Contains("3RA. VEZ", contestador.Avisos.Last())
-        ' A level beyond the next one of the lowest level not yet passed.
-        Elegir(f, 90276, "PRE-INSCRIBIR MATERIA")
-        Assert.Contains("nivel 4", contestador.Avisos.Last())
-        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia IN (90275, 90276)", Alumno).Rows(0)(0))
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno).Rows(0)(0))
         f.Close()
 
         ' With no calendar process today the map does not open.
         Ejecutar("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA027'")
         contestador.Avisos.Clear()
-        f = Abrir("PREINSCRIPCION")
+        f = New FMapaCurricular(Cadena, "X27", 9027S, 2024S)
+        contestador.Abiertas.Add(f)
+        f.FMapaCurricular(Alumno.ToString(), "SupervisoresEscolarVisual", "usuario027", "L", "NULO", Ciclo, Periodo, Ciclo, Periodo, ForAll.APLICACION.WIN_INSCRIP, "R"c, False)
         Assert.Contains("No existe calendario de procesos", contestador.Avisos.First())
-        Assert.False(f.Visible AndAlso Not f.IsDisposed)
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub El_ultimo_nivel_pide_los_creditos_que_valida_030()
+        ' Faculty 015 checks the credits of the last level (4): 20 mandatory less the last level's 4 asks 16.
+        Ejecutar("INSERT IGNORE INTO Facultad (id_dependencia, facultad) VALUES ('015', 'FACULTAD PRUEBA 027')")
+        Ejecutar("UPDATE Carreras SET id_dependencia = '015' WHERE clave_carrera = 'X27'")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Elegir(f, 90276, "PRE-INSCRIBIR MATERIA")
+        Assert.Contains("NO cumples los requisitos en cuanto a Créditos", contestador.Avisos.Single())
+        Assert.Contains("de 16 obligatorios necesarios", contestador.Avisos.Single())
+        f.Close()
+        ' With three more subjects passed it may be taken.
+        Ejecutar("INSERT INTO Kardex (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, calificacion, numero_oportunidad, estado_materia) VALUES " &
+                 "(@p0, 90272, '9026-9027', '01', 'X27', 9027, '8', 1, 'A'), (@p0, 90273, '9026-9027', '01', 'X27', 9027, '8', 1, 'A'), (@p0, 90274, '9026-9027', '01', 'X27', 9027, '8', 1, 'A')", Alumno)
+        f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Elegir(f, 90276, "PRE-INSCRIBIR MATERIA")
+        Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90276", Alumno).Rows(0)(0))
+        Assert.Single(contestador.Avisos)
     End Sub
 
     <Fact>
     Public Sub Tercera_oportunidad_autorizada_se_preinscribe_y_entra_en_el_correo_condicional()
         Ejecutar("INSERT INTO InscripcionxConsejoTecnico (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, id_tipoCondicional, id_tipo_modalidad, rpe_autoriza) VALUES (@p0, 90275, @p1, @p2, 'X27', 9027, 2024, 3, 4, 1)", Alumno, Ciclo, Periodo)
-        Dim f = Abrir("PREINSCRIPCION")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
         Elegir(f, 90275, "PRE-INSCRIBIR MATERIA")
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno).Rows(0)(0))
         Contestador.Pulsar(CType(Campo(f, "bCorreo"), Button))
         Application.DoEvents()
         Assert.Contains("PRUEBA027 ALGEBRA", contestador.Correo)
         Assert.Empty(contestador.Avisos)
+    End Sub
+
+    <Fact>
+    Public Sub En_reinscripcion_un_clic_muestra_las_calificaciones_y_el_personal_borra_una()
+        Ejecutar("INSERT INTO CamposCalificacion (clave_carrera, clave_plan_estudios, variable, nombre, tipoExamen) VALUES ('X27', 9027, 'finalOrdinario', 'Ordinario', 1)")
+        Ejecutar("INSERT IGNORE INTO TiposAutorizacionMaterias (clave_tipo_autorizacion, nombre) VALUES (9027, 'PRUEBA027')")
+        Ejecutar("INSERT IGNORE INTO Profesores (rpe_profesor, nombre) VALUES (9027, 'PRUEBA027')")
+        Ejecutar("INSERT IGNORE INTO ProfesoresJefaturas (rpe_profesor, jefatura) VALUES (9027, 'PRUEBA027')")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.REINSCRIPCION)
+        Contestador.Pulsar(CType(f.Controls.Find("90275", True)(0), Button))
+        For i = 1 To 5 : Application.DoEvents() : Next
+        ' The grades window showed both attempts; the first one was deleted from it, backed up, and the one
+        ' left renumbered as the first attempt.
+        Assert.True(2 = contestador.Calificaciones, String.Join(" | ", contestador.Avisos))
+        Dim kardex = Ejecutar("SELECT clave_ciclo_escolar, numero_oportunidad FROM Kardex WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno)
+        Assert.Equal("9026-9027/1", kardex.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & "/" & r(1).ToString()).Single())
+        Assert.Equal("4", Ejecutar("SELECT c.calificacion FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno).Rows(0)(0))
+        Assert.Equal(ForAll.EDOMATERIAS.REPROBADA, Estado(f, 90275))
+        Assert.Contains("fueron eliminadas", contestador.Avisos.Single())
     End Sub
 
     <Fact>
@@ -263,14 +347,16 @@ Public Class MapaCurricularTests
     End Sub
 
     <Fact>
-    Public Sub Salir_sin_guardar_cierra_y_la_X_pregunta_como_salir()
-        Dim f = Abrir("INSCRIPCION")
+    Public Sub Salir_guardando_en_la_preinscripcion_registra_la_revision_del_kardex()
+        ' Out of a pre-enrolment the exit without saving leaves no record.
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
         CType(Campo(f, "salir_sin_guardar_ToolStripMenuItem"), ToolStripItem).PerformClick()
         Application.DoEvents()
-        Assert.Equal(0, contestador.Cierres)
         Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0", Alumno).Rows(0)(0))
 
-        f = Abrir("INSCRIPCION")
+        ' In a pre-enrolment the window's X asks how to leave: stay, then leave saving.
+        f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
         contestador.Salida = "b_cancelar"
         f.Close()
         Application.DoEvents()
@@ -281,19 +367,25 @@ Public Class MapaCurricularTests
         For i = 1 To 5 : Application.DoEvents() : Next
         Assert.Equal(2, contestador.Cierres)
         Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
         Assert.Empty(contestador.Avisos)
     End Sub
 End Class
 
 ' Answers the dialogs the map opens, as a user would: message boxes are closed (text kept in Avisos);
-' FGrupos gets Grupo chosen; FormCerrar gets the box or button named by Salida; the authorization
-' dialog is accepted; the conditional-mail window's grid text is kept in Correo and it is closed.
+' FGrupos gets Grupo chosen (its list kept in Grupos); FMapaHorario gets Grupo for every subject and
+' enrols; the grades window (its rows counted in Calificaciones) deletes its first row's grades, and the
+' deletion dialog its ordinary final; FormCerrar gets the box or button named by Salida; the
+' authorization dialog is accepted; the conditional-mail window's grid text is kept in Correo and it is
+' closed.
 Friend Class Contestador
     Implements IDisposable
 
     Public ReadOnly Avisos As New List(Of String)
     Public ReadOnly Abiertas As New List(Of Form)
     Public Grupo As String = ""
+    Public Grupos As String()
+    Public Calificaciones As Integer
     Public Salida As String = "chb_salir_guardando"
     Public Cierres As Integer
     Public Correo As String = ""
@@ -335,8 +427,26 @@ Friend Class Contestador
                 Avisos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.Close()
             Case "FGrupos"
+                Grupos = Hallar(Of ComboBox)(f, "ComboBox1").Items.Cast(Of Object)().Select(Function(g) g.ToString()).ToArray()
                 Hallar(Of ComboBox)(f, "ComboBox1").SelectedItem = Grupo
                 Pulsar(Hallar(Of Button)(f, "Button1"))
+            Case "FMapaHorario"
+                Dim dgv = CType(f.GetType().GetField("dgvMaterias", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DataGridView)
+                For Each r As DataGridViewRow In dgv.Rows
+                    r.Cells("clave_grupo").Value = Grupo
+                Next
+                Pulsar(CType(f.GetType().GetField("bInscribir", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button))
+            Case "FMatxCalif"
+                ' The first row's grades are deleted through the window's menu.
+                Dim dgv = Hallar(Of DataGridView)(f, "DGVCalificaciones")
+                Calificaciones = dgv.Rows.Count
+                dgv.CurrentCell = dgv.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                Hallar(Of MenuStrip)(f, "MenuStrip1").Items.Find("EliminarCalificacionesToolStripMenuItem1", True)(0).PerformClick()
+            Case "FElimina_Calificaciones"
+                Hallar(Of CheckBox)(f, "chb_ordinario").Checked = True
+                Hallar(Of ComboBox)(f, "cb_autorizacion").SelectedIndex = 1
+                Hallar(Of ComboBox)(f, "cb_profesor_autoriza").SelectedIndex = 1
+                Pulsar(Hallar(Of Button)(f, "b_eliminar"))
             Case "FormCerrar"
                 Cierres += 1
                 Dim c = f.Controls.Find(Salida, True)(0)
