@@ -92,7 +92,7 @@ BEGIN
   -- 6 subjects and levels
   SELECT mp.clave_materia, mp.nivel FROM MateriasxPlan mp WHERE mp.clave_carrera = v_carrera AND mp.clave_plan_estudios = v_plan;
   -- 7 faculty
-  SELECT f.id_dependencia, f.facultad AS nombre, f.dir_pagina_alumnos, f.correo_soporte
+  SELECT f.id_dependencia, f.facultad AS nombre, COALESCE(f.dir_pagina_alumnos, '') AS dir_pagina_alumnos, COALESCE(f.correo_soporte, '') AS correo_soporte
     FROM Facultad f JOIN Carreras c ON c.id_dependencia = f.id_dependencia WHERE c.clave_carrera = v_carrera;
   -- 8 areas
   SELECT ar.clave_area, ar.nombre FROM AreasMapa ar;

@@ -33,7 +33,9 @@ Public Class DatosPRONABETests
         Next
         Sql("DELETE FROM Carreras WHERE clave_carrera = 'T01'")
         Sql("DELETE FROM PlanesEstudios WHERE clave_carrera = 'T01'")
-        Sql("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado, clave_pronabe) VALUES ('T01', 'PRUEBA', 'LICENCIATURA DE PRUEBA', 'L', '999000001')")
+        Sql("DELETE FROM Facultad WHERE id_dependencia IN ('T00', 'T01')")
+        Sql("INSERT INTO Facultad (id_dependencia, facultad) VALUES ('T00', 'OTRA FACULTAD T00'), ('T01', 'FACULTAD DE PRUEBA T01')")
+        Sql("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado, clave_pronabe, id_dependencia) VALUES ('T01', 'PRUEBA', 'LICENCIATURA DE PRUEBA', 'L', '999000001', 'T01')")
         Sql("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion, total_periodos, periodo_lectivo) VALUES ('T01', 2090, 0, 10, 'S')")
         Sql("INSERT INTO Alumnos (clave_unica, nombre, apellido_paterno, apellido_materno, curp, clave_carrera, clave_plan_estudios, generacion, status, tipo_ingreso, fecha_egreso) VALUES " &
             "(9000101, 'ANA', 'PRUEBA', 'UNO', 'AAAA000101MSPRRN01', 'T01', 2090, @p0, 'INSCRITO', 'NORMAL', NULL), " &
@@ -128,6 +130,8 @@ Public Class DatosPRONABETests
         Esperar(Function() Control(Of DataGridView)(forma, "dgv_promedio").DataSource IsNot Nothing)
         Dim dt = CType(Control(Of DataGridView)(forma, "dgv_promedio").DataSource, DataTable)
         Assert.Equal({"9000102"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("matricula").ToString()))
+        ' The school named is the faculty of the student's career.
+        Assert.Equal("FACULTAD DE PRUEBA T01", dt.Rows(0)("nombre del plantel"))
         Assert.Equal($"|10|{If(actual.Periodo = "S1", "3", "4")}|7.33|7.33|0|1|2", Renglon("9000102"))
     End Sub
 
@@ -147,6 +151,7 @@ Public Class DatosPRONABETests
     Public Sub Dispose() Implements IDisposable.Dispose
         reloj.Dispose()
         forma.Dispose()
+        Sql("DELETE FROM Facultad WHERE id_dependencia IN ('T00', 'T01')")
         ' The periods made from today's date would be every other test's current period.
         Dim y = Date.Today.Year
         Sql("DELETE FROM CiclosEscolares WHERE (clave_ciclo_escolar = @p0 AND periodo IN ('S1', 'S2')) OR (clave_ciclo_escolar = @p1 AND periodo = 'S1')",

@@ -77,8 +77,9 @@ Public Class MapaCurricularTests
 
     ' ---- the map as the login opens it, and what a user does on it ----
 
-    ' Today's calendar holds the process; the login passes it to the map (LoginForm.Validar_Datos_Usuario).
-    Private Function Abrir(proceso As ForAll.PROCESO_CALENDARIO) As FMapaCurricular
+    ' Today's calendar holds the process; the login passes it to the map (LoginForm.Validar_Datos_Usuario),
+    ' for staff or, with delAlumno, for the student who gave a password.
+    Private Function Abrir(proceso As ForAll.PROCESO_CALENDARIO, Optional delAlumno As Boolean = False) As FMapaCurricular
         Ejecutar("DELETE FROM CalendarioProcesos WHERE descripcion = 'PRUEBA027'")
         Ejecutar("INSERT INTO CalendarioProcesos (id_proceso, fecha_inicio, fecha_fin, descripcion) VALUES (@p0, @p1, @p2, 'PRUEBA027')", CInt(proceso), Date.Today.AddDays(-1), Date.Today.AddDays(2))
         Dim hoy As ForAll.PROCESO_CALENDARIO
@@ -86,8 +87,8 @@ Public Class MapaCurricularTests
             hoy = New ForAll().RetornaProcesoCalendarioActual(con, Date.Today)
         End Using
         Dim f As New FMapaCurricular(Cadena, "X27", 9027S, 2024S)
-        f.FMapaCurricular(Alumno.ToString(), "SupervisoresEscolarVisual", "usuario027", "L", hoy.ToString(), Ciclo, Periodo, Ciclo, Periodo,
-                          ForAll.APLICACION.WIN_INSCRIP, "R"c, False)
+        f.FMapaCurricular(Alumno.ToString(), If(delAlumno, "", "SupervisoresEscolarVisual"), "usuario027", "L", hoy.ToString(), Ciclo, Periodo, Ciclo, Periodo,
+                          If(delAlumno, ForAll.APLICACION.WIN_AUTENTICA, ForAll.APLICACION.WIN_INSCRIP), "R"c, delAlumno)
         contestador.Abiertas.Add(f)
         If Not f.IsDisposed Then f.Show()
         Application.DoEvents()
@@ -355,7 +356,15 @@ Public Class MapaCurricularTests
         Assert.True(f.IsDisposed OrElse Not f.Visible)
         Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0", Alumno).Rows(0)(0))
 
-        ' In a pre-enrolment the window's X asks how to leave: stay, then leave saving.
+        ' The student leaves a pre-enrolment saving.
+        f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION, delAlumno:=True)
+        CType(Campo(f, "salir_y_guardarToolStripMenuItem"), ToolStripItem).PerformClick()
+        Application.DoEvents()
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
+        Ejecutar("DELETE FROM AlumnosRevisoKardex WHERE clave_unica = @p0", Alumno)
+
+        ' In a pre-enrolment the window's X asks staff how to leave: stay, then leave saving.
         f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
         contestador.Salida = "b_cancelar"
         f.Close()
