@@ -133,11 +133,16 @@ Partial Public Class FMapaCurricular
         DT_Ingles = DS_datosAlumno.Tables(5)
         nivelServicioSocial = 20
 
-        DS_kardex = Llena_DataSet("Consulta_Kardex_Alumno", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(clave)},
-                                  New SqlParameter("@carrera", SqlDbType.Char, 3) With {.Value = str_carrera},
-                                  New SqlParameter("@plan", SqlDbType.Int) With {.Value = CInt(str_plan)})
+        Carga_Kardex()
         Return True
     End Function
+
+    ''' <summary>DS_kardex: the student's kardex in the plan (Consulta_Kardex_Alumno).</summary>
+    Private Sub Carga_Kardex()
+        DS_kardex = Llena_DataSet("Consulta_Kardex_Alumno", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
+                                  New SqlParameter("@carrera", SqlDbType.Char, 3) With {.Value = str_carrera},
+                                  New SqlParameter("@plan", SqlDbType.Int) With {.Value = CInt(str_plan)})
+    End Sub
 
     ''' <summary>Runs a procedure on the map's connection and returns all its result sets.</summary>
     Private Function Llena_DataSet(ByVal procedimiento As String, ByVal ParamArray parametros() As SqlParameter) As DataSet
@@ -385,9 +390,7 @@ Partial Public Class FMapaCurricular
                                                                           DT_Ingles, False, clave_tipo_materiaGG)
         calificaciones.Dispose()
         If recargar <> 1 Then Exit Sub
-        DS_kardex = Llena_DataSet("Consulta_Kardex_Alumno", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
-                                  New SqlParameter("@carrera", SqlDbType.Char, 3) With {.Value = str_carrera},
-                                  New SqlParameter("@plan", SqlDbType.Int) With {.Value = CInt(str_plan)})
+        Carga_Kardex()
         Dim indice As Short = 0, aut As Short = 0, edo_ins As EDO_INSCRIPCION
         Dim edo As EDOMATERIAS = Regresa_Edo_Materia_Inicial(clave, aut, edo_ins)
         Cambia_Edo_Materia(Regresa_ObjMateria(clave, indice), clave, list_matrequisito, edo, aut, edo_ins, lniveles_largos, estadoMateria)
