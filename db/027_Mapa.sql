@@ -68,7 +68,7 @@ BEGIN
     FROM Alumnos a WHERE a.clave_unica = clave_unica;
   -- 0 student
   SELECT a.clave_unica, CONCAT_WS(' ', a.nombre, a.apellido_paterno, a.apellido_materno) AS nombre, a.nombre AS nombres,
-         a.clave_carrera, a.clave_plan_estudios, a.generacion, a.tipo_ingreso, a.condicion, a.fotografia, a.correo,
+         a.clave_carrera, a.clave_plan_estudios, a.generacion, COALESCE(a.tipo_ingreso, 0) AS tipo_ingreso, a.condicion, a.fotografia, a.correo,
          a.clave_area_especializacion, c.clave_grado
     FROM Alumnos a JOIN Carreras c ON c.clave_carrera = a.clave_carrera
    WHERE a.clave_unica = clave_unica;
@@ -186,9 +186,11 @@ BEGIN
   SELECT IF(ROW_COUNT() > 0, 1, 0) AS resultado;
 END //
 
--- Enrolment in a group: 1 enrolled, 2 the group is full, -1 no such group.
+-- Enrolment in a group: 1 enrolled, 2 the group is full, -1 no such group. clave_materia_plan: the plan
+-- subject it stands for (the subject itself, or the one a revalidating subject revalidates).
 CREATE OR REPLACE PROCEDURE Inscribe_Materia_Alumno(IN clave_unica INT, IN clave_materia INT, IN ciclo CHAR(9), IN periodo CHAR(2),
-    IN carrera CHAR(3), IN plan INT, IN generacion INT, IN clave_grupo CHAR(3), IN tipo_modalidad INT, IN usuario VARCHAR(50), IN num_oportunidad INT)
+    IN carrera CHAR(3), IN plan INT, IN generacion INT, IN clave_grupo CHAR(3), IN tipo_modalidad INT, IN usuario VARCHAR(50), IN num_oportunidad INT,
+    IN clave_materia_plan INT)
 BEGIN
   DECLARE v_cupo INT DEFAULT NULL;
   DECLARE v_inscritos INT;
@@ -202,7 +204,7 @@ BEGIN
     INSERT INTO Inscripciones (clave_unica, clave_ciclo_escolar, periodo, clave_materia, clave_grupo, clave_carrera, clave_plan_estudios,
            generacion, num_oportunidad, tipo_modalidad, usuario, fecha, edo_inscripcion, clave_materia_plan)
     VALUES (clave_unica, ciclo, periodo, clave_materia, clave_grupo, carrera, plan, generacion, GREATEST(num_oportunidad, 1),
-           tipo_modalidad, usuario, NOW(), 2, clave_materia);
+           tipo_modalidad, usuario, NOW(), 2, clave_materia_plan);
     UPDATE Grupos g SET g.inscritos = g.inscritos + 1
      WHERE g.clave_materia = clave_materia AND g.clave_grupo = clave_grupo AND g.clave_ciclo_escolar = ciclo AND g.periodo = periodo;
     SELECT 1 AS resultado;

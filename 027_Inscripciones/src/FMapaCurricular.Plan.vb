@@ -76,6 +76,9 @@ Partial Public Class FMapaCurricular
 
         Configura_ToolTip(True, obj_proceso_realizar)
         Dibuja_Materias()
+        ' Enrolled subjects outside the plan mark the plan subject they revalidate.
+        Busca_Materias_Inscritas_NO_PlanEstudios()
+        Actualiza_Edo_Inscripcion_ArregloMaterias()
         Buscar_MaxMateriasxDpto(lpos_dptos)
         Dibuja_Areas()
         Configura_ToolTip(False, obj_proceso_realizar)
@@ -83,6 +86,8 @@ Partial Public Class FMapaCurricular
         lbCicloConsulta.Text = cicloEscolarInscripcion.Ciclo & " - " & cicloEscolarInscripcion.Periodo
         Me.Text = "MAPA CURRICULAR  " & str_clave & "  " & nombre
         gbCorreoConfirmado.Visible = str_facultad = "015"
+        ' Staff pre-enrolling see the council's authorizations of the student (lInscripcionxConsejo).
+        If obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION AndAlso Validar_Grupos(str_grupos) Then Mostrar_Dialogo_Autorizaciones2(True, False)
     End Sub
 
     ''' <summary>
@@ -403,18 +408,18 @@ Partial Public Class FMapaCurricular
         tsm_menu_proceso.ForeColor = Color.Black
     End Sub
 
-    ''' <summary>The fields of the selected subject that the processes read.</summary>
+    ''' <summary>
+    ''' The fields of the selected subject that the processes read: its level, area, department and
+    ''' type (Busca_Materia_Arreglo_MapaCurricular2), its keys, name and state.
+    ''' </summary>
     Private Sub Selecciona_Materia(ByVal clave As String)
         Dim indice As Short = 0
         Dim materia As CBotonMateria = Regresa_ObjMateria(clave, indice)
         If materia Is Nothing Then Exit Sub
+        Busca_Materia_Arreglo_MapaCurricular2(clave)
         clave_materia_preinscrita = clave
         clave_materia_inscribir_preinscribir = clave
         materia_preinscrita = Compartida.Busca_Nombre_Materia2(clave, list_materias)
-        nivel_preinscrita = materia.Regresa_Nivel
-        area = materia.Regresa_Area
-        departamento = materia.Regresa_Departamento
-        clave_tipo_materiaGG = materia.Regresa_Tipo_Materia_Base_Datos
         tipo_materia_preinscrita = materia.Regresa_TipoMateria
         estadoMateria = materia.Regresa_EdoMateria
         obj_edo_inscripcion_insertado = materia.Regresa_Edo_Inscripcion
@@ -435,6 +440,8 @@ Partial Public Class FMapaCurricular
                                                 Optional ByVal lniveles_largos As ArrayList = Nothing, Optional ByVal edoMateriaOriginal As EDOMATERIAS = EDOMATERIAS.SIN_DEFINIR) As Boolean
         Dim indice As Short = 0
         Dim materia As CBotonMateria = Regresa_ObjMateria(If(cambiar_clave2, clave2, clave), indice)
+        ' A revalidating subject outside the plan is drawn on the button of the plan subject (clave2).
+        If materia Is Nothing AndAlso clave2 <> "" Then materia = Regresa_ObjMateria(clave2, indice)
         If materia Is Nothing Then Return False
         Return Cambia_Edo_Materia(materia, materia.Regresa_Boton.Name, list_req, edo, esta_pre_aut, obj_edo_inscripcion_insertado, If(lniveles_largos, Me.lniveles_largos), edoMateriaOriginal)
     End Function

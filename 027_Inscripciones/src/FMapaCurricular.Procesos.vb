@@ -95,7 +95,8 @@ Partial Public Class FMapaCurricular
 
     ''' <summary>
     ''' Pre-enrols the selected subject (AlumnosPre_Inscripciones_Inserta11) once its checks pass:
-    ''' calendar, level, requisites and attempt.
+    ''' calendar, level, requisites and attempt. By revalidation or equivalence the subject that
+    ''' revalidates it is recorded, under the plan subject (Inserta_lMateriasPre_Inscritas).
     ''' </summary>
     Private Sub PreInscribe_Materia(ByVal modalidad As TIPO_MODALIDAD_PRE)
         Dim clave As String = clave_materia_inscribir_preinscribir
@@ -104,6 +105,12 @@ Partial Public Class FMapaCurricular
             Exit Sub
         End If
         If Not Valida_Proceso_Materia() Then Exit Sub
+        ' By revalidation or equivalence the subject recorded is the one that revalidates the plan subject.
+        Dim clave_preinscribir As String = clave
+        If modalidad <> TIPO_MODALIDAD_PRE.NORMAL Then
+            clave_preinscribir = Busca_Materia_Revalida(modalidad)
+            If clave_preinscribir = "" Then Exit Sub
+        End If
         Dim oportunidad As Integer = Compartida.Inicia_Calculo_Numero_Oportunidad(str_clave, clave, str_carrera, CShort(str_plan), CShort(generacion), SqlConnection)
         If oportunidad < 0 AndAlso Not Validar_Numero_Oportunidad2(OPCION_PREINSCRIPCION.AUTORIZACION) Then Exit Sub
         If oportunidad < 0 Then oportunidad = 3
@@ -112,19 +119,68 @@ Partial Public Class FMapaCurricular
             If c.RegresaClaveMateria = clave Then id_consejo = c.RegresaId
         Next
         Dim proceso_calendario As PROCESO_CALENDARIO = Compartida.RetornaProcesoCalendarioActual(SqlConnection, Date.Today)
-        If Not C_SQL.AlumnosPre_Inscripciones_Inserta_BD(str_clave, clave, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_grupos & " " & str_usuario, SqlConnection, Date.Now,
+        If Not C_SQL.AlumnosPre_Inscripciones_Inserta_BD(str_clave, clave_preinscribir, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_grupos & " " & str_usuario, SqlConnection, Date.Now,
                                                          modalidad, True, nivel_preinscrita, CShort(tipo_materia_preinscrita), EDO_INSCRIPCION.PREINSCRITA, CShort(oportunidad), "X"c,
                                                          CShort(generacion), CShort(str_plan), str_carrera, str_usuario, LOGAPLICACION.AUTORIZACIONES, TIPOS_PROCESOS.PREINSCRIBIR,
                                                          Compartida.RetornaLogTramite(proceso_calendario), LOGPROCESO.AUTORIZACION_ALUMNOS, proceso_calendario, idElectivaLibre, clave,
                                                          Compartida.RegresaTablaParam(New ArrayList), id_consejo) Then Exit Sub
-        ' The council's authorization used goes to the list the conditional mail (FCorreos) reports.
-        If id_consejo <> 0 Then Compartida.Insertar_lInscripcionxConsejoLocal_Insertar_lInscripcionxConsejo(lInscripcionxConsejo, lInscripcionXConsejoLocal)
-        list_mat_preinscritas.Add(New MAT_PRE_INSCRITAA(clave, clave, modalidad, 0, CShort(oportunidad), idElectivaLibre, area))
+        list_mat_preinscritas.Add(New MAT_PRE_INSCRITAA(clave_preinscribir, clave_preinscribir, modalidad, 0, CShort(oportunidad), idElectivaLibre, area))
+        Inserta_lMateriasPre_Inscritas(list_mat_preinscritas, CShort(list_mat_preinscritas.Count - 1), clave, 0)
         list_mat_preinscritasxsesion.Add(clave)
         hubo_cambios = 1
         Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.PRE_INSCRITA, clave, str_carrera, nivel_preinscrita, list_matrequisito, tipo_materia_preinscrita,
                                    obj_edo_inscripcion_insertado:=EDO_INSCRIPCION.PREINSCRITA, str_facultad:=str_facultad, edoMateriaOriginal:=estadoMateria)
     End Sub
+
+    ''' <summary>
+    ''' The subject that revalidates the selected plan subject: by revalidation, those authorized for
+    ''' the period (FRevalidacionesVarias); by equivalence, the plan's revalidations
+    ''' (BuscarMateriaRevalidacionOAutorizacion). The first valid for a pre-enrolment
+    ''' (ValidarRevalidacionParaPreinscripcion) is taken, unless it already revalidates another
+    ''' pre-enrolled subject (Regresar_Materia_Tambien_Revalida). "" with a message when none is.
+    ''' </summary>
+    Private Function Busca_Materia_Revalida(ByVal modalidad As TIPO_MODALIDAD_PRE) As String
+        Dim encontro As Boolean = False, confirma As Boolean = False, cadena As Boolean = False, electiva As Boolean = False, mostrar As Boolean = True
+        Dim msgError As String = "", rpe As String = "", revalidadas As ArrayList = Nothing
+        Dim opcion As OPCION_PREINSCRIPCION = If(modalidad = TIPO_MODALIDAD_PRE.POR_REVALIDACION, OPCION_PREINSCRIPCION.AUTORIZACION, OPCION_PREINSCRIPCION.COMPLEMENTO)
+        If BuscarMateriaRevalidacionOAutorizacion(int_ultimo_plan, encontro, modalidad, area, RETURN_FUNCTION.EDO_GRADO_ACTUAL, obj_proceso_final_realizar, confirma, cadena,
+                                                  False, electiva, Nothing, msgError, True, mostrar, rpe, opcion, revalidadas) AndAlso encontro Then
+            For Each rev As MAT_REV_USADAA In revalidadas
+                If Not ValidarRevalidacionParaPreinscripcion(rev) Then Continue For
+                Dim mensaje As String = Regresar_Materia_Tambien_Revalida(Regresa_Materias_Revalidadas_Por(rev.Clave), rev.Clave)
+                If mensaje <> "" Then
+                    MessageBox.Show(mensaje, "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Return ""
+                End If
+                Return rev.Clave
+            Next
+        End If
+        MessageBox.Show("La materia " & materia_preinscrita & " no tiene " & If(opcion = OPCION_PREINSCRIPCION.AUTORIZACION, "REVALIDACIÓN autorizada", "EQUIVALENCIA") &
+                        " con que PRE-INSCRIBIRSE", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' The plan subjects a subject taken revalidates (the plan's revalidations and its pre-enrolments)
+    ''' as Regresar_Materia_Tambien_Revalida reads them: X the plan subject, Width its state, Height
+    ''' the subject taken.
+    ''' </summary>
+    Private Function Regresa_Materias_Revalidadas_Por(ByVal clave As String) As ArrayList
+        Dim planes As New List(Of String)
+        For Each rev As MAT_REVALIDADAA In list_matrevalidadas
+            If rev.MateriaLlevada = clave Then planes.Add(rev.MateriaRevalidada)
+        Next
+        For Each pre As MAT_PRE_INSCRITAA In list_mat_preinscritas
+            If pre.ClaveMateria = clave Then planes.Add(pre.ClaveMateriaPlan)
+        Next
+        Dim lista As New ArrayList
+        For Each plan As String In planes
+            Dim indice As Short = 0
+            Dim materia As CBotonMateria = Regresa_ObjMateria(plan, indice)
+            lista.Add(New Rectangle(CInt(plan), 0, If(materia Is Nothing, 0, CInt(materia.Regresa_EdoMateria)), CInt(clave)))
+        Next
+        Return lista
+    End Function
 
     ''' <summary>Deletes the selected subject's pre-enrolment (Elimina_PreInscripcion_Alumno) and redraws it as the kardex says.</summary>
     Private Sub Elimina_PreInscripcion()
@@ -142,7 +198,9 @@ Partial Public Class FMapaCurricular
 
     ''' <summary>
     ''' Enrols the pre-enrolled subject in the group the student chooses (Inscribe_Materia_Alumno), with
-    ''' the modality and attempt of its pre-enrolment or, where that has none, the next attempt (017).
+    ''' the modality and attempt of its pre-enrolment or, where that has none, the next attempt (017). A
+    ''' subject pre-enrolled by revalidation is enrolled under the subject that revalidates it
+    ''' (Inserta_Inscripcion_Materia_Revalidada), recorded against the plan subject.
     ''' </summary>
     Private Sub Inscribe_Materia()
         Dim clave As String = clave_materia_inscribir_preinscribir
@@ -150,23 +208,31 @@ Partial Public Class FMapaCurricular
         Dim clave_inscribir As String = clave, modalidad As TIPO_MODALIDAD_PRE = TIPO_MODALIDAD_PRE.NORMAL, autorizada As Short = 0, oportunidad As Short = 0
         If Regresa_Clave_Modalidad_Autorizada_Materia_Inscribir(obj_proceso_realizar, list_mat_preinscritas, clave, clave_inscribir, modalidad, autorizada, oportunidad,
                                                                 CShort(generacion), idElectivaLibre) = -1 Then Exit Sub
-        Dim grupo As String = Selecciona_Grupo(clave, False)
+        Dim grupo As String = Selecciona_Grupo(clave_inscribir, False)
         If grupo = "" Then Exit Sub
         Dim msgError As String = ""
-        If Verifica_GrupoInscrito_BD(clave, msgError, SqlConnection, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_carrera, str_plan, CShort(generacion), grupo) Then
+        If Verifica_GrupoInscrito_BD(clave_inscribir, msgError, SqlConnection, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_carrera, str_plan, CShort(generacion), grupo) Then
             MessageBox.Show("La materia ya se encuentra inscrita", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim parametros As List(Of SqlParameter) = Parametros_Materia(clave)
+        Dim parametros As List(Of SqlParameter) = Parametros_Materia(clave_inscribir)
         parametros.Add(New SqlParameter("@clave_grupo", SqlDbType.Char, 3) With {.Value = grupo})
         parametros.Add(New SqlParameter("@tipo_modalidad", SqlDbType.Int) With {.Value = modalidad})
         parametros.Add(New SqlParameter("@usuario", SqlDbType.VarChar, 50) With {.Value = str_usuario})
         parametros.Add(New SqlParameter("@num_oportunidad", SqlDbType.Int) With {.Value = oportunidad})
+        parametros.Add(New SqlParameter("@clave_materia_plan", SqlDbType.Int) With {.Value = CInt(clave)})
         Select Case Ejecuta_Escalar("Inscribe_Materia_Alumno", parametros)
             Case 1
                 obj_tipo_proceso = TIPOS_PROCESOS.INSCRIBIR
-                Compartida.Inserta_materia_lMaterias_Inscritas(clave, list_matinscritas, list_mat_preinscritas, TIPOS_PROCESOS.INSCRIBIR, list_mat_revalidadas_encontrada, "", grupo)
                 hubo_cambios = 1
+                If clave_inscribir <> clave Then
+                    Compartida.Inserta_lMatRevalidadas_Encontradas(clave_inscribir, clave, EDOMATERIAS.REVALIDADAS_SIN_AUTORIZAR, list_mat_revalidadas_encontrada,
+                                                                   CShort(tipo_materia_preinscrita), CShort(int_ultimo_plan), False)
+                    Inserta_Inscripcion_Materia_Revalidada(list_mat_revalidadas_encontrada, clave, modalidad, nivel_preinscrita, tipo_materia_preinscrita, EDOMATERIAS.CURSANDO, grupo,
+                                                           estadoMateria, autorizada, list_mat_preinscritas, list_matinscritas, EDO_INSCRIPCION.INSCRITA, clave, False, TIPOS_PROCESOS.INSCRIBIR)
+                    Exit Sub
+                End If
+                Compartida.Inserta_materia_lMaterias_Inscritas(clave, list_matinscritas, list_mat_preinscritas, TIPOS_PROCESOS.INSCRIBIR, list_mat_revalidadas_encontrada, "", grupo)
                 Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.CURSANDO, clave, str_carrera, nivel_preinscrita, list_matrequisito, tipo_materia_preinscrita, esta_pre_aut:=1,
                                            obj_edo_inscripcion_insertado:=EDO_INSCRIPCION.INSCRITA, str_facultad:=str_facultad, edoMateriaOriginal:=estadoMateria)
             Case 2
@@ -297,9 +363,16 @@ Partial Public Class FMapaCurricular
             If mostrar_mensaje Then MessageBox.Show(mensaje, "ULTIMO NIVEL", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
-        If Not BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_inscribir_preinscribir) Then
-            Dim tiene As Boolean = True
-            Mostrar_Materias_Requisito_Faltantes(list_matrequisito, tiene, VALIDA_NIVEL_PLAN_ESTUDIO.NO_VALIDADO, False, lInscripcionXConsejoLocal, obj_proceso_realizar, False)
+        ' The subject's level against the level the student goes to (034), then its requisites, the
+        ' council's authorization or, for staff, an authorization or revalidation in their place.
+        Dim valida_nivel As VALIDA_NIVEL_PLAN_ESTUDIO = Regresa_VALIDA_NIVEL_PLAN_ESTUDIO(str_clave_grado, str_carrera, cicloEscolarInscripcion, periodo_lectivo, CShort(str_plan),
+                                                                                         CShort(int_ultimo_plan), clave_materia_preinscrita, DS_datosAlumno.Tables(1),
+                                                                                         DS_datosAlumno.Tables(4), DT_Ingles, Nothing, False, nivel_preinscrita, str_facultad,
+                                                                                         Nothing, 0, 0, nivelxGeneracion, CShort(generacion))
+        Dim modalidad As TIPO_MODALIDAD_PRE = TIPO_MODALIDAD_PRE.NINGUNO, msg_autorizacion As String = "", abrira_plan As Boolean = False
+        Dim casos2013 As CASOS_2013 = CASOS_2013.NINGUNO, aplico_corte As Boolean = False, mostrar_msg_rev As Boolean = False, rpe_autoriza As String = ""
+        If Not Validar_Inscripcion_Materia(False, modalidad, valida_nivel, False, obj_proceso_final_realizar, msg_autorizacion, False, OPCION_PREINSCRIPCION.COMPLEMENTO,
+                                           abrira_plan, CASO_ALUMNO_ADELANTADO.NINGUNO, "", materia_preinscrita, casos2013, aplico_corte, False, mostrar_msg_rev, rpe_autoriza) Then
             Return False
         End If
         Return Not Validar_Pre_Inscrito_Servicio_Social(obj_proceso_realizar, nivel_preinscrita, DS_datosAlumno.Tables(12))
@@ -341,8 +414,13 @@ Partial Public Class FMapaCurricular
     End Sub
 
     ''' <summary>
-    ''' The requisite check of Validar_Inscripcion_Materia: True when the requisites are approved
-    ''' or the council authorized the subject (rpeAutoriza set by Valida_Existe_Autorizacion).
+    ''' The requisite and level check of Validar_Inscripcion_Materia: True when the requisites are
+    ''' approved and the level is the student's, or when the council authorized the subject
+    ''' (rpeAutoriza, set by Valida_Existe_Autorizacion). Otherwise staff may register an
+    ''' authorization or revalidation in its place (ValidaDerechoAutorizacion, then
+    ''' FRevalidacionesVarias); missing requisites are left to the caller's list (bandera_valida);
+    ''' a subject above the level goes to the revalidation dialog where the rules give the right to
+    ''' it, and is refused otherwise.
     ''' </summary>
     Private Function Valida_Requistos_Materia(ByRef lista As ArrayList, ByVal valida_nivel As VALIDA_NIVEL_PLAN_ESTUDIO, ByRef modalidad As TIPO_MODALIDAD_PRE, ByRef bandera_valida As Boolean,
                                               ByVal proceso_final As PROCESO_FINAL_REALIZAR, ByVal responsable As Boolean, ByVal a1 As Object, ByVal a2 As Object, ByVal aplicoCorte As Boolean,
@@ -350,16 +428,37 @@ Partial Public Class FMapaCurricular
                                               ByRef lista_rev As ArrayList, ByRef abrira_plan As Boolean, ByVal caso_regular As Boolean, ByVal caso_adelantado As CASO_ALUMNO_ADELANTADO,
                                               ByVal cadenaProceso As String, ByVal nombreMateria As String, ByVal casos2013 As CASOS_2013, ByVal esIngles As Boolean,
                                               ByRef mostrarMsgRev As Boolean, ByVal caso_rev As CASOS_REVALIDACIONES_AUTORIZACIONES, ByRef rpeAutoriza As String) As Boolean
-        If BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_preinscrita) Then
-            lista = list_matrequisito
-            tiene_requisitos = False
-            bandera_valida = False
-            Return True
-        End If
+        Dim requisitos As Boolean = BuscaTodas_MateriasRequisito_Aprobadas(clave_materia_preinscrita)
+        Dim nivel_valido As Boolean = valida_nivel <> VALIDA_NIVEL_PLAN_ESTUDIO.CAE_NIVEL_DIFERENTE
         lista = list_matrequisito
-        tiene_requisitos = True
-        bandera_valida = rpeAutoriza = ""
-        Return rpeAutoriza <> ""
+        tiene_requisitos = Not requisitos
+        bandera_valida = False
+        If (requisitos AndAlso nivel_valido) OrElse rpeAutoriza <> "" Then Return True
+        Dim tipo_plan As AutorizacionesMaterias.FAutoriza.TIPO_PLAN = If(bandera_ultimo_plan, AutorizacionesMaterias.FAutoriza.TIPO_PLAN.TEMPORAL, AutorizacionesMaterias.FAutoriza.TIPO_PLAN.NUEVO)
+        Dim abrir As Boolean
+        If ValidaDerechoAutorizacion(mostro_mensaje, valida_nivel) Then
+            Dim aplica_ultimo As Boolean = False, ultimo_plan As Short = CShort(int_ultimo_plan)
+            abrir = CasoEspecialMateriasPlanesAntiguos(lista, tiene_requisitos, valida_nivel, aplicoCorte, aplica_ultimo, True, ultimo_plan, tipo_plan, requisitos) = CASO_ESPECIAL.SEGUIR
+        ElseIf Not requisitos Then
+            bandera_valida = True
+            Return False
+        Else
+            abrir = ValidaDerechoAutorizacionConRevalidacion(tipo_plan, estadoMateria, valida_nivel, aplicoCorte, False) OrElse
+                    ValidaDerechoAutorizacionOtroCaso(opcion, casos2013, "", True, valida_nivel, requisitos) OrElse
+                    Validar_Materia_Mostrara_Dlg_Seleccionar_Revalidaciones(tipo_plan, aplicoCorte, valida_nivel, nivel_valido, tiene_requisitos)
+            If Not abrir Then
+                MessageBox.Show("La materia " & nombreMateria & " NO corresponde a tu NIVEL en el Plan de Estudios." & vbCrLf &
+                                "Es necesaria la autorización del CONSEJO TÉCNICO.", "NIVEL", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+        End If
+        If abrir Then
+            LLamarRevalidacionesVarias(str_grupos, SqlConnection, str_clave, CType(tipo_plan, AutorizacionesMaterias.FRevalidacionesVarias.TIPO_PLAN), CShort(int_ultimo_plan),
+                                       str_carrera, area_especializacion, cicloEscolarInscripcion, clave_materia_preinscrita, nombreMateria, nivel_preinscrita.ToString(),
+                                       CType(estadoMateria, AutorizacionesMaterias.FRevalidacionesVarias.EDOMATERIA),
+                                       CType(valida_nivel, AutorizacionesMaterias.FRevalidacionesVarias.VALIDA_NIVEL_PLAN_ESTUDIO), tiene_requisitos, nivel_valido, aplicoCorte,
+                                       CShort(generacion), str_plan, esIngles, str_clave_grado)
+        End If
+        Return False
     End Function
 
     ''' <summary>Council authorization of the selected subject (ForAll.Existe_Autorizacion_Revalidacion); sets rpeAutoriza.</summary>

@@ -153,7 +153,8 @@ Partial Public Class ForAll
     ''' <summary>
     ''' Revalidations authorized for the student in the inscription period (temporary
     ''' revalidations): for the plan subject clave_materia, each subject to take instead is added
-    ''' to lista as REVALIDADA_AUTORIZADA, encontro is set and the modality becomes REVALIDACION.
+    ''' to lista as REVALIDADA_AUTORIZADA (Clave the subject to take, CLaveRevalidada the plan
+    ''' subject it revalidates), encontro is set and the modality becomes REVALIDACION.
     ''' Returns lista (new when Nothing). [error] gets the message of a failure.
     ''' </summary>
     Public Function Busca_Materia_Autorizada(ByVal clave_materia As String, ByVal cadena_autorizada As String, ByRef encontro As Boolean,
@@ -174,7 +175,7 @@ Partial Public Class ForAll
                                                       P("@ciclo", SqlDbType.Char, cicloEscolarInscripcion.Ciclo),
                                                       P("@periodo", SqlDbType.Char, cicloEscolarInscripcion.Periodo))
             For Each row As DataRow In ds.Tables(0).Rows
-                Inserta_lMatRevalidadas_Encontradas(clave_materia, row("clave_materia_revalidada").ToString(), EDOMATERIAS.REVALIDADA_AUTORIZADA, lista,
+                Inserta_lMatRevalidadas_Encontradas(row("clave_materia_revalidada").ToString(), clave_materia, EDOMATERIAS.REVALIDADA_AUTORIZADA, lista,
                                                     Busca_ClaveTipoMateria(clave_materia, list_materias), ultimoPlan, False)
                 encontro = True
             Next

@@ -150,9 +150,10 @@ Public Class ForAll
     End Sub
 
     ''' <summary>
-    ''' Fallback search of a revalidation in the plan's revalidations: rows whose taken subject is
-    ''' clave_materia, of the student's plan (or one of lplanes), whose new subject is in the plan
-    ''' table. Electives (types 4, 6, 7) go to the electives list. Sets encontro and the modality.
+    ''' Fallback search of a revalidation in the plan's revalidations: rows that revalidate the plan
+    ''' subject clave_materia (in the plan table), of the student's plan (or one of lplanes); each
+    ''' subject taken that revalidates it is added (Clave) under it (CLaveRevalidada). Electives
+    ''' (types 4, 6, 7) go to the electives list. Sets encontro and the modality.
     ''' </summary>
     Public Sub BuscaMateriaRevalidada(ByVal list_matrevalidadas As ArrayList, ByVal clave_materia As String, ByVal plan As Short, ByVal carrera As String,
                                       ByRef encontro As Boolean, ByRef modalidad As TIPO_MODALIDAD_PRE, ByVal edo As EDOMATERIAS,
@@ -162,7 +163,7 @@ Public Class ForAll
         encontro = False
         If list_matrevalidadas Is Nothing Then Exit Sub
         For Each rev As MAT_REVALIDADAA In list_matrevalidadas
-            If rev.MateriaLlevada <> clave_materia Then Continue For
+            If rev.MateriaRevalidada <> clave_materia Then Continue For
             If rev.Plan <> plan AndAlso (lplanes Is Nothing OrElse Not lplanes.Cast(Of Object).Any(Function(p) CShort(p) = rev.Plan)) Then Continue For
             If DT_Plan IsNot Nothing AndAlso DT_Plan.Select("clave_materia = " & CLng(rev.MateriaRevalidada)).Length = 0 Then Continue For
             If {TIPOS_MATERIAS.ELECTIVA, TIPOS_MATERIAS.ELECTIVA_LIBRE, TIPOS_MATERIAS.ELECTIVA_PROFESIONAL}.Contains(CType(rev.TipoMateria, TIPOS_MATERIAS)) Then

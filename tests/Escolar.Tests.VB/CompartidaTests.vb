@@ -138,7 +138,8 @@ Public Class CompartidaTests
             Assert.True(encontro)
             Assert.Equal(ForAll.TIPO_MODALIDAD_PRE.REVALIDACION, modalidad)
             Dim rev As ForAll.MAT_REV_USADAA = lista(0)
-            Assert.Equal("9944", rev.CLaveRevalidada)
+            Assert.Equal("9944", rev.Clave)
+            Assert.Equal("9933", rev.CLaveRevalidada)
             Assert.Equal(ForAll.EDOMATERIAS.REVALIDADA_AUTORIZADA, rev.Estado)
             f.Busca_Materia_Autorizada("9931", "", encontro, modalidad, True, tercera, Ciclo, Carrera, 1, Nothing, Plan, Gen, Plan, False, noModificar, "",
                                        Nothing, Alumno, err, lista, Nothing, materias, "015", 1, 1, con, local, "S"c, 0)
@@ -268,23 +269,23 @@ Public Class CompartidaTests
         Assert.True(f.Existe_Materia_lmaterias_revalidadas("9902", rev, ForAll.EDOBUSCAPRE.NINGUNO))
         Assert.False(f.Existe_Materia_lmaterias_revalidadas("9999", rev, ForAll.EDOBUSCAPRE.NINGUNO))
 
-        ' Plan revalidations of the subject taken: only the plan given, only subjects the plan has;
-        ' electives go to their own list.
+        ' Plan revalidations of a plan subject: only the plan given; the subjects taken that revalidate
+        ' it, electives in their own list.
         Dim planDt = CType(Plan_Materias(9993, 9996)(0), DataRow).Table
         Dim delPlan As New ArrayList From {New ForAll.MAT_REVALIDADAA("9903", "9993", Plan, 1, False),
-                                           New ForAll.MAT_REVALIDADAA("9903", "9996", Plan, 6, False),
+                                           New ForAll.MAT_REVALIDADAA("9906", "9993", Plan, 6, False),
                                            New ForAll.MAT_REVALIDADAA("9903", "9997", Plan, 1, False),
-                                           New ForAll.MAT_REVALIDADAA("9903", "9993", 2000, 1, False)}
+                                           New ForAll.MAT_REVALIDADAA("9907", "9993", 2000, 1, False)}
         Dim encontro As Boolean
         Dim modalidad = ForAll.TIPO_MODALIDAD_PRE.NORMAL
         Dim normales As ArrayList = Nothing, electivas As ArrayList = Nothing
-        f.BuscaMateriaRevalidada(delPlan, "9903", Plan, Carrera, encontro, modalidad, ForAll.EDOMATERIAS.REVALIDADA, normales, Nothing, electivas, planDt, Nothing,
+        f.BuscaMateriaRevalidada(delPlan, "9993", Plan, Carrera, encontro, modalidad, ForAll.EDOMATERIAS.REVALIDADA, normales, Nothing, electivas, planDt, Nothing,
                                  ForAll.OPCION_PREINSCRIPCION.COMPLEMENTO)
         Assert.True(encontro)
         Assert.Equal(ForAll.TIPO_MODALIDAD_PRE.POR_REVALIDACION, modalidad)
-        Assert.Equal({"9993"}, normales.Cast(Of ForAll.MAT_REV_USADAA).Select(Function(r) r.CLaveRevalidada).ToArray())
-        Assert.Equal({"9996"}, electivas.Cast(Of ForAll.MAT_REV_USADAA).Select(Function(r) r.CLaveRevalidada).ToArray())
-        f.BuscaMateriaRevalidada(delPlan, "9904", Plan, Carrera, encontro, modalidad, ForAll.EDOMATERIAS.REVALIDADA, normales, Nothing, electivas, planDt, Nothing,
+        Assert.Equal({"9903>9993"}, normales.Cast(Of ForAll.MAT_REV_USADAA).Select(Function(r) r.Clave & ">" & r.CLaveRevalidada).ToArray())
+        Assert.Equal({"9906"}, electivas.Cast(Of ForAll.MAT_REV_USADAA).Select(Function(r) r.Clave).ToArray())
+        f.BuscaMateriaRevalidada(delPlan, "9997", Plan, Carrera, encontro, modalidad, ForAll.EDOMATERIAS.REVALIDADA, normales, Nothing, electivas, planDt, Nothing,
                                  ForAll.OPCION_PREINSCRIPCION.COMPLEMENTO)
         Assert.False(encontro)
     End Sub

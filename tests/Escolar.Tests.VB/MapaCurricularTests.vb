@@ -21,9 +21,9 @@ Public Class MapaCurricularTests
         Borrar()
         Ejecutar("INSERT INTO Facultad (id_dependencia, facultad, correo_soporte) VALUES ('X27', 'FACULTAD PRUEBA 027', 'soporte@facultad.example')")
         Ejecutar("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado, id_dependencia) VALUES ('X27', 'PRUEBA027', 'CARRERA PRUEBA 027', 'L', 'X27')")
-        Ejecutar("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion, creditos_obligatorios, creditos_optativos_cursar) VALUES ('X27', 9027, 0, 20, 0)")
+        Ejecutar("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion, orden_niveles, creditos_obligatorios, creditos_optativos_cursar) VALUES ('X27', 9027, 0, '1-3', 20, 0)")
         Ejecutar("INSERT INTO Alumnos (clave_unica, nombre, apellido_paterno, clave_carrera, clave_plan_estudios, generacion, correo) VALUES (@p0, 'ANA', 'PRUEBA', 'X27', 9027, 2024, 'ana027@facultad.example')", Alumno)
-        Dim materias = {({90271, "CALCULO", 1}), ({90272, "FISICA", 1}), ({90273, "QUIMICA", 1}), ({90274, "DIBUJO", 1}), ({90275, "ALGEBRA", 2}), ({90276, "TESIS", 4})}
+        Dim materias = {({90271, "CALCULO", 1}), ({90272, "FISICA", 1}), ({90273, "QUIMICA", 1}), ({90274, "DIBUJO", 1}), ({90275, "ALGEBRA", 2}), ({90276, "TESIS", 3})}
         For Each m In materias
             Ejecutar("INSERT INTO Materias (clave_materia, nombre, creditos) VALUES (@p0, @p1, 4)", m(0), "PRUEBA027 " & CStr(m(1)))
             Ejecutar("INSERT INTO MateriasxPlan (clave_carrera, clave_plan_estudios, area_especializacion, clave_materia, nivel, clave_area, clave_departamento, linea_conocimiento) VALUES ('X27', 9027, 0, @p0, @p1, 1, 1, @p2)",
@@ -39,6 +39,8 @@ Public Class MapaCurricularTests
             Ejecutar("INSERT INTO Grupos (clave_ciclo_escolar, periodo, clave_materia, clave_grupo, rpe_profesor, cupo, inscritos) VALUES (@p0, @p1, @p2, 'A01', 1, 1, 1), (@p0, @p1, @p2, 'B01', 1, 30, 0)", Ciclo, Periodo, m)
         Next
         Ejecutar("INSERT INTO PagosInscripcion (clave_unica, clave_ciclo_escolar, periodo, numero_pago) VALUES (@p0, @p1, @p2, 'P027')", Alumno, Ciclo, Periodo)
+        ' 90277, outside the plan, may be taken instead of 90272.
+        Ejecutar("INSERT INTO Materias (clave_materia, nombre, creditos) VALUES (90277, 'PRUEBA027 FISICA MODERNA', 4)")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -51,12 +53,14 @@ Public Class MapaCurricularTests
         Ejecutar("DELETE FROM MotivoAsuntoAutorizacionAlumnos WHERE id_autorizacion IN (SELECT id_autorizacion FROM AutorizacionAlumnos WHERE clave_unica = @p0)", Alumno)
         Ejecutar("DELETE c FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno)
         Ejecutar("DELETE FROM EnvioCorreoCondicional WHERE correo = 'ana027@facultad.example'")
-        For Each t In {"Kardex", "AlumnosPre_Inscripciones", "Inscripciones", "AutorizacionAlumnos", "PagosInscripcion", "InscripcionxConsejoTecnico", "DatosCalificacionesEliminadas", "AlumnosRevisoKardex", "Alumnos"}
+        For Each t In {"Kardex", "AlumnosPre_Inscripciones", "Inscripciones", "AutorizacionAlumnos", "PagosInscripcion", "InscripcionxConsejoTecnico", "DatosCalificacionesEliminadas", "AlumnosRevisoKardex", "RevalidacionesTemporales", "Alumnos"}
             Ejecutar("DELETE FROM " & t & " WHERE clave_unica = @p0", Alumno)
         Next
         Ejecutar("DELETE FROM Grupos WHERE clave_ciclo_escolar = @p0", Ciclo)
-        Ejecutar("DELETE FROM MateriasxPlan WHERE clave_carrera = 'X27'")
-        Ejecutar("DELETE FROM Materias WHERE clave_materia BETWEEN 90271 AND 90276")
+        For Each t In {"MateriasxPlan", "MateriasRequisito", "materiasrevalidaciones"}
+            Ejecutar("DELETE FROM " & t & " WHERE clave_carrera = 'X27'")
+        Next
+        Ejecutar("DELETE FROM Materias WHERE clave_materia BETWEEN 90271 AND 90277")
         Ejecutar("DELETE FROM PlanesEstudios WHERE clave_carrera = 'X27'")
         Ejecutar("DELETE FROM CamposCalificacion WHERE clave_carrera = 'X27'")
         Ejecutar("DELETE FROM Carreras WHERE clave_carrera = 'X27'")
@@ -154,6 +158,11 @@ Public Class MapaCurricularTests
         Assert.Equal({"CAMBIAR DE GRUPO", "DAR DE BAJA"}, Menu(f, 90274).Select(Function(i) i.Text).ToArray())
         Assert.Empty(Menu(f, 90271))
         Assert.Empty(contestador.Avisos)
+        ' Enrolled in 90277, outside the plan, which the plan's revalidations take for 90272: 90272 is in course.
+        Ejecutar("INSERT INTO materiasrevalidaciones (clave_carrera, clave_plan_estudios, clave_materia, clave_materia_revalidada) VALUES ('X27', 9027, 90277, 90272)")
+        Ejecutar("INSERT INTO Inscripciones (clave_unica, clave_ciclo_escolar, periodo, clave_materia, clave_grupo, clave_carrera, clave_plan_estudios, generacion, edo_inscripcion, clave_materia_plan) VALUES (@p0, @p1, @p2, 90277, 'A01', 'X27', 9027, 2024, 2, 90277)", Alumno, Ciclo, Periodo)
+        f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90272))
     End Sub
 
     <Fact>
@@ -283,7 +292,7 @@ Public Class MapaCurricularTests
 
     <Fact>
     Public Sub El_ultimo_nivel_pide_los_creditos_que_valida_030()
-        ' Faculty 015 checks the credits of the last level (4): 20 mandatory less the last level's 4 asks 16.
+        ' Faculty 015 checks the credits of the last level (3): 20 mandatory less the last level's 4 asks 16.
         Ejecutar("INSERT IGNORE INTO Facultad (id_dependencia, facultad) VALUES ('015', 'FACULTAD PRUEBA 027')")
         Ejecutar("UPDATE Carreras SET id_dependencia = '015' WHERE clave_carrera = 'X27'")
         Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
@@ -301,14 +310,11 @@ Public Class MapaCurricularTests
     End Sub
 
     <Fact>
-    Public Sub Tercera_oportunidad_autorizada_se_preinscribe_y_entra_en_el_correo_condicional()
+    Public Sub Tercera_oportunidad_autorizada_se_preinscribe()
         Ejecutar("INSERT INTO InscripcionxConsejoTecnico (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, id_tipoCondicional, id_tipo_modalidad, rpe_autoriza) VALUES (@p0, 90275, @p1, @p2, 'X27', 9027, 2024, 3, 4, 1)", Alumno, Ciclo, Periodo)
         Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
         Elegir(f, 90275, "PRE-INSCRIBIR MATERIA")
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno).Rows(0)(0))
-        Contestador.Pulsar(CType(Campo(f, "bCorreo"), Button))
-        Application.DoEvents()
-        Assert.Contains("PRUEBA027 ALGEBRA", contestador.Correo)
         Assert.Empty(contestador.Avisos)
     End Sub
 
@@ -379,6 +385,87 @@ Public Class MapaCurricularTests
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
         Assert.Empty(contestador.Avisos)
     End Sub
+
+    <Fact>
+    Public Sub Una_materia_de_nivel_mayor_al_del_alumno_se_rechaza()
+        ' The student reached levels 1 and 2 (034), so he goes to level 3; 90272 is moved to level 4.
+        Ejecutar("UPDATE MateriasxPlan SET nivel = 4 WHERE clave_carrera = 'X27' AND clave_materia = 90272")
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
+        Assert.Contains("NO corresponde a tu NIVEL", contestador.Avisos.Single())
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90272", Alumno).Rows(0)(0))
+        ' With the council's authorization it is pre-enrolled.
+        Ejecutar("INSERT INTO InscripcionxConsejoTecnico (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, id_tipoCondicional, id_tipo_modalidad, rpe_autoriza) VALUES (@p0, 90272, @p1, @p2, 'X27', 9027, 2024, 4, 4, 1)", Alumno, Ciclo, Periodo)
+        Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
+        Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
+    End Sub
+
+    <Fact>
+    Public Sub Sin_requisitos_el_personal_puede_registrar_una_revalidacion()
+        ' 90272, failed once, requires 90273 (not passed).
+        Ejecutar("INSERT INTO Kardex (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, calificacion, numero_oportunidad, estado_materia) VALUES (@p0, 90272, '9026-9027', '01', 'X27', 9027, '5', 1, 'R')", Alumno)
+        Ejecutar("INSERT INTO MateriasRequisito (clave_carrera, clave_plan_estudios, clave_materia, clave_materia_requisito) VALUES ('X27', 9027, 90272, 90273)")
+        ' Answering No lists the missing requisites and records nothing.
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        contestador.Respuesta = "No"
+        Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
+        Assert.Equal("¿ Desea registrar alguna AUTORIZACIÓN o REVALIDACIÓN ?", contestador.Avisos(0))
+        Assert.Contains("PRUEBA027 QUIMICA", contestador.Avisos(1))
+        Assert.Null(contestador.Revalidaciones)
+        ' Answering Yes opens the revalidation dialog: the subject chosen is recorded for the period.
+        contestador.Avisos.Clear()
+        contestador.Respuesta = "Yes"
+        Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
+        Assert.NotNull(contestador.Revalidaciones)
+        Assert.Equal("Ahora es necesario que PRE-INSCRIBA la materia", contestador.Avisos.Last())
+        Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM RevalidacionesTemporales WHERE clave_unica = @p0 AND clave_materia_inscribir = 90272", Alumno).Rows(0)(0))
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90272", Alumno).Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Preinscribir_por_revalidacion_registra_la_materia_que_revalida()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Elegir(f, 90272, "PreInscribir por Revalidación")
+        Assert.Contains("no tiene REVALIDACIÓN autorizada", contestador.Avisos.Single())
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia <> 90273", Alumno).Rows(0)(0))
+        ' 90277 authorized in place of 90272 for the period: it is recorded under 90272.
+        Ejecutar("INSERT INTO RevalidacionesTemporales (clave_unica, clave_ciclo_escolar, periodo, clave_materia_inscribir, clave_materia_revalidada) VALUES (@p0, @p1, @p2, 90272, 90277)", Alumno, Ciclo, Periodo)
+        contestador.Avisos.Clear()
+        Elegir(f, 90272, "PreInscribir por Revalidación")
+        Assert.Contains("será revalidada por", contestador.Avisos.Single())
+        Dim pre = Ejecutar("SELECT clave_materia, clave_materia_revalidacion_normal FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia <> 90273", Alumno)
+        Assert.Equal("90277/90272", pre.Rows(0)(0).ToString() & "/" & pre.Rows(0)(1).ToString())
+        Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
+    End Sub
+
+    <Fact>
+    Public Sub La_materia_preinscrita_por_revalidacion_se_inscribe_con_la_que_revalida()
+        Ejecutar("INSERT INTO AlumnosPre_Inscripciones (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, autorizada, tipo_modalidad, clave_materia_revalidacion_normal) VALUES (@p0, 90277, @p1, @p2, 'X27', 9027, 2024, 1, 5, 90272)", Alumno, Ciclo, Periodo)
+        Ejecutar("INSERT INTO Grupos (clave_ciclo_escolar, periodo, clave_materia, clave_grupo, rpe_profesor, cupo, inscritos) VALUES (@p0, @p1, 90277, 'C01', 1, 30, 0)", Ciclo, Periodo)
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        contestador.Grupo = "C01"
+        Elegir(f, 90272, "INSCRIBIR MATERIA")
+        Assert.Equal({"C01"}, contestador.Grupos)
+        Assert.Equal("90272", Ejecutar("SELECT clave_materia_plan FROM Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90277", Alumno).Rows(0)(0).ToString())
+        Assert.Equal(ForAll.EDOMATERIAS.CURSANDO, Estado(f, 90272))
+        Assert.Empty(contestador.Avisos)
+    End Sub
+
+    <Fact>
+    Public Sub El_personal_ve_las_autorizaciones_del_consejo_y_el_correo_condicional_las_lista()
+        ' The student pre-enrolled 90275 with the council's authorization (third attempt).
+        Ejecutar("INSERT INTO InscripcionxConsejoTecnico (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, id_tipoCondicional, id_tipo_modalidad, rpe_autoriza) VALUES (@p0, 90275, @p1, @p2, 'X27', 9027, 2024, 3, 4, 1)", Alumno, Ciclo, Periodo)
+        Ejecutar("INSERT INTO AlumnosPre_Inscripciones (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, generacion, num_oportunidad) VALUES (@p0, 90275, @p1, @p2, 'X27', 9027, 2024, 3)", Alumno, Ciclo, Periodo)
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Dim lista = f.OwnedForms.Single(Function(o) TypeOf o Is FAutorizaciones)
+        Assert.Equal(1, CType(Campo(lista, "dgvAutorizaciones"), DataGridView).Rows.Count)
+        Contestador.Pulsar(CType(Campo(f, "bCorreo"), Button))
+        Application.DoEvents()
+        Assert.Contains("PRUEBA027 ALGEBRA", contestador.Correo)
+        ' Not in the enrolment.
+        f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        Assert.DoesNotContain(f.OwnedForms, Function(o) TypeOf o Is FAutorizaciones)
+    End Sub
 End Class
 
 ' Answers the dialogs the map opens, as a user would: message boxes are closed (text kept in Avisos);
@@ -386,7 +473,8 @@ End Class
 ' enrols; the grades window (its rows counted in Calificaciones) deletes its first row's grades, and the
 ' deletion dialog its ordinary final; FormCerrar gets the box or button named by Salida; the
 ' authorization dialog is accepted; the conditional-mail window's grid text is kept in Correo and it is
-' closed.
+' closed; a question is answered with the button named by Respuesta; the revalidation dialog gets its first
+' subject (those offered kept in Revalidaciones) and authorizes.
 Friend Class Contestador
     Implements IDisposable
 
@@ -398,6 +486,8 @@ Friend Class Contestador
     Public Salida As String = "chb_salir_guardando"
     Public Cierres As Integer
     Public Correo As String = ""
+    Public Respuesta As String = ""
+    Public Revalidaciones As String()
     Private ReadOnly reloj As New Timer With {.Interval = 50}
     Private ReadOnly vistas As New HashSet(Of Form)
     Private ReadOnly esperando As New HashSet(Of Form)
@@ -434,7 +524,13 @@ Friend Class Contestador
         Select Case f.GetType().Name
             Case "MessageBoxForm"
                 Avisos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                f.Close()
+                Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = Respuesta)
+                If boton IsNot Nothing Then Pulsar(boton) Else f.Close()
+            Case "FRevalidacionesVarias"
+                Dim lista = CType(f.GetType().GetField("lista", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), CheckedListBox)
+                Revalidaciones = lista.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
+                lista.SetItemChecked(0, True)
+                Pulsar(CType(f.GetType().GetField("bAutorizar", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button))
             Case "FGrupos"
                 Grupos = Hallar(Of ComboBox)(f, "ComboBox1").Items.Cast(Of Object)().Select(Function(g) g.ToString()).ToArray()
                 Hallar(Of ComboBox)(f, "ComboBox1").SelectedItem = Grupo
