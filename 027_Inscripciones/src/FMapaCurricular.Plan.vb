@@ -77,7 +77,12 @@ Partial Public Class FMapaCurricular
         Configura_ToolTip(True, obj_proceso_realizar)
         Dibuja_Materias()
         Buscar_MaxMateriasxDpto(lpos_dptos)
-        Dibuja_Areas()
+        ' A plan with no area order is headed by its departments (orden_departamentos) under COMPONENTES.
+        If Regresa_Orden_Areas() Is Nothing Then
+            Dibuja_Areas_Departamentos_Nueva(CType(Val(str_carrera), CARRERAS), New Point, New Point)
+        Else
+            Dibuja_Areas()
+        End If
         Configura_ToolTip(False, obj_proceso_realizar)
 
         lbCicloConsulta.Text = cicloEscolarInscripcion.Ciclo & " - " & cicloEscolarInscripcion.Periodo
@@ -235,7 +240,8 @@ Partial Public Class FMapaCurricular
     ''' <summary>
     ''' Creates the subject buttons on panel2: areas side by side (orden_areas or key order), inside
     ''' an area one column per line of knowledge, one row per level; records the x of each area
-    ''' and department for the headers.
+    ''' and department for the headers. With no area order the rows start below the department
+    ''' headers (y 34, 23 high) that Dibuja_Areas_Departamentos_Nueva draws.
     ''' </summary>
     Private Sub Dibuja_Materias()
         Dim dtMaterias As DataTable = DS_datosAlumno.Tables(1)
@@ -243,6 +249,7 @@ Partial Public Class FMapaCurricular
         Dim ancho_boton As Integer = CBotonMateria.ANCHO + ANCHO_AJUSTE
         Dim areas As New List(Of Short)
         Dim orden As ArrayList = Regresa_Orden_Areas()
+        Dim posy_inicial As Short = If(orden Is Nothing, 62S, 40S)
         If orden IsNot Nothing Then
             For Each a As String In orden
                 If a.Trim <> "" Then areas.Add(CShort(a))
@@ -271,7 +278,7 @@ Partial Public Class FMapaCurricular
             For Each r As DataRow In filas
                 Dim col As Integer = col_inicio + CInt(r("linea_conocimiento")) - linea_min
                 lpos_dptos = Inserta_lPos_Areas_o_Dptos(lpos_dptos, CShort(r("clave_departamento")), posx_inicial + col * ancho_boton, 0, False)
-                Crea_Materia(r, col, niveles.IndexOf(CShort(r("nivel"))), posx_inicial)
+                Crea_Materia(r, col, niveles.IndexOf(CShort(r("nivel"))), posx_inicial, posy_inicial)
             Next
             col_inicio += linea_max - linea_min + 1
         Next
@@ -279,7 +286,7 @@ Partial Public Class FMapaCurricular
     End Sub
 
     ''' <summary>One CBotonMateria for a row of the plan, added to Array_materias and panel2.</summary>
-    Private Sub Crea_Materia(ByVal r As DataRow, ByVal col As Integer, ByVal ren As Integer, ByVal posx_inicial As Integer)
+    Private Sub Crea_Materia(ByVal r As DataRow, ByVal col As Integer, ByVal ren As Integer, ByVal posx_inicial As Integer, ByVal posy_inicial As Short)
         Dim clave As String = r("clave_materia").ToString()
         Dim esta_autorizada As Short = 0
         Dim edo_inscripcion As EDO_INSCRIPCION
@@ -288,26 +295,19 @@ Partial Public Class FMapaCurricular
         Dim tipo_dibujo As String = str_carrera
         Dim boton As Button = Nothing
         Dim materia As New CBotonMateria(CShort(r("clave_area")), CShort(r("nivel")), r("nombre").ToString(), CShort(r("horas")), CShort(r("creditos")), CInt(clave), tipo,
-                                         CShort(posx_inicial), 40S, CShort(col), CShort(ren), edo, CShort(r("clave_tipo")), str_clave_grado, ALTO_AJUSTE, ANCHO_AJUSTE, "",
+                                         CShort(posx_inicial), posy_inicial, CShort(col), CShort(ren), edo, CShort(r("clave_tipo")), str_clave_grado, ALTO_AJUSTE, ANCHO_AJUSTE, "",
                                          tipo_dibujo, esta_autorizada, edo_inscripcion, CShort(r("clave_departamento")), ELECTIVA_LIBRE.NO_ELECTIVA_LIBRE, aplica_regularizacion <> 0, 0)
         materia.Crea_Boton_Materia(materia, "", tipo_dibujo, boton, True, str_clave_grado, bandera_preinscritas_autorizadas, esta_autorizada, bandera_periodo_preinscripcion,
                                    edo_inscripcion, EDO_INSCRIPCION.EN_NINGUNO, str_facultad, CShort(r("clave_area")), lniveles_largos, SEPARACION_Y, intercambiar_niveles = -1, edo)
         materia.Asigna_Tipo_Materia_Dibujo(tipo_dibujo)
         materia.Asigna_Edo_Inscripcion(edo_inscripcion)
-        boton.BackColor = Regresa_Color_Departamento(CShort(r("clave_departamento")))
+        boton.BackColor = col_fondo(Regresa_Indice_Carrera_EstructuraColores(CType(Val(str_carrera), CARRERAS)), CShort(r("nivel"))).col_fondo
         AddHandler boton.MouseDown, AddressOf Boton_Materia_MouseDown
         AddHandler boton.Click, AddressOf Boton_Materia_Click
         ToolTip_info.SetToolTip(boton, r("nombre").ToString() & vbCrLf & RegresaTextoEstadoMateria(edo))
         panel2.Controls.Add(boton)
         Array_materias.Add(materia)
     End Sub
-
-    ''' <summary>Background of a department (table 11, "RRR,GGG,BBB"); white when it has none.</summary>
-    Private Function Regresa_Color_Departamento(ByVal dpto As Short) As Color
-        Dim fondo As Color = Color.White, letra As Color = Color.White
-        Regresa_Colores_Departamento(dpto, fondo, letra)
-        Return fondo
-    End Function
 
     ''' <summary>
     ''' Right button on a subject: it becomes the selected subject (the fields the processes read)
