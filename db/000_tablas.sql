@@ -70,7 +70,8 @@ CREATE TABLE IF NOT EXISTS AutorizacionAlumnos (
   -- 0 none, 1 by revalidation, others a kind of elective (TiposElectiva).
   id_tipo_electiva INT NULL,
   autorizo VARCHAR(50) NULL,
-  grupo_saturado BIT NOT NULL DEFAULT 0,
+  -- 1 when the request was for a full group (FSolicitudAutorizaciones), NULL otherwise.
+  grupo_saturado BIT NULL,
   justificacion_rechazo VARCHAR(300) NULL,
   orden_sobrecupo INT NULL,
   solicito VARCHAR(50) NULL,

@@ -137,7 +137,8 @@ END //
 
 CREATE OR REPLACE PROCEDURE Consulta_Solicitudes_Autorizacion(IN clave_unica INT, IN ciclo CHAR(9), IN periodo CHAR(2))
 BEGIN
-  SELECT a.clave_materia_plan, a.clave_materia_solicitud, a.clave_grupo AS clave_Grupo, a.id_autorizacion
+  SELECT a.clave_materia_plan, a.clave_materia_solicitud, a.clave_grupo AS clave_Grupo, a.id_autorizacion, a.id_asunto,
+         a.fecha_autorizacion, a.grupo_saturado
     FROM AutorizacionAlumnos a
    WHERE a.clave_unica = clave_unica AND a.clave_ciclo_escolar = ciclo AND a.periodo = periodo;
 END //
@@ -254,6 +255,15 @@ BEGIN
      WHERE g.clave_materia = clave_materia AND g.clave_grupo IN (clave_grupo, v_anterior) AND g.clave_ciclo_escolar = ciclo AND g.periodo = periodo;
     SELECT 1 AS resultado;
   END IF;
+END //
+
+-- The state of an enrolment row (a request of process 6 dropped back to requested). 1 done, 0 no such row.
+CREATE OR REPLACE PROCEDURE Actualiza_Edo_Inscripcion(IN clave_unica INT, IN clave_materia INT, IN ciclo CHAR(9), IN periodo CHAR(2),
+    IN carrera CHAR(3), IN plan INT, IN generacion INT, IN edo_inscripcion INT)
+BEGIN
+  UPDATE Inscripciones i SET i.edo_inscripcion = edo_inscripcion WHERE i.clave_unica = clave_unica AND i.clave_materia = clave_materia
+     AND i.clave_ciclo_escolar = ciclo AND i.periodo = periodo;
+  SELECT IF(ROW_COUNT() > 0, 1, 0) AS resultado;
 END //
 
 -- Alta request: recorded as an enrolment in state 8 (SIN_INSCRIBIR) in group 000. 1 done, 11 already requested.

@@ -9,7 +9,7 @@ CREATE TABLE IF NOT EXISTS MotivoAsuntoAutorizacionAlumnos (
   id_motivo INT NOT NULL,
   id_asunto INT NOT NULL,
   clave_grupo VARCHAR(3) NULL,
-  grupo_saturado BIT NOT NULL DEFAULT 0
+  grupo_saturado BIT NULL
 );
 
 -- Partial grades of a subject in a period (numero_parcial 1..6).
@@ -113,10 +113,10 @@ BEGIN
            id_tipo_modalidad, clave_materia_antes, grupo_saturado, solicitud_fuera_fechas)
     VALUES (clave_unica, clave_carrera, generacion, clave_plan_estudios, clave_ciclo_escolar, periodo, fecha_autorizacion, solicito, NULLIF(autorizo, ''),
             clave_materia_plan, clave_materia_solicitud, clave_grupo, observaciones, id_asunto, id_motivo, id_tipo_electiva, id_tipo_modalidad,
-            NULLIF(clave_materia_antes, -1), COALESCE(grupo_saturado, 0), COALESCE(SolicitudFueraFechas, 0));
+            NULLIF(clave_materia_antes, -1), NULLIF(grupo_saturado, 0), COALESCE(SolicitudFueraFechas, 0));
     SET v_id = LAST_INSERT_ID();
     INSERT INTO MotivoAsuntoAutorizacionAlumnos (id_autorizacion, id_motivo, id_asunto, clave_grupo, grupo_saturado)
-    VALUES (v_id, id_motivo, id_asunto, clave_grupo, COALESCE(grupo_saturado, 0));
+    VALUES (v_id, id_motivo, id_asunto, clave_grupo, NULLIF(grupo_saturado, 0));
     SELECT 'N' AS estado, v_id AS id_autorizacion, LAST_INSERT_ID() AS idAsuntoXautorizacion;
   END IF;
 END //
@@ -126,7 +126,7 @@ CREATE OR REPLACE PROCEDURE Inserta_Motivo_Asunto_AutorizacionesAlumnos(IN id_au
     IN clave_grupo CHAR(3), IN grupo_saturado BIT, OUT idAsuntoXautorizacionRet BIGINT)
 BEGIN
   INSERT INTO MotivoAsuntoAutorizacionAlumnos (id_autorizacion, id_motivo, id_asunto, clave_grupo, grupo_saturado)
-  VALUES (id_autorizacion, id_motivo, id_asunto, clave_grupo, COALESCE(grupo_saturado, 0));
+  VALUES (id_autorizacion, id_motivo, id_asunto, clave_grupo, NULLIF(grupo_saturado, 0));
   SET idAsuntoXautorizacionRet = LAST_INSERT_ID();
   SELECT 1 AS resultado;
 END //

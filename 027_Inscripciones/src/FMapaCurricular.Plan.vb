@@ -306,6 +306,8 @@ Partial Public Class FMapaCurricular
                                    edo_inscripcion, EDO_INSCRIPCION.EN_NINGUNO, str_facultad, CShort(r("clave_area")), lniveles_largos, SEPARACION_Y, intercambiar_niveles = -1, edo)
         materia.Asigna_Tipo_Materia_Dibujo(tipo_dibujo)
         materia.Asigna_Edo_Inscripcion(edo_inscripcion)
+        ' A free elective carries its kind (table 14, by the subject's name).
+        If CShort(r("clave_tipo")) = TIPOS_MATERIAS.ELECTIVA_LIBRE Then materia.Asigna_Tipo_Electiva_libre(RegresaTipoElectivaLibre(DS_datosAlumno.Tables(14), r("nombre").ToString()))
         boton.BackColor = col_fondo(Regresa_Indice_Carrera_EstructuraColores(CType(Val(str_carrera), CARRERAS)), CShort(r("nivel"))).col_fondo
         AddHandler boton.MouseDown, AddressOf Boton_Materia_MouseDown
         AddHandler boton.Click, AddressOf Boton_Materia_Click
@@ -345,6 +347,10 @@ Partial Public Class FMapaCurricular
         If proceso = PROCESO_REALIZAR.PREINSCRITO AndAlso CM_boton_Der.Items.Count = 1 AndAlso tsm_menu_proceso.Text = "" Then
             ' Students and users outside the staff groups get the single process item.
             CM_boton_Der.Items(0).Text = Mostrar_Mensaje_MenuContextualxUsuario(edo_menu, proceso, obj_usuarios, mensaje, obj_edo_inscripcion_insertado, obj_proceso_final_realizar, tsm_menu_proceso, tipo_inscripcion)
+        End If
+        If proceso = PROCESO_REALIZAR.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD Then
+            ' Its requests: alta of a subject without attempts, baja of an approved one.
+            CM_boton_Der.Items(0).Text = Mostrar_Mensaje_MenuContextualxUsuario(estadoMateria, proceso, obj_usuarios, mensaje, obj_edo_inscripcion_insertado, obj_proceso_final_realizar, tsm_menu_proceso, tipo_inscripcion)
         End If
         If proceso = PROCESO_REALIZAR.INSCRITO AndAlso estadoMateria = EDOMATERIAS.CURSANDO Then
             CM_boton_Der = Inserta_CM_boton_Der(CM_boton_Der, "DAR DE BAJA", Color.DarkRed, 1)
@@ -392,7 +398,7 @@ Partial Public Class FMapaCurricular
                                                                           SqlConnection, str_clave, area_especializacion, str_usuario, str_grupos, obj_proceso_realizar, Me,
                                                                           departamento, nivelServicioSocial, nivel_preinscrita, If(IsDBNull(parciales), 0S, CShort(parciales)),
                                                                           str_usuario, CShort(generacion), aplicacion_alumnos, str_clave_grado, str_facultad, materia_preinscrita,
-                                                                          DT_Ingles, False, clave_tipo_materiaGG)
+                                                                          DT_Ingles, RegresaDatoxFiltro(DS_datosAlumno.Tables(1), clave), clave_tipo_materiaGG)
         calificaciones.Dispose()
         If recargar <> 1 Then Exit Sub
         Carga_Kardex()
@@ -421,6 +427,7 @@ Partial Public Class FMapaCurricular
         clave_materia_inscribir_preinscribir = clave
         materia_preinscrita = Compartida.Busca_Nombre_Materia2(clave, list_materias)
         tipo_materia_preinscrita = materia.Regresa_TipoMateria
+        idElectivaLibre = materia.Regresa_Tipo_Electiva_Libre
         estadoMateria = materia.Regresa_EdoMateria
         obj_edo_inscripcion_insertado = materia.Regresa_Edo_Inscripcion
     End Sub
@@ -486,11 +493,14 @@ Partial Public Class FMapaCurricular
         Cambia_Edo_Materia(materia, clave, list_matrequisito, edo, aut, edo_ins, lniveles_largos, edo_defecto)
     End Sub
 
-    ''' <summary>The enrolment state of the subject in the button and in the enrolled list.</summary>
+    ''' <summary>The enrolment state of the subject in the button, its enrolment row (Actualiza_Edo_Inscripcion) and the enrolled list.</summary>
     Private Sub ActualizaMateria_Edo_Inscripcion(ByVal clave As String, ByVal edo_inscripcion As EDO_INSCRIPCION, ByVal edoMateriaOriginal As EDOMATERIAS)
         Dim indice As Short = 0
         Dim materia As CBotonMateria = Regresa_ObjMateria(clave, indice)
         If materia IsNot Nothing Then materia.Asigna_Edo_Inscripcion(edo_inscripcion)
+        Dim parametros As List(Of SqlParameter) = Parametros_Materia(clave)
+        parametros.Add(New SqlParameter("@edo_inscripcion", SqlDbType.Int) With {.Value = edo_inscripcion})
+        Ejecuta_Escalar("Actualiza_Edo_Inscripcion", parametros)
         If list_matinscritas Is Nothing Then Exit Sub
         For i As Integer = 0 To list_matinscritas.Count - 1
             Dim ins As MAT_INSCRITAA = list_matinscritas(i)
@@ -586,11 +596,18 @@ Partial Public Class FMapaCurricular
     End Function
 
     ''' <summary>
-    ''' Closing with the window's X when no exit item was used asks FormCerrar: save, don't save
-    ''' (the two items of ts_salir) or stay.
+    ''' Leaving the map: the pre-enrolments staff changed (Regresa_Hubo_Cambios_Materias_PreInscritas,
+    ''' against those at load) are shown as the map is left. With the window's X an unchanged map
+    ''' is left; a changed one asks FormCerrar: save, don't save (the two items of ts_salir) or stay.
     ''' </summary>
     Private Sub FMapaCurricular_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If band_salio_boton OrElse bandera_cerrar_datos_no_encontrados OrElse e.CloseReason <> CloseReason.UserClosing OrElse str_clave = "" Then Exit Sub
+        If bandera_cerrar_datos_no_encontrados OrElse e.CloseReason <> CloseReason.UserClosing OrElse str_clave = "" Then Exit Sub
+        Dim cambios As String = Regresa_Hubo_Cambios_Materias_PreInscritas(list_mat_preinscritas, list_mat_preinscritas_inicial, hubo_cambios)
+        If band_salio_boton Then
+            If hubo_cambios = 1 AndAlso Validar_Grupos(str_grupos) Then MessageBox.Show(cambios, "CAMBIOS", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        If hubo_cambios = 0 Then Exit Sub
         Dim estado As ESTADO_GUARDAR = ESTADO_GUARDAR.REGRESAR
         FCERRAR = New FormCerrar
         FCERRAR.Muestra_Dialogo_Cerrar(estado, True)

@@ -23,7 +23,7 @@ Partial Public Class FMapaCurricular
 
         If objFSolicitudAutorizaciones IsNot Nothing AndAlso objFSolicitudAutorizaciones.noInsertarParaAutorizaciones Then
             Dim clave As String = If(claveMateriaSeleccionadaAutorizaciones <> "", claveMateriaSeleccionadaAutorizaciones, clave_materia_inscribir_preinscribir)
-            claveGrupoAutorizaciones = Selecciona_Grupo(clave, False)
+            claveGrupoAutorizaciones = Selecciona_Grupo(clave, False, objFSolicitudAutorizaciones)
             Exit Sub
         End If
 
@@ -44,13 +44,23 @@ Partial Public Class FMapaCurricular
             Case TIPOS_PROCESOS.PREINSCRIBIR
                 PreInscribe_Materia(TIPO_MODALIDAD_PRE.NORMAL)
             Case TIPOS_PROCESOS.BAJA
-                If obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION Then Elimina_PreInscripcion() Else Baja_Materia()
+                If obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION Then
+                    Elimina_PreInscripcion()
+                ElseIf obj_proceso_realizar = PROCESO_REALIZAR.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD Then
+                    Solicita_BAJA(obj_proceso_realizar, estadoMateria)
+                Else
+                    Baja_Materia()
+                End If
             Case TIPOS_PROCESOS.INSCRIBIR
                 Inscribe_Materia()
             Case TIPOS_PROCESOS.CAMBIO_GRUPO
                 Cambia_Grupo()
             Case TIPOS_PROCESOS.SOLICITAR_ALTA
-                Solicita_Alta()
+                If obj_proceso_realizar = PROCESO_REALIZAR.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD Then
+                    Solicitad_ALTA(obj_proceso_realizar, CShort(str_plan), CShort(generacion), estadoMateria)
+                Else
+                    Solicita_Alta()
+                End If
         End Select
     End Sub
 
@@ -85,6 +95,16 @@ Partial Public Class FMapaCurricular
                     proceso_final = PROCESO_FINAL_REALIZAR.VERIFICAR_INS_PRE
                     obj_tipo_proceso = TIPOS_PROCESOS.PREINSCRIBIR : mensaje = "PRE-INSCRIBIR MATERIA"
             End Select
+        ElseIf proceso = PROCESO_REALIZAR.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD Then
+            ' Subjects without attempts are requested (Solicitad_ALTA); an approved request may be
+            ' dropped back to requested (Solicita_BAJA).
+            proceso_final = PROCESO_FINAL_REALIZAR.INSCRIBIR_MATERIAS_ALUMNO
+            If edo_inscripcion = EDO_INSCRIPCION.Aprovada Then
+                obj_tipo_proceso = TIPOS_PROCESOS.BAJA : mensaje = "SOLICITAR BAJA"
+            ElseIf Not {EDOMATERIAS.APROBADA_1, EDOMATERIAS.APROBADA_2, EDOMATERIAS.APROBADA_3, EDOMATERIAS.CURSANDO, EDOMATERIAS.PENDIENTE}.Contains(edo) AndAlso
+                   Not {EDO_INSCRIPCION.SIN_INSCRIBIR, EDO_INSCRIPCION.Solicitada}.Contains(edo_inscripcion) Then
+                obj_tipo_proceso = TIPOS_PROCESOS.SOLICITAR_ALTA : mensaje = "SOLICITAR ALTA"
+            End If
         End If
         Return mensaje
     End Function
@@ -127,7 +147,6 @@ Partial Public Class FMapaCurricular
         list_mat_preinscritas.Add(New MAT_PRE_INSCRITAA(clave_preinscribir, clave_preinscribir, modalidad, 0, CShort(oportunidad), idElectivaLibre, area))
         Inserta_lMateriasPre_Inscritas(list_mat_preinscritas, CShort(list_mat_preinscritas.Count - 1), clave, 0)
         list_mat_preinscritasxsesion.Add(clave)
-        hubo_cambios = 1
         Cambia_Edo_Materia_PRE_INS(EDOMATERIAS.PRE_INSCRITA, clave, str_carrera, nivel_preinscrita, list_matrequisito, tipo_materia_preinscrita,
                                    obj_edo_inscripcion_insertado:=EDO_INSCRIPCION.PREINSCRITA, str_facultad:=str_facultad, edoMateriaOriginal:=estadoMateria)
     End Sub
@@ -192,7 +211,6 @@ Partial Public Class FMapaCurricular
         For i As Integer = list_mat_preinscritas.Count - 1 To 0 Step -1
             If CType(list_mat_preinscritas(i), MAT_PRE_INSCRITAA).ClaveMateria = clave Then list_mat_preinscritas.RemoveAt(i)
         Next
-        hubo_cambios = 1
         Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
     End Sub
 
@@ -224,7 +242,6 @@ Partial Public Class FMapaCurricular
         Select Case Ejecuta_Escalar("Inscribe_Materia_Alumno", parametros)
             Case 1
                 obj_tipo_proceso = TIPOS_PROCESOS.INSCRIBIR
-                hubo_cambios = 1
                 If clave_inscribir <> clave Then
                     Compartida.Inserta_lMatRevalidadas_Encontradas(clave_inscribir, clave, EDOMATERIAS.REVALIDADAS_SIN_AUTORIZAR, list_mat_revalidadas_encontrada,
                                                                    CShort(tipo_materia_preinscrita), CShort(int_ultimo_plan), False)
@@ -260,7 +277,6 @@ Partial Public Class FMapaCurricular
                                                          ins.Regresa_TipoMateria_PreInscrita, ins.Regresa_Edo_Inscripcion, ins.Regresa_Paquete, grupo, ins.Regresa_ClaveTipoMateria)
             End If
         Next
-        hubo_cambios = 1
         MessageBox.Show("Se cambió al grupo " & grupo, "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
@@ -272,7 +288,6 @@ Partial Public Class FMapaCurricular
             Exit Sub
         End If
         list_matinscritas = Compartida.Cambiar_Edo_Inscripcion_List_Mat_Inscritas(list_matinscritas, clave, TIPOS_PROCESOS.BAJA, clave_materia_preinscrita, list_mat_revalidadas_encontrada)
-        hubo_cambios = 1
         Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
     End Sub
 
@@ -292,9 +307,11 @@ Partial Public Class FMapaCurricular
 
     ''' <summary>
     ''' The groups of the subject in the inscription period (Consulta_Grupos_Materia) in FGrupos;
-    ''' only_ver just shows them. A full group is not accepted. "" when none is chosen.
+    ''' only_ver just shows them. A full group is taken for a request (the dialog records it as
+    ''' saturated) or when the student's authorized request was for it (Amplia_Grupo_Saturado);
+    ''' otherwise it is refused. "" when none is chosen.
     ''' </summary>
-    Private Function Selecciona_Grupo(ByVal clave As String, ByVal solo_ver As Boolean) As String
+    Private Function Selecciona_Grupo(ByVal clave As String, ByVal solo_ver As Boolean, Optional ByVal solicitud As FSolicitudAutorizaciones = Nothing) As String
         Dim p As New List(Of SqlParameter) From {
             New SqlParameter("@clave_materia", SqlDbType.Int) With {.Value = CInt(clave)},
             New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
@@ -312,10 +329,38 @@ Partial Public Class FMapaCurricular
         If solo_ver OrElse grupo = "" Then Return ""
         Dim fila() As DataRow = dt.Select("clave_grupo = '" & grupo.Replace("'", "") & "'")
         If fila.Length > 0 AndAlso CInt(fila(0)("inscritos")) >= CInt(fila(0)("cupo")) Then
-            MessageBox.Show("El grupo " & grupo & " está LLENO", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Return ""
+            If solicitud IsNot Nothing Then
+                solicitud.grupoSaturado = True
+            ElseIf Not Amplia_Grupo_Saturado(clave, grupo) Then
+                MessageBox.Show("El grupo " & grupo & " está LLENO", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return ""
+            End If
         End If
         Return grupo
+    End Function
+
+    ''' <summary>
+    ''' True when the full group grew by one place (ValidaIncrementaCapacidadesGrupo_BD, common when
+    ''' the group's subject is of another career: Buscar_Carrera_Plan_BD) because the student's
+    ''' request for that group was authorized (RegresaNumeroAutorizacionesxMateria) and was made
+    ''' for it saturated (ValidaRequisitoAmpliarGrupo).
+    ''' </summary>
+    Private Function Amplia_Grupo_Saturado(ByVal clave As String, ByVal grupo As String) As Boolean
+        Dim solicitudes As DataTable = Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
+                                                     New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
+                                                     New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo}).Tables(0)
+        Dim del_grupo As DataTable = solicitudes.Clone()
+        For Each r As DataRow In solicitudes.Select("clave_Grupo = '" & grupo.Replace("'", "") & "'")
+            del_grupo.ImportRow(r)
+        Next
+        If RegresaNumeroAutorizacionesxMateria(del_grupo, clave_materia_preinscrita, clave, False, New ArrayList) = 0 OrElse
+           Not ValidaRequisitoAmpliarGrupo(del_grupo, clave_materia_preinscrita, clave) Then Return False
+        Dim msgError As String = "", carrera As String = str_carrera, plan As String = str_plan
+        Buscar_Carrera_Plan_BD(clave, grupo, msgError, SqlConnection, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, carrera, plan)
+        msgError = ""
+        If ValidaIncrementaCapacidadesGrupo_BD(clave, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, SqlConnection, grupo, msgError, carrera, carrera <> str_carrera) Then Return True
+        If msgError <> "" Then MessageBox.Show(msgError, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Return False
     End Function
 
     ''' <summary>The keys of the student, period and subject every process procedure takes.</summary>

@@ -204,7 +204,8 @@ namespace Inserta_Kardex_Directo
 {
     /// <summary>
     /// Direct insert of a grade in the kardex: the grades dataset FMatxCalif shows, with a row the
-    /// user fills (ciclo, periodo, grade, exam type) added to its finals table (4) on Aceptar.
+    /// user fills (ciclo, periodo, grade, exam type) added to its finals table (4) on Aceptar; a
+    /// grade in letters only for a subject that accepts them (aceptaLiterales).
     /// MuestraDialogo gives the dataset back; actualizar tells whether a row was added.
     /// </summary>
     public class FInsertaKardexDirecto : Form
@@ -226,7 +227,15 @@ namespace Inserta_Kardex_Directo
             panel.Controls.AddRange(new Control[] { new Label { Text = "Ciclo" }, tbCiclo, new Label { Text = "Periodo" }, tbPeriodo,
                 new Label { Text = "Calificación" }, tbCalificacion, new Label { Text = "Tipo de examen" }, tbTipoExamen, bAceptar });
             Controls.Add(panel);
-            bAceptar.Click += (s, e) => { acepto = true; Close(); };
+            bAceptar.Click += (s, e) =>
+            {
+                if (!aceptaLiterales && !decimal.TryParse(tbCalificacion.Text, out _))
+                {
+                    MessageBox.Show("La materia no acepta calificaciones con letra", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+                    return;
+                }
+                acepto = true; Close();
+            };
         }
 
         public DataSet MuestraDialogo(DataSet calificaciones, Form padre, ref bool actualizar)

@@ -65,6 +65,7 @@ Public Class MapaCurricularTests
         Ejecutar("DELETE FROM CamposCalificacion WHERE clave_carrera = 'X27'")
         Ejecutar("DELETE FROM Carreras WHERE clave_carrera = 'X27'")
         Ejecutar("DELETE FROM Facultad WHERE id_dependencia IN ('X27', '015') AND facultad LIKE '%PRUEBA 027'")
+        Ejecutar("DELETE FROM TiposElectiva WHERE id_tipo_electiva = 9027")
     End Sub
 
     Private Shared Function Ejecutar(sql As String, ParamArray valores As Object()) As DataTable
@@ -167,10 +168,17 @@ Public Class MapaCurricularTests
 
     <Fact>
     Public Sub Preinscribir_una_materia_la_registra_y_la_dibuja_preinscrita()
+        ' 90276 is a free elective of the kind whose name holds its own.
+        Ejecutar("INSERT INTO TiposElectiva (id_tipo_electiva, nombre) VALUES (9027, 'ELECTIVA LIBRE PRUEBA027 TESIS')")
+        Ejecutar("UPDATE MateriasxPlan SET clave_tipo_materia = 6 WHERE clave_carrera = 'X27' AND clave_materia = 90276")
         Dim f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Elegir(f, 90276, "PRE-INSCRIBIR MATERIA")
         Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90272 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
         Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
+        ' The elective's kind is recorded with it, and not with the next subject.
+        Dim electivas = Ejecutar("SELECT clave_materia, id_tipo_electiva FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia IN (90272, 90276) ORDER BY clave_materia", Alumno)
+        Assert.Equal("90272/0 90276/9027", String.Join(" ", electivas.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & "/" & r(1).ToString())))
         Assert.Empty(contestador.Avisos)
     End Sub
 
@@ -370,8 +378,15 @@ Public Class MapaCurricularTests
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
         Ejecutar("DELETE FROM AlumnosRevisoKardex WHERE clave_unica = @p0", Alumno)
 
-        ' In a pre-enrolment the window's X asks staff how to leave: stay, then leave saving.
+        ' The window's X leaves an unchanged map as it is.
         f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        f.Close()
+        Application.DoEvents()
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+        Assert.Equal(0, contestador.Cierres)
+        ' Where staff pre-enrolled, it asks how to leave: stay, then leave saving, which shows the change.
+        f = Abrir(ForAll.PROCESO_CALENDARIO.PREINSCRIPCION)
+        Elegir(f, 90272, "PRE-INSCRIBIR MATERIA")
         contestador.Salida = "b_cancelar"
         f.Close()
         Application.DoEvents()
@@ -383,7 +398,8 @@ Public Class MapaCurricularTests
         Assert.Equal(2, contestador.Cierres)
         Assert.True(f.IsDisposed OrElse Not f.Visible)
         Assert.Equal(1, Ejecutar("SELECT COUNT(*) FROM AlumnosRevisoKardex WHERE clave_unica = @p0 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows(0)(0))
-        Assert.Empty(contestador.Avisos)
+        Assert.Contains("MATERIAS PREINSCRITAS POR EL COORDINADOR", contestador.Avisos.Single())
+        Assert.Contains("PRUEBA027 FISICA", contestador.Avisos.Single())
     End Sub
 
     <Fact>
@@ -466,6 +482,54 @@ Public Class MapaCurricularTests
         f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
         Assert.DoesNotContain(f.OwnedForms, Function(o) TypeOf o Is FAutorizaciones)
     End Sub
+
+    <Fact>
+    Public Sub Sin_oportunidad_se_solicitan_altas_y_bajas()
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD)
+        Assert.Empty(Menu(f, 90271))
+        Elegir(f, 90272, "SOLICITAR ALTA")
+        Assert.Contains("Solicitada como Alta", contestador.Avisos.Single())
+        Assert.Equal("000/" & CInt(ForAll.EDO_INSCRIPCION.SIN_INSCRIBIR), Grupo(90272))
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90272", Alumno).Rows(0)(0))
+        ' Once approved, its baja is requested: back to requested.
+        Ejecutar("UPDATE Inscripciones SET edo_inscripcion = @p1 WHERE clave_unica = @p0 AND clave_materia = 90272", Alumno, CInt(ForAll.EDO_INSCRIPCION.Aprovada))
+        f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION_MATERIAS_NO_OPORTUNIDAD)
+        Elegir(f, 90272, "SOLICITAR BAJA")
+        Assert.Equal("000/" & CInt(ForAll.EDO_INSCRIPCION.Solicitada), Grupo(90272))
+    End Sub
+
+    <Fact>
+    Public Sub El_grupo_lleno_se_amplia_para_una_solicitud_autorizada_de_grupo_saturado()
+        ' An authorized request of 90273 in A01 (full), not made as a saturated group: refused.
+        Ejecutar("INSERT INTO AutorizacionAlumnos (clave_unica, clave_carrera, generacion, clave_plan_estudios, clave_ciclo_escolar, periodo, fecha_autorizacion, autorizo, clave_materia_plan, clave_materia_solicitud, clave_grupo, id_asunto, id_motivo) VALUES (@p0, 'X27', 2024, 9027, @p1, @p2, NOW(), 'jefe', 90273, 90273, 'A01', 4, 1)", Alumno, Ciclo, Periodo)
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.INSCRIPCION)
+        contestador.Grupo = "A01"
+        Elegir(f, 90273, "INSCRIBIR MATERIA")
+        Assert.Contains("LLENO", contestador.Avisos.Single())
+        ' Made for the saturated group: the group grows by one and takes the student.
+        Ejecutar("UPDATE AutorizacionAlumnos SET grupo_saturado = 1 WHERE clave_unica = @p0", Alumno)
+        Elegir(f, 90273, "INSCRIBIR MATERIA")
+        Assert.Equal("A01/2", Grupo(90273))
+        Assert.Equal("2/2", Ejecutar("SELECT CONCAT(cupo, '/', inscritos) FROM Grupos WHERE clave_ciclo_escolar = @p0 AND clave_materia = 90273 AND clave_grupo = 'A01'", Ciclo).Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Insertar_en_kardex_toma_letras_solo_si_la_materia_las_acepta()
+        Ejecutar("INSERT INTO CamposCalificacion (clave_carrera, clave_plan_estudios, variable, nombre, tipoExamen) VALUES ('X27', 9027, 'finalOrdinario', 'Ordinario', 1)")
+        Ejecutar("UPDATE Materias SET acepta_literales = 1 WHERE clave_materia = 90275")
+        contestador.Calificacion = "AC"
+        Dim f = Abrir(ForAll.PROCESO_CALENDARIO.REINSCRIPCION)
+        Contestador.Pulsar(CType(f.Controls.Find("90275", True)(0), Button))
+        For i = 1 To 5 : Application.DoEvents() : Next
+        Assert.Equal(1, contestador.Kardex)
+        Assert.Empty(contestador.Avisos)
+        Ejecutar("UPDATE Materias SET acepta_literales = 0 WHERE clave_materia = 90275")
+        f = Abrir(ForAll.PROCESO_CALENDARIO.REINSCRIPCION)
+        Contestador.Pulsar(CType(f.Controls.Find("90275", True)(0), Button))
+        For i = 1 To 5 : Application.DoEvents() : Next
+        Assert.Equal(2, contestador.Kardex)
+        Assert.Equal({"La materia no acepta calificaciones con letra"}, contestador.Avisos)
+    End Sub
 End Class
 
 ' Answers the dialogs the map opens, as a user would: message boxes are closed (text kept in Avisos);
@@ -474,7 +538,8 @@ End Class
 ' deletion dialog its ordinary final; FormCerrar gets the box or button named by Salida; the
 ' authorization dialog is accepted; the conditional-mail window's grid text is kept in Correo and it is
 ' closed; a question is answered with the button named by Respuesta; the revalidation dialog gets its first
-' subject (those offered kept in Revalidaciones) and authorizes.
+' subject (those offered kept in Revalidaciones) and authorizes; with Calificacion the grades window opens
+' "Insertar en Kardex" (counted in Kardex), where that grade is typed and accepted.
 Friend Class Contestador
     Implements IDisposable
 
@@ -488,6 +553,8 @@ Friend Class Contestador
     Public Correo As String = ""
     Public Respuesta As String = ""
     Public Revalidaciones As String()
+    Public Calificacion As String = ""
+    Public Kardex As Integer
     Private ReadOnly reloj As New Timer With {.Interval = 50}
     Private ReadOnly vistas As New HashSet(Of Form)
     Private ReadOnly esperando As New HashSet(Of Form)
@@ -526,6 +593,12 @@ Friend Class Contestador
                 Avisos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = Respuesta)
                 If boton IsNot Nothing Then Pulsar(boton) Else f.Close()
+            Case "FInsertaKardexDirecto"
+                For Each campo In {"tbCiclo:9026-9027", "tbPeriodo:01", "tbCalificacion:" & Calificacion}
+                    CType(f.GetType().GetField(campo.Split(":"c)(0), BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), TextBox).Text = campo.Split(":"c)(1)
+                Next
+                Pulsar(CType(f.GetType().GetField("bAceptar", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button))
+                If f.Visible Then f.Close()
             Case "FRevalidacionesVarias"
                 Dim lista = CType(f.GetType().GetField("lista", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), CheckedListBox)
                 Revalidaciones = lista.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
@@ -542,6 +615,11 @@ Friend Class Contestador
                 Next
                 Pulsar(CType(f.GetType().GetField("bInscribir", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button))
             Case "FMatxCalif"
+                If Calificacion <> "" Then
+                    Kardex += 1
+                    Hallar(Of MenuStrip)(f, "MenuStrip1").Items.Find("InsertarEnKardexToolStripMenuItem1", True)(0).PerformClick()
+                    Exit Select
+                End If
                 ' The first row's grades are deleted through the window's menu.
                 Dim dgv = Hallar(Of DataGridView)(f, "DGVCalificaciones")
                 Calificaciones = dgv.Rows.Count
