@@ -201,15 +201,22 @@ Partial Public Class FMapaCurricular
         Return lista
     End Function
 
-    ''' <summary>Deletes the selected subject's pre-enrolment (Elimina_PreInscripcion_Alumno) and redraws it as the kardex says.</summary>
+    ''' <summary>
+    ''' Deletes the selected subject's pre-enrolment (Elimina_PreInscripcion_Alumno; by revalidation, that of
+    ''' the subject recorded under it) and redraws it as the kardex says.
+    ''' </summary>
     Private Sub Elimina_PreInscripcion()
         Dim clave As String = clave_materia_inscribir_preinscribir
-        If Ejecuta_Escalar("Elimina_PreInscripcion_Alumno", Parametros_Materia(clave)) <> 1 Then
+        Dim clave_preinscrita As String = clave
+        For Each pre As MAT_PRE_INSCRITAA In list_mat_preinscritas
+            If pre.ClaveMateriaPlan = clave Then clave_preinscrita = pre.ClaveMateria
+        Next
+        If Ejecuta_Escalar("Elimina_PreInscripcion_Alumno", Parametros_Materia(clave_preinscrita)) <> 1 Then
             MessageBox.Show("Ocurrió un error al eliminar la PRE-INSCRIPCIÓN", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         For i As Integer = list_mat_preinscritas.Count - 1 To 0 Step -1
-            If CType(list_mat_preinscritas(i), MAT_PRE_INSCRITAA).ClaveMateria = clave Then list_mat_preinscritas.RemoveAt(i)
+            If CType(list_mat_preinscritas(i), MAT_PRE_INSCRITAA).ClaveMateria = clave_preinscrita Then list_mat_preinscritas.RemoveAt(i)
         Next
         Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
     End Sub

@@ -452,6 +452,10 @@ Public Class MapaCurricularTests
         Dim pre = Ejecutar("SELECT clave_materia, clave_materia_revalidacion_normal FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia <> 90273", Alumno)
         Assert.Equal("90277/90272", pre.Rows(0)(0).ToString() & "/" & pre.Rows(0)(1).ToString())
         Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
+        ' Its deletion removes the subject recorded under it.
+        Elegir(f, 90272, "ELIMINAR PRE-INSCRIPCIÓN")
+        Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90277", Alumno).Rows(0)(0))
+        Assert.Equal(ForAll.EDOMATERIAS.SIN_DEFINIR, Estado(f, 90272))
     End Sub
 
     <Fact>
