@@ -219,6 +219,7 @@ Partial Public Class FMapaCurricular
             If CType(list_mat_preinscritas(i), MAT_PRE_INSCRITAA).ClaveMateria = clave_preinscrita Then list_mat_preinscritas.RemoveAt(i)
         Next
         Cambia_Edo_MateriaXCalificaciones(clave, -1, EDOMATERIAS.SIN_DEFINIR)
+        If clave_preinscrita <> clave Then Cambia_Edo_MateriaXCalificaciones(clave_preinscrita, -1, EDOMATERIAS.SIN_DEFINIR)
     End Sub
 
     ''' <summary>
