@@ -197,11 +197,15 @@ Partial Public Class FMapaCurricular
                                                                   msgError, list_matrevalidadas, obj_proceso_realizar, list_matinscritas_preinscritas, New ArrayList, list_mat_solicita_alta, False)
         If list_matinscritas Is Nothing Then list_matinscritas = New ArrayList
 
-        Dim dsSol As DataSet = Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
-                                             New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
-                                             New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo})
-        lSolicitudesAutorizaciones = Insertar_lSolicitudesAutorizaciones(lSolicitudesAutorizaciones, dsSol.Tables(0))
+        lSolicitudesAutorizaciones = Insertar_lSolicitudesAutorizaciones(lSolicitudesAutorizaciones, Consulta_Solicitudes())
     End Sub
+
+    ''' <summary>The student's authorization requests of the inscription period (Consulta_Solicitudes_Autorizacion).</summary>
+    Private Function Consulta_Solicitudes() As DataTable
+        Return Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
+                             New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
+                             New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo}).Tables(0)
+    End Function
 
     ''' <summary>
     ''' State of a subject from the lists and the kardex: pre-enrolled, enrolled (in course),

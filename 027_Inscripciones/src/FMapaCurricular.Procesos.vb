@@ -354,13 +354,7 @@ Partial Public Class FMapaCurricular
     ''' for it saturated (ValidaRequisitoAmpliarGrupo).
     ''' </summary>
     Private Function Amplia_Grupo_Saturado(ByVal clave As String, ByVal grupo As String) As Boolean
-        Dim solicitudes As DataTable = Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
-                                                     New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
-                                                     New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo}).Tables(0)
-        Dim del_grupo As DataTable = solicitudes.Clone()
-        For Each r As DataRow In solicitudes.Select("clave_Grupo = '" & grupo.Replace("'", "") & "'")
-            del_grupo.ImportRow(r)
-        Next
+        Dim del_grupo As DataTable = New DataView(Consulta_Solicitudes(), "clave_Grupo = '" & grupo.Replace("'", "") & "'", "", DataViewRowState.CurrentRows).ToTable()
         If RegresaNumeroAutorizacionesxMateria(del_grupo, clave_materia_preinscrita, clave, False, New ArrayList) = 0 OrElse
            Not ValidaRequisitoAmpliarGrupo(del_grupo, clave_materia_preinscrita, clave) Then Return False
         Dim msgError As String = "", carrera As String = str_carrera, plan As String = str_plan
@@ -615,10 +609,7 @@ Partial Public Class FMapaCurricular
 
     ''' <summary>Records the authorization of the selected request (Actualiza_Autorizo_Aplico_AutorizacionAlumnos).</summary>
     Private Function Actualiza_SolicitudAutorizacionBD() As Boolean
-        Dim ds As DataSet = Llena_DataSet("Consulta_Solicitudes_Autorizacion", New SqlParameter("@clave_unica", SqlDbType.Int) With {.Value = CInt(str_clave)},
-                                          New SqlParameter("@ciclo", SqlDbType.Char, 9) With {.Value = cicloEscolarInscripcion.Ciclo},
-                                          New SqlParameter("@periodo", SqlDbType.Char, 2) With {.Value = cicloEscolarInscripcion.Periodo})
-        For Each r As DataRow In ds.Tables(0).Rows
+        For Each r As DataRow In Consulta_Solicitudes().Rows
             If r("clave_materia_plan").ToString() = clave_materia_preinscrita Then
                 Dim msgError As String = "", justificacion As String = ""
                 Return C_SQL.Actualiza_Autorizo_Aplico_AutorizacionAlumnos_BD(str_clave, str_carrera, CShort(generacion), CShort(str_plan), cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo,
