@@ -80,7 +80,8 @@ END //
 -- ForAll.Busca_Materia_Autorizada: subjects authorized to be taken instead of a plan subject in the period.
 CREATE OR REPLACE PROCEDURE Consulta_Revalidaciones_Autorizadas(IN clave_unica INT, IN clave_materia INT, IN ciclo CHAR(9), IN periodo CHAR(2))
 BEGIN
-  SELECT DISTINCT r.clave_materia_revalidada FROM RevalidacionesTemporales r
+  SELECT DISTINCT r.clave_materia_revalidada, COALESCE(m.nombre, '') AS nombre FROM RevalidacionesTemporales r
+    LEFT JOIN Materias m ON m.clave_materia = r.clave_materia_revalidada
    WHERE r.clave_unica = clave_unica AND r.clave_materia_inscribir = clave_materia
      AND r.clave_ciclo_escolar = ciclo AND r.periodo = periodo
    ORDER BY r.clave_materia_revalidada;

@@ -175,6 +175,7 @@ Partial Public Class ForAll
                                                       P("@ciclo", SqlDbType.Char, cicloEscolarInscripcion.Ciclo),
                                                       P("@periodo", SqlDbType.Char, cicloEscolarInscripcion.Periodo))
             For Each row As DataRow In ds.Tables(0).Rows
+                nombres_fuera_plan(row("clave_materia_revalidada").ToString()) = row("nombre").ToString()
                 Inserta_lMatRevalidadas_Encontradas(row("clave_materia_revalidada").ToString(), clave_materia, EDOMATERIAS.REVALIDADA_AUTORIZADA, lista,
                                                     Busca_ClaveTipoMateria(clave_materia, list_materias), ultimoPlan, False)
                 encontro = True

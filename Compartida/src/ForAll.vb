@@ -8,10 +8,17 @@ Public Class ForAll
 
 #Region "Materias del plan"
 
-    ''' <summary>Name of a subject of list_materias; "" when it is not there.</summary>
+    ''' <summary>Names of the subjects outside the plan that Busca_Materia_Autorizada found.</summary>
+    Private ReadOnly nombres_fuera_plan As New Dictionary(Of String, String)
+
+    ''' <summary>
+    ''' Name of a subject of list_materias, or of one outside the plan that Busca_Materia_Autorizada
+    ''' found; "" when it is in neither.
+    ''' </summary>
     Public Function Busca_Nombre_Materia2(ByVal clave_materia As String, ByVal list_materias As ArrayList) As String
         Dim row As DataRow = Busca_Materia(clave_materia, list_materias)
-        If row Is Nothing Then Return ""
+        Dim nombre As String = ""
+        If row Is Nothing Then Return If(nombres_fuera_plan.TryGetValue(clave_materia, nombre), nombre, "")
         Return row("nombre").ToString()
     End Function
 

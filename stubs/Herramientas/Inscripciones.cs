@@ -9,6 +9,7 @@ using System.Data.SqlClient;
 using System.Linq;
 using System.Windows.Forms;
 using Calcular_Ciclo_Periodo;
+using Calcular_No_Oportunidad;
 using Herramientas;
 using ForAll = Compartida.ForAll;
 
@@ -203,10 +204,10 @@ namespace Consultas_Alumnos
 namespace Inserta_Kardex_Directo
 {
     /// <summary>
-    /// Direct insert of a grade in the kardex: the grades dataset FMatxCalif shows, with a row the
-    /// user fills (ciclo, periodo, grade, exam type) added to its finals table (4) on Aceptar; a
-    /// grade in letters only for a subject that accepts them (aceptaLiterales).
-    /// MuestraDialogo gives the dataset back; actualizar tells whether a row was added.
+    /// Direct insert of a grade in the kardex: on Aceptar the row the user fills (ciclo, periodo,
+    /// grade, exam type) is inserted in Kardex for the student, subject, career and plan; a grade in
+    /// letters only for a subject that accepts them (aceptaLiterales).
+    /// MuestraDialogo gives the dataset back as it came; actualizar tells whether a row was inserted.
     /// </summary>
     public class FInsertaKardexDirecto : Form
     {
@@ -234,24 +235,54 @@ namespace Inserta_Kardex_Directo
                     MessageBox.Show("La materia no acepta calificaciones con letra", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                     return;
                 }
+                string msg = Inserta(conexion, clave_unica, carrera, plan, parciales, generacion);
+                if (msg != "")
+                {
+                    MessageBox.Show(msg, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                    return;
+                }
                 acepto = true; Close();
             };
+        }
+
+        /// <summary>
+        /// The attempt and exam type come as 017 works them out for a kardex insert, from the typed
+        /// type offset by the partial exams as it reads them; the grade passes as 017's
+        /// Validar_Materia_Aprobada reads it (AC, or 5.9 and up). Gives 017's error text, or "".
+        /// </summary>
+        private string Inserta(string conexion, string clave_unica, string carrera, short plan, short parciales, short generacion)
+        {
+            short oportunidad = 0, tipo = 0;
+            string msg = "";
+            new CCalcularNoOportunidad(clave_unica, claveMateria, tbCiclo.Text, tbPeriodo.Text, conexion, (short)(short.Parse(tbTipoExamen.Text) + parciales),
+                carrera, plan, parciales).Aplicar_Cacular_Numero_Oportunidad_sabe(ref oportunidad, ref tipo, true, ref msg, generacion);
+            if (msg != "") return msg;
+            bool aprobada = tbCalificacion.Text == "AC" || decimal.TryParse(tbCalificacion.Text, out decimal calificacion) && calificacion >= 5.9m;
+            using (var cn = new SqlConnection(conexion))
+            using (var cmd = new SqlCommand("INSERT INTO Kardex (clave_unica, clave_materia, clave_ciclo_escolar, periodo, clave_carrera, clave_plan_estudios, clave_tipo_examen," +
+                " numero_oportunidad, calificacion, estado_materia, generacion) VALUES (@clave, @materia, @ciclo, @periodo, @carrera, @plan, @tipo, @oportunidad, @calificacion, @estado, @generacion)", cn))
+            {
+                cmd.Parameters.AddWithValue("@clave", int.Parse(clave_unica));
+                cmd.Parameters.AddWithValue("@materia", int.Parse(claveMateria));
+                cmd.Parameters.AddWithValue("@ciclo", tbCiclo.Text);
+                cmd.Parameters.AddWithValue("@periodo", tbPeriodo.Text);
+                cmd.Parameters.AddWithValue("@carrera", carrera);
+                cmd.Parameters.AddWithValue("@plan", plan);
+                cmd.Parameters.AddWithValue("@tipo", tipo);
+                cmd.Parameters.AddWithValue("@oportunidad", oportunidad);
+                cmd.Parameters.AddWithValue("@calificacion", tbCalificacion.Text);
+                cmd.Parameters.AddWithValue("@estado", aprobada ? "A" : "R");
+                cmd.Parameters.AddWithValue("@generacion", generacion);
+                cn.Open();
+                cmd.ExecuteNonQuery();
+            }
+            return "";
         }
 
         public DataSet MuestraDialogo(DataSet calificaciones, Form padre, ref bool actualizar)
         {
             ShowDialog(padre);
-            actualizar = acepto && calificaciones != null && calificaciones.Tables.Count > 4;
-            if (actualizar)
-            {
-                DataTable finales = calificaciones.Tables[4];
-                DataRow r = finales.NewRow();
-                if (finales.Columns.Contains("cicloEscolar")) r["cicloEscolar"] = tbCiclo.Text;
-                if (finales.Columns.Contains("periodo")) r["periodo"] = tbPeriodo.Text;
-                if (finales.Columns.Contains("calificacion")) r["calificacion"] = tbCalificacion.Text;
-                if (finales.Columns.Contains("tipoExamen")) r["tipoExamen"] = decimal.Parse(tbTipoExamen.Text);
-                finales.Rows.Add(r);
-            }
+            actualizar = acepto;
             return calificaciones;
         }
     }

@@ -448,7 +448,7 @@ Public Class MapaCurricularTests
         Ejecutar("INSERT INTO RevalidacionesTemporales (clave_unica, clave_ciclo_escolar, periodo, clave_materia_inscribir, clave_materia_revalidada) VALUES (@p0, @p1, @p2, 90272, 90277)", Alumno, Ciclo, Periodo)
         contestador.Avisos.Clear()
         Elegir(f, 90272, "PreInscribir por Revalidación")
-        Assert.Contains("será revalidada por", contestador.Avisos.Single())
+        Assert.Contains("será revalidada por: " & vbCrLf & vbCrLf & "PRUEBA027 FISICA MODERNA", contestador.Avisos.Single())
         Dim pre = Ejecutar("SELECT clave_materia, clave_materia_revalidacion_normal FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia <> 90273", Alumno)
         Assert.Equal("90277/90272", pre.Rows(0)(0).ToString() & "/" & pre.Rows(0)(1).ToString())
         Assert.Equal(ForAll.EDOMATERIAS.PRE_INSCRITA, Estado(f, 90272))
@@ -518,8 +518,8 @@ Public Class MapaCurricularTests
     End Sub
 
     <Fact>
-    Public Sub Insertar_en_kardex_toma_letras_solo_si_la_materia_las_acepta()
-        Ejecutar("INSERT INTO CamposCalificacion (clave_carrera, clave_plan_estudios, variable, nombre, tipoExamen) VALUES ('X27', 9027, 'finalOrdinario', 'Ordinario', 1)")
+    Public Sub Insertar_en_kardex_guarda_la_calificacion_y_toma_letras_solo_si_la_materia_las_acepta()
+        Ejecutar("INSERT INTO CamposCalificacion (clave_carrera, clave_plan_estudios, variable, nombre, tipoExamen) VALUES ('X27', 9027, 'finalOrdinario', 'Ordinario', 1), ('X27', 9027, 'finalRegularizacion', 'Regularización', 4)")
         Ejecutar("UPDATE Materias SET acepta_literales = 1 WHERE clave_materia = 90275")
         contestador.Calificacion = "AC"
         Dim f = Abrir(ForAll.PROCESO_CALENDARIO.REINSCRIPCION)
@@ -527,6 +527,9 @@ Public Class MapaCurricularTests
         For i = 1 To 5 : Application.DoEvents() : Next
         Assert.Equal(1, contestador.Kardex)
         Assert.Empty(contestador.Avisos)
+        ' After two failed ordinaries, 017 records it as the first regularization (type 4); AC passes.
+        Assert.Equal("4/1/AC/A", Ejecutar("SELECT CONCAT(clave_tipo_examen, '/', numero_oportunidad, '/', calificacion, '/', estado_materia) FROM Kardex WHERE clave_unica = @p0 AND clave_materia = 90275 AND clave_ciclo_escolar = @p1", Alumno, Ciclo).Rows.Cast(Of DataRow).Single()(0))
+        Assert.Equal(ForAll.EDOMATERIAS.APROBADA_1, Estado(f, 90275))
         Ejecutar("UPDATE Materias SET acepta_literales = 0 WHERE clave_materia = 90275")
         f = Abrir(ForAll.PROCESO_CALENDARIO.REINSCRIPCION)
         Contestador.Pulsar(CType(f.Controls.Find("90275", True)(0), Button))
@@ -598,7 +601,7 @@ Friend Class Contestador
                 Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = Respuesta)
                 If boton IsNot Nothing Then Pulsar(boton) Else f.Close()
             Case "FInsertaKardexDirecto"
-                For Each campo In {"tbCiclo:9026-9027", "tbPeriodo:01", "tbCalificacion:" & Calificacion}
+                For Each campo In {"tbCiclo:9027-9028", "tbPeriodo:01", "tbCalificacion:" & Calificacion}
                     CType(f.GetType().GetField(campo.Split(":"c)(0), BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), TextBox).Text = campo.Split(":"c)(1)
                 Next
                 Pulsar(CType(f.GetType().GetField("bAceptar", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button))
