@@ -147,7 +147,7 @@ namespace Inscribir_Curso_Basico
         {
             return DTPaquetes.AsEnumerable()
                 .Where(row => row.Field<decimal>("clave_materia") == claveMateria &&
-                              (row.Field<string>("tipo") != "TALLER" || Convert.ToDouble(row.Field<string>("clave_paquete")) == noTaller))
+                              (tipoMateria != "TALLER" || Convert.ToDouble(row.Field<string>("clave_paquete")) == noTaller))
                 .Select(row => row)
                 .ToArray();
         }
