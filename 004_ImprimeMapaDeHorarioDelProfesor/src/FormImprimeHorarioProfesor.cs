@@ -529,7 +529,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
             // In group modes the id rises for every teacher, even for those who produced no row.
             int id = 1; // se usa en todas las busquedas como identifiacador 
             //individual
-            if (radioButtonIndividual.Checked)
+            if (radioButtonIndividual.Checked && comboBoxProfesor.SelectedIndex > -1)
             {
                 decimal rpe = Convert.ToInt32(comboBoxProfesor.Items[comboBoxProfesor.SelectedIndex].ToString().Split('~')[1]);
                 if (generaInfoCeldas(id, periodo_cod, ciclo_cod, rpe)) continuar = true;
