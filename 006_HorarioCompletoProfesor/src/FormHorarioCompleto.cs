@@ -433,7 +433,10 @@ namespace HorarioCompletoProfesor
                         // row with six day columns. A class on day "1" from 9 to 11 gives
                         // "0.2~0.3" and fills cells 12 and 18. The 90 placeholder cells are 15
                         // hour rows of 6 days.
-                        celdas[(Convert.ToInt32(cuadro[1]) * 6) + Convert.ToInt32(cuadro[0])] =
+                        // Hours outside the 15 grid rows are not placed in any cell.
+                        int indice_celda = (Convert.ToInt32(cuadro[1]) * 6) + Convert.ToInt32(cuadro[0]);
+                        if (indice_celda >= 0 && indice_celda < celdas.Count)
+                            celdas[indice_celda] =
                             nombre_materia + fin + materias.Rows[i]["clave_habitat"].ToString()
                             + clave_grupo + fin + materias.Rows[i]["clave_salon"].ToString()
                             + desc_estatus;
