@@ -145,10 +145,10 @@ namespace Valida_Ultimo_Nivel
                                     {
                                         creditos_ob_actuales = Convert.ToInt16(DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.ACTUALES].Rows[0]["creditos"]); //OBLIGATORIOS
                                     }
-                                    // Row 1 is read whenever table 2 has at least one row, so a
-                                    // one-row table throws here. A NULL optional total counts as
-                                    // 0, unlike a NULL mandatory total, which stays -1.
-                                    if (DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.ACTUALES].Rows[1]["creditos"] != DBNull.Value)
+                                    // Row 1 is read only when table 2 has a second row. A missing
+                                    // row or a NULL optional total counts as 0, unlike a NULL
+                                    // mandatory total, which stays -1.
+                                    if (DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.ACTUALES].Rows.Count > 1 && DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.ACTUALES].Rows[1]["creditos"] != DBNull.Value)
                                     {
                                         creditos_op_actuales = Convert.ToInt16(DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.ACTUALES].Rows[1]["creditos"]); //OPTATIVOS
                                     }
