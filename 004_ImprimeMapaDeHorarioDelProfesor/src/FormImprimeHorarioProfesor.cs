@@ -406,8 +406,11 @@ namespace ImprimeMapaDeHorarioDelProfesor
                         else estatus_materia = "\r\nACTIVO";
 
                         // The cell index is row * 6 + day. For example, Wednesday (day 2) at 10:00
-                        // (row 3) fills cell 20.
-                        celdas[(Convert.ToInt32(dia_y_num_celda[1]) * 6) + Convert.ToInt32(dia_y_num_celda[0])] =
+                        // (row 3) fills cell 20. Hours outside the 15 grid rows are not placed in
+                        // any cell.
+                        int indice_celda = (Convert.ToInt32(dia_y_num_celda[1]) * 6) + Convert.ToInt32(dia_y_num_celda[0]);
+                        if (indice_celda >= 0 && indice_celda < celdas.Count)
+                            celdas[indice_celda] =
                         materia_nombre + "\r\n" +
                         materias.Rows[materia_counter]["clave_habitat"].ToString() +
                         grupo + "\r\n" +
@@ -462,7 +465,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
                         for (int hora = inicio; hora < final; hora++)
                         {
                             // Hours before 7 give negative rows, and 22 or later gives rows past
-                            // 14. Either falls outside the 90-cell grid.
+                            // 14. Either falls outside the 90-cell grid and is left out there.
                             int renglon = hora - 7;
                             r += dia.ToString() + "." + renglon.ToString() + "~";
                         }
