@@ -603,7 +603,7 @@ namespace HorarioCompletoProfesor
             bool proceder = false;
             long i = 1;
 
-            if (radioButtonIndividual.Checked)
+            if (radioButtonIndividual.Checked && comboBoxProfesor.SelectedIndex > -1)
             {
                 //
                 // PROFESOR INDIVIDUAL

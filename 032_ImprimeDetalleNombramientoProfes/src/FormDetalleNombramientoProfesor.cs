@@ -183,7 +183,7 @@ namespace ImprimeDetalleNombramientoProfesor
             // added.
             imprimeMapasDeHorariosTableAdapter.Borra();
 
-            if (radioButtonIndividual.Checked)
+            if (radioButtonIndividual.Checked && comboBoxProfesor.SelectedIndex > -1)
             {
                 // Takes the rpe from after the '~' in the selected teacher item.
                 decimal rpe = Convert.ToInt32(comboBoxProfesor.Items[comboBoxProfesor.SelectedIndex].ToString().Split('~')[1]);
