@@ -101,6 +101,16 @@ namespace Escolar.Tests
         }
 
         [Fact]
+        public void Una_hora_antes_de_las_7_queda_fuera_de_la_rejilla()
+        {
+            Bd.Ejecuta("UPDATE HorariosGrupos SET hora_inicio = 6 WHERE clave_ciclo_escolar = @p0", Ciclo);
+            var (tabla, _) = Automatico("90601", false);
+
+            var r = Assert.Single(tabla.Rows.Cast<System.Data.DataRow>());
+            Assert.Equal(Renglon(Materia, " ", Materia, " ", " ", " "), r["horario07"]);
+        }
+
+        [Fact]
         public void Profesor_sin_horario_no_da_reporte()
         {
             var (tabla, visor) = Automatico("90603", true);

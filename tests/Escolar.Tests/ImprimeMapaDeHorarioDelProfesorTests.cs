@@ -104,6 +104,19 @@ namespace Escolar.Tests
         }
 
         [Fact]
+        public void Una_hora_desde_las_22_queda_fuera_de_la_rejilla()
+        {
+            Bd.Ejecuta("UPDATE HorariosGrupos SET hora_inicio = 21, hora_final = 23 WHERE clave_ciclo_escolar = @p0 AND clave_materia = 90403", Ciclo);
+            var f = Forma();
+            Elige(f, "comboBoxPeriodo", "~" + Ciclo + "~S1");
+            Elige(f, "comboBoxProfesor", "~90403");
+            var (tabla, _) = Genera(f);
+
+            var r = Assert.Single(tabla.Rows.Cast<escolarDataSet.HorarioDelProfesorRow>());
+            Assert.Equal(Renglon(" ", "ALGEBRA\r\nH1 - 01\r\nA1\r\nACTIVO", " ", " ", " ", " "), r["horario21"]);
+        }
+
+        [Fact]
         public void Tiempo_completo_da_una_hoja_por_profesor_con_horario()
         {
             var f = Forma();
