@@ -16,7 +16,7 @@ CREATE TABLE IF NOT EXISTS PaquetesGrupos (
 DELIMITER //
 CREATE OR REPLACE PROCEDURE Regresa_Paquetes_Grupos(IN ciclo VARCHAR(9), IN periodo CHAR(2), IN carrera CHAR(3), IN plan DECIMAL(4,0), IN numPaquete DECIMAL(4,0))
 BEGIN
-  -- One row per group; workshops of every number come along, the caller keeps its own.
+  -- One row per group; workshops of every number come along, and for faculty 015 the caller keeps its own.
   SELECT p.clave_materia, m.nombre AS materia, p.tipo, p.clave_paquete, p.clave_grupo AS grupo, g.rpe_profesor, p.nivel
   FROM PaquetesGrupos p
   JOIN Materias m ON m.clave_materia = p.clave_materia
