@@ -153,125 +153,125 @@ Public Class FAlumnos
 
         Return DT_gridview
     End Function
-    Private Function Prepara_Columnas_DataGridView(ByVal dgv_promedio As DataGridView) As DataGridView
-        dgv_promedio = Configura_Columna(dgv_promedio, "curp", "CURP", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
-        dgv_promedio = Configura_Columna(dgv_promedio, "nombre del alumno", "Nombre de Alumno", True, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleLeft, Color.White, 1)
-        dgv_promedio = Configura_Columna(dgv_promedio, "clave del plantel", "clave del plantel", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
-        dgv_promedio = Configura_Columna(dgv_promedio, "nombre del plantel", "nombre del plantel", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "clave de la carrera", "clave de la carrera", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
-        dgv_promedio = Configura_Columna(dgv_promedio, "nombre de la carrera", "nombre de la carrera", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "total de periodos", "total de periodos", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "tipo de periodo", "tipo de periodo", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "periodo actual", "periodo actual", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "promedio del ciclo anterior", "promedio del ciclo anterior", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "promedio general", "promedio general", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "matricula", "matricula", True, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "regular", "regular", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "estatus", "estatus", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        dgv_promedio = Configura_Columna(dgv_promedio, "grado academico", "grado academico", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
-        Return dgv_promedio
+    Private Function Prepara_Columnas_DataGridView(ByVal dgv_alumnos As DataGridView) As DataGridView
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "curp", "CURP", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "nombre del alumno", "Nombre de Alumno", True, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleLeft, Color.White, 1)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "clave del plantel", "clave del plantel", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "nombre del plantel", "nombre del plantel", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "clave de la carrera", "clave de la carrera", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.LightGray, 1)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "nombre de la carrera", "nombre de la carrera", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "total de periodos", "total de periodos", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "tipo de periodo", "tipo de periodo", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "periodo actual", "periodo actual", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "promedio del ciclo anterior", "promedio del ciclo anterior", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "promedio general", "promedio general", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "matricula", "matricula", True, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "regular", "regular", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "estatus", "estatus", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        dgv_alumnos = Configura_Columna(dgv_alumnos, "grado academico", "grado academico", False, True, False, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleCenter, Color.White, 3)
+        Return dgv_alumnos
     End Function
-    Private Function Configura_Columna(ByVal dgv_promedio As DataGridView, ByVal col_nombre As String, ByVal encabezado As String, ByVal visible As Boolean, ByVal solo_lectura As Boolean, ByVal agregada As Boolean, ByVal align_header As DataGridViewContentAlignment, ByVal align_cell As DataGridViewContentAlignment, ByVal col_col As Color, Optional ByVal ancho As Short = 0) As DataGridView
+    Private Function Configura_Columna(ByVal dgv_alumnos As DataGridView, ByVal col_nombre As String, ByVal encabezado As String, ByVal visible As Boolean, ByVal solo_lectura As Boolean, ByVal agregada As Boolean, ByVal align_header As DataGridViewContentAlignment, ByVal align_cell As DataGridViewContentAlignment, ByVal col_col As Color, Optional ByVal ancho As Short = 0) As DataGridView
         ' The font is set on the whole grid, not just the named column.
-        dgv_promedio.Font = New Font("ARIAL", 9)
-        dgv_promedio.Columns(col_nombre).HeaderCell.Style.Alignment = align_header
-        dgv_promedio.Columns(col_nombre).DefaultCellStyle.Alignment = align_cell
-        dgv_promedio.Columns(col_nombre).SortMode = DataGridViewColumnSortMode.NotSortable
-        dgv_promedio.Columns(col_nombre).Visible = visible
-        dgv_promedio.Columns(col_nombre).HeaderText = encabezado
+        dgv_alumnos.Font = New Font("ARIAL", 9)
+        dgv_alumnos.Columns(col_nombre).HeaderCell.Style.Alignment = align_header
+        dgv_alumnos.Columns(col_nombre).DefaultCellStyle.Alignment = align_cell
+        dgv_alumnos.Columns(col_nombre).SortMode = DataGridViewColumnSortMode.NotSortable
+        dgv_alumnos.Columns(col_nombre).Visible = visible
+        dgv_alumnos.Columns(col_nombre).HeaderText = encabezado
         ' Fill shares the width among visible columns. Only the name and matricula are visible.
-        dgv_promedio.Columns(col_nombre).AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Return dgv_promedio
+        dgv_alumnos.Columns(col_nombre).AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Return dgv_alumnos
     End Function
     Private Function Crea_Columnas_DataTablexCodigo() As DataTable
         ' The order in which columns are added here fixes the grid column indexes used elsewhere.
-        Dim dt_promedios_calificaciones As New DataTable("Datos")
+        Dim dt_datos As New DataTable("Datos")
         Dim dc As DataColumn = Nothing
 
         dc = New DataColumn("curp")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
         dc = New DataColumn("nombre del alumno")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = False
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
         dc = New DataColumn("clave del plantel")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
         dc = New DataColumn("nombre del plantel")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
         dc = New DataColumn("clave de la carrera")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("nombre de la carrera")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("total de periodos")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("tipo de periodo")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("periodo actual")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("promedio del ciclo anterior")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("promedio general")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("matricula")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
         dc = New DataColumn("regular")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
         dc = New DataColumn("estatus")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
         dc = New DataColumn("grado academico")
         dc.DataType = System.Type.GetType("System.String")
         dc.AllowDBNull = True
         dc.ReadOnly = False
-        dt_promedios_calificaciones.Columns.Add(dc)
+        dt_datos.Columns.Add(dc)
 
 
-        Return dt_promedios_calificaciones
+        Return dt_datos
     End Function
     Private Sub dgvAlumnos_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvAlumnos.CellContentClick
 

@@ -376,12 +376,12 @@ Public Class FDatosPRONABE
     ''' count, are kept and compared as text.
     ''' </summary>
     Private Function GeneraColumna(ByVal nombre As String) As DataColumn
-        Dim tipo As DataColumn
-        tipo = New DataColumn(nombre)
-        tipo.DataType = System.Type.GetType("System.String")
-        tipo.AllowDBNull = True
-        tipo.ReadOnly = False
-        Return tipo
+        Dim columna As DataColumn
+        columna = New DataColumn(nombre)
+        columna.DataType = System.Type.GetType("System.String")
+        columna.AllowDBNull = True
+        columna.ReadOnly = False
+        Return columna
     End Function
 
     ''' <summary>
@@ -520,11 +520,11 @@ Public Class FDatosPRONABE
 #Region "Salida de Datos "
 
     Private Sub Configura_DataGridView_PRONABE(ByVal ds As DataSet, ByVal dsDatos As DataSet, ByRef contadorGeneral As Long)
-        Dim dtProfesores As DataTable = Crea_Columnas_DataTablexCodigo()
+        Dim dtAlumnos As DataTable = Crea_Columnas_DataTablexCodigo()
         ' The table is bound before rows are added, so each insert shows up through the
         ' binding. Prepara_Columnas_DataGridView must follow this line because the grid builds
         ' its columns from the bound table.
-        dgv_promedio.DataSource = dtProfesores
+        dgv_promedio.DataSource = dtAlumnos
         dgv_promedio = Prepara_Columnas_DataGridView(dgv_promedio)
         Application.DoEvents()
 
@@ -535,7 +535,7 @@ Public Class FDatosPRONABE
         ' Short loop counters limit each table to 32767 rows. A larger table makes the
         ' conversion of the loop bound throw OverflowException.
         For contAlumno1 As Short = 0 To (ds.Tables(0).Rows.Count - 1) 'Pre-Validos sin error en la primera tabla
-            dtProfesores = Inserta_Renglones_DataTablexCodigo(ds.Tables(0).Rows(contAlumno1), dtProfesores)
+            dtAlumnos = Inserta_Renglones_DataTablexCodigo(ds.Tables(0).Rows(contAlumno1), dtAlumnos)
             ActualizaAvance(contadorGeneral, numeroVueltasTotal)
         Next
 
@@ -543,7 +543,7 @@ Public Class FDatosPRONABE
         If chbEgresados.CheckState = CheckState.Checked Then
             '2. obtiene los egresados que estén inscritos este ciclo.
             If ds.Tables(7) IsNot Nothing AndAlso ds.Tables(7).Rows.Count > 0 Then
-                dtProfesores = Inserta_Egresados(ds.Tables(7), dtProfesores, contadorGeneral)
+                dtAlumnos = Inserta_Egresados(ds.Tables(7), dtAlumnos, contadorGeneral)
             End If
         End If
 
@@ -977,7 +977,7 @@ Public Class FDatosPRONABE
                 suma_pos = suma_pos + infoHorasxCarrera.horas
             End If
         Next
-        Dim posMayorHoras As Boolean = False
+        Dim licMayorOIgualHoras As Boolean = False
         Dim horasMax As Double = 0
         Dim horas As Double = 0
         Dim carreraMayorHoras As String = ""
@@ -991,20 +991,20 @@ Public Class FDatosPRONABE
             clave_carrera = BuscarHistorialMayorCarreraAsignada_Caso_Posgrado_igual_Licenciatura(listaHorasxCarrera, DT_CarrerasAsiganadas)
             ' An empty key from the equal-hours lookup falls through to the general rule
             ' below.
-            If CStr(clave_carrera) <> "" Then
+            If clave_carrera <> "" Then
                 Return
             End If
         End If
-        ' posMayorHoras ends True when suma_lic is at least suma_pos, and it is passed on as
+        ' licMayorOIgualHoras ends True when suma_lic is at least suma_pos, and it is passed on as
         ' the lic flag, so the career is then chosen among "L" entries; otherwise it is chosen
         ' among the rest. Example: "L" careers A with 6 h and B with 4 h, other career C with
         ' 5 h: 10 against 5, so A is chosen.
         If suma_pos > suma_lic Then
         Else
-            posMayorHoras = True
+            licMayorOIgualHoras = True
         End If
-        RegresaCarreraHorasMax(listaHorasxCarrera, carreraMayorHoras, horasMax, posMayorHoras)
-        clave_carrera = Caso_SinPoder_Definir_Programa_RegresaCarrera(listaHorasxCarrera, horasMax, posMayorHoras, DT_CarrerasAsiganadas, carreraMayorHoras)
+        RegresaCarreraHorasMax(listaHorasxCarrera, carreraMayorHoras, horasMax, licMayorOIgualHoras)
+        clave_carrera = Caso_SinPoder_Definir_Programa_RegresaCarrera(listaHorasxCarrera, horasMax, licMayorOIgualHoras, DT_CarrerasAsiganadas, carreraMayorHoras)
         Return
     End Sub
 
@@ -1018,21 +1018,21 @@ Public Class FDatosPRONABE
 
         'horas maximas de posgrado y licenciatura
 
-        Dim claveCarreraLIC As String = ""
-        Dim horasMaxLIC As Double = 0
-
         Dim claveCarreraPOS As String = ""
         Dim horasMaxPOS As Double = 0
+
+        Dim claveCarreraLIC As String = ""
+        Dim horasMaxLIC As Double = 0
 
         Dim listaCarreras As ArrayList = New ArrayList()
 
         'obtiene carrera de posgrado que imparte el profesor
-        RegresaCarreraHorasMax(listaHorasxCarrera, claveCarreraLIC, horasMaxLIC, False)
-        listaCarreras.Add(claveCarreraLIC)
+        RegresaCarreraHorasMax(listaHorasxCarrera, claveCarreraPOS, horasMaxPOS, False)
+        listaCarreras.Add(claveCarreraPOS)
 
         'obtiene carrera de licenciatura que imparte el profesor
-        RegresaCarreraHorasMax(listaHorasxCarrera, claveCarreraPOS, horasMaxPOS, True)
-        listaCarreras.Add(claveCarreraPOS)
+        RegresaCarreraHorasMax(listaHorasxCarrera, claveCarreraLIC, horasMaxLIC, True)
+        listaCarreras.Add(claveCarreraLIC)
 
         'buscar prima superior segun "ckv_programa_asignado = 4"
         Return BuscaCarreraProgramaMayorAsignadoCaso_Posgrado_igual_Licenciatura(DT_CarrerasAsiganadas, listaCarreras)
@@ -1388,7 +1388,7 @@ Public Class FDatosPRONABE
         ' The / operator gives a Double and "0.00%" multiplies by 100, so counter 3 of a total
         ' of 12 shows "25.00%". A total of zero gives infinity instead of an exception. This
         ' method touches a control, so it must run on the UI thread, as all shown callers do.
-        lab_estado.Text = "procesado: " & CDbl(contadorGeneral / numeroVueltasTotal).ToString("0.00%")
+        lab_estado.Text = "procesado: " & (contadorGeneral / numeroVueltasTotal).ToString("0.00%")
         Application.DoEvents()
     End Sub
 
@@ -1772,16 +1772,16 @@ Public Class FDatosPRONABE
         If objFAlumnos.dgvAlumnos.RowCount > 0 Then
             If objFAlumnos.DTAlumnosFinales IsNot Nothing AndAlso objFAlumnos.DTAlumnosFinales.Rows.Count > 0 Then
 
-                Dim dtProfesores As DataTable = Crea_Columnas_DataTablexCodigo()
+                Dim dtAlumnos As DataTable = Crea_Columnas_DataTablexCodigo()
                 Application.DoEvents()
                 'se inserta datos al datagridview
                 dgv_promedio.DataSource = Nothing
-                dgv_promedio.DataSource = dtProfesores
+                dgv_promedio.DataSource = dtAlumnos
                 dgv_promedio = Prepara_Columnas_DataGridView(dgv_promedio)
                 Application.DoEvents()
 
                 For contAlumnos As Short = 0 To (objFAlumnos.DTAlumnosFinales.Rows.Count - 1)
-                    dtProfesores = Inserta_Renglones_DataTablexCodigo(objFAlumnos.DTAlumnosFinales.Rows(contAlumnos), dtProfesores)
+                    dtAlumnos = Inserta_Renglones_DataTablexCodigo(objFAlumnos.DTAlumnosFinales.Rows(contAlumnos), dtAlumnos)
                 Next
 
             End If

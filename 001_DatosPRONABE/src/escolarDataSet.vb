@@ -1,5 +1,5 @@
-' The core of the typed data set that escolarDataSet.Designer.vb and .2-.5 complete: the data set body,
-' the parts of PromedioAlumnos_Top10DataTable those pieces lack, the row change events and their delegates.
+' The core of the typed data set, which escolarDataSet.Designer.vb and escolarDataSet.*.Designer.vb complete: the data
+' set body, the constructors, columns, indexer and events of PromedioAlumnos_Top10DataTable, the row change events and their delegates.
 Partial Public Class escolarDataSet
 
     Private tablePromedioAlumnos_Top10 As PromedioAlumnos_Top10DataTable

@@ -1,6 +1,6 @@
 Namespace My.Resources
 
-    ' The images of the form (the .resx is absent): blank placeholders of the buttons' and label's size.
+    ' The images of the form: blank placeholders of the buttons' and label's size.
     Friend Module Resources
 
         Friend ReadOnly Property icono_excel() As Global.System.Drawing.Bitmap
