@@ -22,7 +22,7 @@ namespace Calcular_NivelPlanEstudios
             // The connection string has to be replaced before conexion is read on the next line,
             // or the query runs against the default setting.
             My.MySettingsProperty.Settings.ChangeConnectionString = cadena;
-            ArrayList X = new ArrayList();
+            ArrayList planes = new ArrayList();
             DataSet DS = new DataSet();
             SqlConnection Conn = new SqlConnection(My.MySettingsProperty.Settings.conexion.ToString());
 
@@ -31,9 +31,9 @@ namespace Calcular_NivelPlanEstudios
             DS = Consulta_PlanesEstudios_TE(Conn, clave_grado, todos_planes, carrera);
             if (DS != null && DS.Tables.Count > 0)
             {
-                X = Calcular_PlanesActivos(DS, ciclo, periodo, ref periodo_lectivo, plan_alumno);
+                planes = Calcular_PlanesActivos(DS, ciclo, periodo, ref periodo_lectivo, plan_alumno);
             }
-            return X;
+            return planes;
         }
 
         /// <summary>
@@ -45,7 +45,7 @@ namespace Calcular_NivelPlanEstudios
         {
             string claveCarrera = "";
             short registrosCarrera = 0, i = 0, ii = 0, nivelFinal = 0, nivelActual = 0, contador = 0;
-            ArrayList X = new ArrayList();
+            ArrayList planes = new ArrayList();
 
             try
             {
@@ -69,13 +69,13 @@ namespace Calcular_NivelPlanEstudios
                                 if (nivelActual >= nivelFinal)
                                 {
                                     // Terminado
-                                    X.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelActual, true, true));
+                                    planes.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelActual, true, true));
                                     break;
                                 }
                                 else
                                 {
                                     // Activo
-                                    X.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelActual, false, true));
+                                    planes.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelActual, false, true));
                                 }
                             }
                             else
@@ -97,13 +97,13 @@ namespace Calcular_NivelPlanEstudios
                                 if (nivelFinal >= Conversions.ToDouble(DS.Tables[0].Rows[ii]["orden_niveles"].ToString().Substring(DS.Tables[0].Rows[ii]["orden_niveles"].ToString().IndexOf("-") + 1)))
                                 {
                                     // Terminado
-                                    X.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelFinal, true, false));
+                                    planes.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelFinal, true, false));
                                     break;
                                 }
                                 else
                                 {
                                     // Activo
-                                    X.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelFinal, false, false));
+                                    planes.Add(new Struct_Planes(claveCarrera, Conversions.ToShort(DS.Tables[0].Rows[ii]["clave_plan_estudios"]), nivelFinal, false, false));
                                 }
                             }
                         }
@@ -116,7 +116,7 @@ namespace Calcular_NivelPlanEstudios
                 // returned.
                 MessageBox.Show(ex.ToString());
             }
-            return X;
+            return planes;
         }
 
         /// <summary>
@@ -258,7 +258,7 @@ namespace Calcular_NivelPlanEstudios
                                                   short plan_alumno, DataTable DT_Plan_Estudios, DataTable DT_Planes_Estudios)
         {
             short nivelCalculado = 0, nivelFinalCarrera = 0;
-            ArrayList X = new ArrayList();
+            ArrayList planes = new ArrayList();
             Point rangoNiveles = new Point(); bool ultimoPlan = false; short nivelFinalUltimoPlanCarrera = 0;
             char periodoLectivo;
 
@@ -285,7 +285,7 @@ namespace Calcular_NivelPlanEstudios
                                                                    periodoLectivo);
                             // Compares this row's level with this row's final level, both set by the call above.
                             bool esNivelFinal = nivelCalculado >= nivelFinalCarrera;
-                            X.Add(new Struct_Planes(carrera, Conversions.ToShort(row_planes["clave_plan_estudios"]), nivelCalculado, esNivelFinal, ultimoPlan, rangoNiveles, periodoLectivo));
+                            planes.Add(new Struct_Planes(carrera, Conversions.ToShort(row_planes["clave_plan_estudios"]), nivelCalculado, esNivelFinal, ultimoPlan, rangoNiveles, periodoLectivo));
                             if (ultimoPlan)
                             {
                                 ultimoPlan = false;
@@ -304,7 +304,7 @@ namespace Calcular_NivelPlanEstudios
                 MessageBox.Show(ex.ToString());
             }
 
-            return X;
+            return planes;
         }
 
         /// <summary>
@@ -408,16 +408,16 @@ namespace Calcular_NivelPlanEstudios
                                   DataTable DT_Plan_Estudios, DataTable DT_Planes_Estudios)
         {
             My.MySettingsProperty.Settings.ChangeConnectionString = cadena;
-            ArrayList X = new ArrayList();
+            ArrayList planes = new ArrayList();
             DataSet DS = new DataSet();
             SqlConnection Conn = new SqlConnection(My.MySettingsProperty.Settings.conexion.ToString());
 
             DS = Consulta_PlanesEstudios_TE(Conn, clave_grado, todos_planes, carrera);
             if (DS != null && DS.Tables.Count > 0)
             {
-                X = Calcular_PlanesActivos2(DS, ciclo, periodo, ref periodo_lectivo, plan_alumno, DT_Plan_Estudios, DT_Planes_Estudios);
+                planes = Calcular_PlanesActivos2(DS, ciclo, periodo, ref periodo_lectivo, plan_alumno, DT_Plan_Estudios, DT_Planes_Estudios);
             }
-            return X;
+            return planes;
         }
 
         /// <summary>
@@ -501,8 +501,7 @@ namespace Calcular_NivelPlanEstudios
                 this.nivel = nivel1;
                 this.es_nivel_final = es_nivel_final1;
                 this.ultimo_plan = ultimo_plan1;
-                // The copy through Size carries over X and Y unchanged.
-                this.rango_niveles = new Point((Size)rango);
+                this.rango_niveles = rango;
                 this.periodoLectivo = periodoLectivo;
             }
 
