@@ -95,16 +95,16 @@ namespace ImprimeMapaDeHorarioDelProfesor
 
         private bool permisosDelUsuario()
         {
-            string groupName = WindowsIdentity.GetCurrent().Name;
+            string userName = WindowsIdentity.GetCurrent().Name;
             // This drops the "DOMAIN\" prefix so only the account name goes into the directory
             // filter.
-            groupName = groupName.Substring(groupName.IndexOf('\\') + 1);
+            userName = userName.Substring(userName.IndexOf('\\') + 1);
 
             DirectorySearcher search = new DirectorySearcher(new DirectoryEntry(Properties.Settings.Default.directorio));
             // Backslash, '*', '(' and ')' are escaped to their hex forms so the account name
             // cannot change the structure of the LDAP filter. The backslash is replaced first so
             // the escapes added later are not escaped again.
-            search.Filter = "sAMAccountName=" + groupName.Replace("\\", "\\5c").Replace("*", "\\2a").Replace("(", "\\28").Replace(")", "\\29");
+            search.Filter = "sAMAccountName=" + userName.Replace("\\", "\\5c").Replace("*", "\\2a").Replace("(", "\\28").Replace(")", "\\29");
             search.PropertiesToLoad.Add("memberOf");
             System.Text.StringBuilder groupNames = new System.Text.StringBuilder();
 
@@ -524,10 +524,10 @@ namespace ImprimeMapaDeHorarioDelProfesor
             imprimeMapasDeHorariosTableAdapter.Borra();
 
             //obtiene el id de la tabla (temporal), el periodo en texto y el periodo en codigo
-            string periodo = this.comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString();
-            string periodo_cod = periodo.Split('~')[1];
             string ciclo = this.comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString();
-            string ciclo_cod = ciclo.Split('~')[2];
+            string ciclo_cod = ciclo.Split('~')[1];
+            string periodo = this.comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString();
+            string periodo_cod = periodo.Split('~')[2];
             bool continuar = false;
             // In group modes the id rises for every teacher, even for those who produced no row.
             int id = 1; // se usa en todas las busquedas como identifiacador 
@@ -535,7 +535,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
             if (radioButtonIndividual.Checked && comboBoxProfesor.SelectedIndex > -1)
             {
                 decimal rpe = Convert.ToInt32(comboBoxProfesor.Items[comboBoxProfesor.SelectedIndex].ToString().Split('~')[1]);
-                if (generaInfoCeldas(id, periodo_cod, ciclo_cod, rpe)) continuar = true;
+                if (generaInfoCeldas(id, ciclo_cod, periodo_cod, rpe)) continuar = true;
             }
             //todos
             else if (radioButtonTiempoCompleto.Checked)
@@ -546,7 +546,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
                 else maestros = profesores_TiempoCompletoTableAdapter.GetData();
                 for (int profesor = 0; profesor < maestros.Rows.Count; profesor++)
                 {
-                    if (generaInfoCeldas(id, periodo_cod, ciclo_cod, Convert.ToInt32(maestros.Rows[profesor]["rpe_profesor"].ToString())))
+                    if (generaInfoCeldas(id, ciclo_cod, periodo_cod, Convert.ToInt32(maestros.Rows[profesor]["rpe_profesor"].ToString())))
                         continuar = true;
                     // A single teacher with data is enough to show the report for the whole group.
                     id++;
@@ -560,7 +560,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
                 else maestros = profesores_HoraClaseTableAdapter.GetData();
                 for (int profesor = 0; profesor < maestros.Rows.Count; profesor++)
                 {
-                    if (generaInfoCeldas(id, periodo_cod, ciclo_cod, Convert.ToInt32(maestros.Rows[profesor]["rpe_profesor"].ToString())))
+                    if (generaInfoCeldas(id, ciclo_cod, periodo_cod, Convert.ToInt32(maestros.Rows[profesor]["rpe_profesor"].ToString())))
                         continuar = true;
                     id++;
                 }
@@ -573,7 +573,7 @@ namespace ImprimeMapaDeHorarioDelProfesor
                 else maestros = profesores_TodosTableAdapter.GetData();
                 for (int profesor = 0; profesor < maestros.Rows.Count; profesor++)
                 {
-                    if (generaInfoCeldas(id, periodo_cod, ciclo_cod, Convert.ToInt32(maestros.Rows[profesor]["rpe_profesor"].ToString())))
+                    if (generaInfoCeldas(id, ciclo_cod, periodo_cod, Convert.ToInt32(maestros.Rows[profesor]["rpe_profesor"].ToString())))
                         continuar = true;
                     id++;
                 }

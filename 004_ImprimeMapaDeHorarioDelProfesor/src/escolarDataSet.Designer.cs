@@ -1,6 +1,6 @@
-// The rest of the generated typed data set whose pieces are escolarDataSet.cs, escolarDataSet1.Designer.cs
-// and escolarDataSet.2.cs: the data set body, the tables and rows those pieces and the form name, and
-// the row-change events they raise. Only the members the pieces and FormImprimeHorarioProfesor use.
+// The typed data set's body, which escolarDataSet.cs, escolarDataSet.ImprimeMapasDeHorarios.Designer.cs
+// and escolarDataSet.Renglones.cs complete: the tables and rows those files and the form name, and
+// the row-change events they raise. Only the members those files and FormImprimeHorarioProfesor use.
 #pragma warning disable 1591
 namespace ImprimeMapaDeHorarioDelProfesor {
     
@@ -646,7 +646,7 @@ namespace ImprimeMapaDeHorarioDelProfesor {
         
         public partial class HorarioDeActividadesDataTable {
             
-            // The second half of this table (escolarDataSet1.Designer.cs) raises its events through
+            // The second half of this table (escolarDataSet.ImprimeMapasDeHorarios.Designer.cs) raises its events through
             // f, g, h and i: they are the handlers its first half (escolarDataSet.cs) keeps.
             private escolarDataSet.HorarioDeActividadesRowChangeEventHandler f {
                 get { return this.HorarioDeActividadesRowChangingEvent; }
