@@ -117,7 +117,7 @@ namespace HorarioCompletoProfesor
             DataTable dt;
             dt = profesoresTableAdapter.GetData();
 
-            int mira_render = 0;
+            int indice_preseleccionado = 0;
             for (int i = 0; i < dt.Rows.Count; i++)
             {
                 // The characters ¥ and Ð become Ñ, and ¦ becomes Ü. The same mapping is used for
@@ -140,12 +140,12 @@ namespace HorarioCompletoProfesor
 
                 // When no teacher matches the preselected key, the first entry stays selected.
                 if (dt.Rows[i]["rpe_profesor"].ToString() == PROFESOR_PRESELEC)
-                    mira_render = i;
+                    indice_preseleccionado = i;
             }
             if (comboBoxProfesor.Items.Count > 0)
             {
                 comboBoxProfesor.Enabled = true;
-                comboBoxProfesor.SelectedIndex = mira_render;
+                comboBoxProfesor.SelectedIndex = indice_preseleccionado;
             }
         }
         //
@@ -158,7 +158,7 @@ namespace HorarioCompletoProfesor
             DataTable dt;
             dt = buscaPeriodosTableAdapterTableAdapter.GetData();
 
-            int mira_render = 0;
+            int indice_preseleccionado = 0;
             for (int i = 0; i < dt.Rows.Count; i++)
             {
                 string periodo = dt.Rows[i]["periodo"].ToString();
@@ -180,12 +180,12 @@ namespace HorarioCompletoProfesor
 
                 if (dt.Rows[i]["clave_ciclo_escolar"].ToString() == CLAVE_CICLO_PRESELECC &&
                     dt.Rows[i]["periodo"].ToString() == PERIODO_PRESELEC)
-                    mira_render = i;
+                    indice_preseleccionado = i;
             }
             if (comboBoxPeriodo.Items.Count > 0)
             {
                 comboBoxPeriodo.Enabled = true;
-                comboBoxPeriodo.SelectedIndex = mira_render;
+                comboBoxPeriodo.SelectedIndex = indice_preseleccionado;
             }
         }
         //
@@ -285,7 +285,7 @@ namespace HorarioCompletoProfesor
             // header is built.
             g_horas_esta_propuesta = 0;
 
-            string[] celdas = ("~~~~~~~~~~~~~~").Split('~');
+            string[] renglones = ("~~~~~~~~~~~~~~").Split('~');
             ArrayList celdas_info = new ArrayList();
             for (int i = 1; i <= 90; i++)
                 celdas_info.Add(" ");
@@ -302,7 +302,7 @@ namespace HorarioCompletoProfesor
             if (MOSTRAR_ACTIVIDADES)
                 llenaCeldas(dtactividades, ref celdas_info);
 
-            llenaListaDeInformacion(celdas_info, ref celdas);
+            llenaListaDeInformacion(celdas_info, ref renglones);
 
             DataTable dt_info = new DataTable();
             // Header data comes from the first subject row, or from the first activity row when
@@ -351,8 +351,8 @@ namespace HorarioCompletoProfesor
                         if (proceder)
                             imprimeMapasDeHorariosTableAdapter.Inserta(id, clave_ciclo_escolar, clave_periodo, rpe_profesor,
                                 desc_periodo, nombre_profesor, horas_esta_propuesta, horas_definitivas, diferencia_horas,
-                            celdas[0], celdas[1], celdas[2], celdas[3], celdas[4], celdas[5], celdas[6], celdas[7],
-                            celdas[8], celdas[9], celdas[10], celdas[11], celdas[12], celdas[13], celdas[14],
+                            renglones[0], renglones[1], renglones[2], renglones[3], renglones[4], renglones[5], renglones[6], renglones[7],
+                            renglones[8], renglones[9], renglones[10], renglones[11], renglones[12], renglones[13], renglones[14],
                             dt_detalle.Rows[i]["clave_habitat"].ToString(), dt_detalle.Rows[i]["clave_grupo"].ToString(),
                             dt_detalle.Rows[i]["nombre_materia_actividad"].ToString() + desc_estatus,
                             dt_detalle.Rows[i]["dias"].ToString(), Convert.ToDecimal(dt_detalle.Rows[i]["hora_inicio"].ToString()),
@@ -401,15 +401,15 @@ namespace HorarioCompletoProfesor
                             .Replace("Ð", "Ñ")
                             .Replace("¦", "Ü");
 
-                        int contador_desc_estatus = 1;
+                        int piezas_nombre = 1;
                         // This inserts a space every 22 characters so the report can wrap long
                         // names. Each insert shifts the text by one, so later breaks fall one
-                        // character earlier. contador_desc_estatus ends as the number of
+                        // character earlier. piezas_nombre ends as the number of
                         // 22-character pieces.
                         for (var k = 22; k < nombre_materia.Length; k += 22)
                         {
                             nombre_materia = nombre_materia.Insert(k - 1, " ");
-                            contador_desc_estatus++;
+                            piezas_nombre++;
                         }
 
                         string desc_estatus = "";
@@ -427,7 +427,7 @@ namespace HorarioCompletoProfesor
 
                         // Names of three or more pieces use "-" instead of a line break between
                         // fields, which keeps the cell to fewer lines.
-                        string fin = contador_desc_estatus >= 3 ? "-" : "\r\n";
+                        string fin = piezas_nombre >= 3 ? "-" : "\r\n";
 
                         // Each cell is addressed as row * 6 + day, so the grid is stored row by
                         // row with six day columns. A class on day "1" from 9 to 11 gives
@@ -595,13 +595,13 @@ namespace HorarioCompletoProfesor
             //
             // OBTIENE EL PERÍODO ACTUAL
             //
-            string periodo = comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString().Split('~')[1];
+            string clave_ciclo_escolar = comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString().Split('~')[1];
             // Combo items carry hidden keys after '~'. The display part is padded with spaces so
             // the keys sit out of view.
-            string clave_ciclo_escolar = comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString().Split('~')[2];
+            string periodo = comboBoxPeriodo.Items[comboBoxPeriodo.SelectedIndex].ToString().Split('~')[2];
 
             bool proceder = false;
-            long i = 1;
+            long id = 1;
 
             if (radioButtonIndividual.Checked && comboBoxProfesor.SelectedIndex > -1)
             {
@@ -610,7 +610,7 @@ namespace HorarioCompletoProfesor
                 //
                 decimal rpe_profesor = Convert.ToInt32(comboBoxProfesor.Items[comboBoxProfesor.SelectedIndex].ToString().Split('~')[1]);
 
-                if (generaInfoCeldas(ref i, periodo, clave_ciclo_escolar, rpe_profesor))
+                if (generaInfoCeldas(ref id, clave_ciclo_escolar, periodo, rpe_profesor))
                     proceder = true;
             }
             else if (radioButtonTiempoCompleto.Checked)
@@ -622,12 +622,12 @@ namespace HorarioCompletoProfesor
 
                 for (int k = 0; k < dt.Rows.Count; k++)
                 {
-                    if (generaInfoCeldas(ref i, periodo, clave_ciclo_escolar, Convert.ToInt32(dt.Rows[k]["rpe_profesor"].ToString())))
+                    if (generaInfoCeldas(ref id, clave_ciclo_escolar, periodo, Convert.ToInt32(dt.Rows[k]["rpe_profesor"].ToString())))
                         proceder = true;
 
                     // This adds an extra step to the id after each teacher, on top of the per-row
                     // increments inside generaInfoCeldas.
-                    i++;
+                    id++;
                 }
             }
             else if (radioButtonHoraClase.Checked)
@@ -639,10 +639,10 @@ namespace HorarioCompletoProfesor
 
                 for (int k = 0; k < dt.Rows.Count; k++)
                 {
-                    if (generaInfoCeldas(ref i, periodo, clave_ciclo_escolar, Convert.ToInt32(dt.Rows[k]["rpe_profesor"].ToString())))
+                    if (generaInfoCeldas(ref id, clave_ciclo_escolar, periodo, Convert.ToInt32(dt.Rows[k]["rpe_profesor"].ToString())))
                         proceder = true;
 
-                    i++;
+                    id++;
                 }
             }
             else if (radioButtonTodos.Checked)
@@ -654,10 +654,10 @@ namespace HorarioCompletoProfesor
 
                 for (int k = 0; k < dt.Rows.Count; k++)
                 {
-                    if (generaInfoCeldas(ref i, periodo, clave_ciclo_escolar, Convert.ToInt32(dt.Rows[k]["rpe_profesor"].ToString())))
+                    if (generaInfoCeldas(ref id, clave_ciclo_escolar, periodo, Convert.ToInt32(dt.Rows[k]["rpe_profesor"].ToString())))
                         proceder = true;
 
-                    i++;
+                    id++;
                 }
             }
             if (proceder)

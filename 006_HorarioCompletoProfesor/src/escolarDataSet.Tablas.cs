@@ -1,6 +1,6 @@
-// The rest of the generated typed data set whose piece is escolarDataSet.Designer.cs (the tail of two row
-// classes): the data set body, the tables FormHorarioCompleto binds and its adapters fill, the constructor
-// of HorarioDeActividadesRow, and the row-change events. Only the members the piece and the form use.
+// The typed data set's body, which escolarDataSet.Designer.cs (the tail of two row classes) completes:
+// the tables FormHorarioCompleto binds and its adapters fill, the constructor
+// of HorarioDeActividadesRow, and the row-change events. Only the members that file and the form use.
 #pragma warning disable 1591
 namespace HorarioCompletoProfesor {
     

@@ -1,4 +1,4 @@
-// The typed data set's table adapters, which the generated file held and the checkout lacks. Each one runs
+// The typed data set's table adapters. Each one runs
 // the stored procedure of its name (db/004_ImprimeMapaDeHorarioDelProfesor.sql for the schedules, professors
 // and periods; db/006_HorarioCompletoProfesor.sql for the rest) on the connection the form gives it.
 using System.Data;

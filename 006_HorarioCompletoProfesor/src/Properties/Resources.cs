@@ -1,6 +1,6 @@
 namespace HorarioCompletoProfesor.Properties
 {
-    // The project's resources (.resx) are absent: the wait image is a blank placeholder of the size of the
+    // The project's resources: the wait image is a blank placeholder of the size of the
     // picture box that shows it.
     internal class Resources
     {
