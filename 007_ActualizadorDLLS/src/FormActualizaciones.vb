@@ -105,8 +105,8 @@ Public Class FormActualizaciones
 
     Private Function GenerarListaErrores(excepciones As List(Of Exception)) As String
         Dim sb As New StringBuilder()
-        For Each node As Exception In excepciones
-            sb.AppendLine(node.ToString())
+        For Each excepcion As Exception In excepciones
+            sb.AppendLine(excepcion.ToString())
         Next
         Return sb.ToString()
     End Function
