@@ -167,9 +167,8 @@ namespace SqlHelper
                             // With no mapping given, each source column is mapped to a destination
                             // column of the same name, so matching is by name rather than by
                             // position.
-                            foreach (object obj in datos.Columns)
+                            foreach (DataColumn dataColumn in datos.Columns)
                             {
-                                DataColumn dataColumn = (DataColumn)obj;
                                 sqlBulkCopy.ColumnMappings.Add(dataColumn.ColumnName, dataColumn.ColumnName);
                             }
                         }
