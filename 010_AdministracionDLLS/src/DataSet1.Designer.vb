@@ -1,4 +1,4 @@
-' The typed data set of the forms (the generated file and its DataSet1.xsd are not in the checkout): the
+' The typed data set of the forms: the
 ' tables and table adapters the forms use, with the queries on the tables of db/010_AdministracionDLLS.sql.
 Option Strict Off
 Option Explicit On

@@ -67,16 +67,16 @@ Public Class FGeneraCodigoxGrupos
             ' applications gets an empty list.
             If rArreglo IsNot Nothing Then
                 Dim encabezado As New ArrayList
-                ' A width of "0" keeps the key column out of sight.
-                encabezado.Add(New COLUMNAS("clave", "0"))
-                encabezado.Add(New COLUMNAS("Aplicacion", "300"))
+                ' A width of 0 keeps the key column out of sight.
+                encabezado.Add(New COLUMNAS("clave", 0S))
+                encabezado.Add(New COLUMNAS("Aplicacion", 300S))
 
-                Dim CaracteristicasS As New ArrayList
+                Dim datosAplicaciones As New ArrayList
                 For k As Short = 0 To rArreglo.Count - 1
-                    CaracteristicasS.Add(New DATOS(rArreglo.ElementAt(k)(3).ToString, rArreglo.ElementAt(k)(4).ToString, ""))
+                    datosAplicaciones.Add(New DATOS(rArreglo.ElementAt(k)(3).ToString, rArreglo.ElementAt(k)(4).ToString, ""))
                 Next
 
-                Me.lvAplicaciones = ConfiguraListView(Me.lvAplicaciones, encabezado, CaracteristicasS, True)
+                Me.lvAplicaciones = ConfiguraListView(Me.lvAplicaciones, encabezado, datosAplicaciones, True)
             End If
 
         End If
@@ -91,19 +91,19 @@ Public Class FGeneraCodigoxGrupos
             Next
 
             ' The third column of the faculty row becomes the prefix on each user name.
-            Dim colegiatura As String
-            colegiatura = Me.cbFacultad.SelectedItem(2).ToString
+            Dim prefijo As String
+            prefijo = Me.cbFacultad.SelectedItem(2).ToString
 
             Me.XUsuariosxGrupoTableAdapter.Fill(Me.DataSet1.XUsuariosxGrupo, valorActual, Me.cbFacultad.SelectedItem(0).ToString())
 
 
             ' Users of a "WEB" group get no prefix. A blank prefix gets no backslash.
             If Me.cbGrupos.SelectedItem(1).ToString <> "WEB" Then
-                If colegiatura.Trim <> "" Then
-                    colegiatura += "\"
+                If prefijo.Trim <> "" Then
+                    prefijo += "\"
                 End If
             Else
-                colegiatura = ""
+                prefijo = ""
             End If
 
 
@@ -113,9 +113,9 @@ Public Class FGeneraCodigoxGrupos
                     If Usuarios = "" Then
                         ' With prefix P and users a and b, the list is "P\a" , "P\b" followed by a
                         ' space.
-                        Usuarios = quote & colegiatura & Me.DataSet1.XUsuariosxGrupo.Rows(j)("usuario") & quote + " "
+                        Usuarios = quote & prefijo & Me.DataSet1.XUsuariosxGrupo.Rows(j)("usuario") & quote + " "
                     Else
-                        Usuarios += ", " & quote & colegiatura & Me.DataSet1.XUsuariosxGrupo.Rows(j)("usuario") & quote + " "
+                        Usuarios += ", " & quote & prefijo & Me.DataSet1.XUsuariosxGrupo.Rows(j)("usuario") & quote + " "
                     End If
                 Next
 
@@ -194,8 +194,8 @@ Public Class FGeneraCodigoxGrupos
 
 
             SQLConexion.Open()
-            Using SQLInsert As New SqlCommand(ejecucion, SQLConexion)
-                SQLInsert.ExecuteNonQuery()
+            Using comando As New SqlCommand(ejecucion, SQLConexion)
+                comando.ExecuteNonQuery()
             End Using
 
             MessageBox.Show("Se han otorgado los permisos correctamente", "PERMISOS OTORGADOS", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -228,28 +228,28 @@ Public Class FGeneraCodigoxGrupos
 
         param.Columns.Add("valor1", Type.GetType("System.String"))      'Aplicaciones
 
-        Dim cmdsql As SqlDataAdapter
+        Dim adaptador As SqlDataAdapter
         If lAplicaciones IsNot Nothing AndAlso lAplicaciones.Count > 0 Then
             For k As Short = 0 To lAplicaciones.Count - 1
                 param.Rows.Add(lAplicaciones.Item(k).ToString)
             Next
         End If
 
-        cmdsql = New SqlDataAdapter("XProcedimientos_Regresa", sqlconexion)
-        cmdsql.SelectCommand.CommandType = CommandType.StoredProcedure
+        adaptador = New SqlDataAdapter("XProcedimientos_Regresa", sqlconexion)
+        adaptador.SelectCommand.CommandType = CommandType.StoredProcedure
         ' The DataTable is sent as a table-valued parameter with one string column for each
         ' application.
-        cmdsql.SelectCommand.Parameters.AddWithValue("@param", param)
+        adaptador.SelectCommand.Parameters.AddWithValue("@param", param)
         ' The value is in seconds.
-        cmdsql.SelectCommand.CommandTimeout = 2000
+        adaptador.SelectCommand.CommandTimeout = 2000
         Try
             sqlconexion.Open()
 
             tabladatos_PR = New DataTable
-            cmdsql.Fill(tabladatos_PR)
+            adaptador.Fill(tabladatos_PR)
             ' On success everything is closed here. The cleanup after the Try only runs for an
             ' empty result or an error.
-            cmdsql.Dispose()
+            adaptador.Dispose()
             sqlconexion.Close()
             If tabladatos_PR IsNot Nothing AndAlso tabladatos_PR.Rows.Count > 0 Then
                 ' A first cell of 0 means no result, so the caller shows "No hay datos".
@@ -266,7 +266,7 @@ Public Class FGeneraCodigoxGrupos
         If sqlconexion.State = ConnectionState.Open Then
             sqlconexion.Close()
         End If
-        cmdsql.Dispose()
+        adaptador.Dispose()
         Return Nothing
 
     End Function

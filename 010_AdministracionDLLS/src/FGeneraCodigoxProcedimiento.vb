@@ -50,8 +50,8 @@ Public Class FGeneraCodigoxProcedimiento
     Private Sub BGenerar_Click(sender As Object, e As EventArgs) Handles bGenerar.Click
         Dim xAplicaciones As New List(Of String)
         Dim usa_Parametros As Boolean = False
-        Dim idFacultad As System.Data.DataRow
-        Dim idsGrupos() As System.Data.DataRow
+        Dim filaFacultad As System.Data.DataRow
+        Dim gruposAplicacion() As System.Data.DataRow
         Dim HSResultados As HashSet(Of String) = New HashSet(Of String)
         Me.tbResultados.Text = ""
 
@@ -59,10 +59,10 @@ Public Class FGeneraCodigoxProcedimiento
 
         If xAplicaciones IsNot Nothing AndAlso xAplicaciones.Count > 0 Then
             For Each aplicacion In xAplicaciones
-                idsGrupos = Me.Busca_GruposXAplicacion(aplicacion)
-                If idsGrupos.Length > 0 Then
-                    idFacultad = DataSet.XFacultades.Select("facultad = '" + EscaparFiltro(Me.cbFacultad.Text) + "'").FirstOrDefault
-                    HSResultados.UnionWith(GenerarAsignaciones(idFacultad, idsGrupos, usa_Parametros))
+                gruposAplicacion = Me.Busca_GruposXAplicacion(aplicacion)
+                If gruposAplicacion.Length > 0 Then
+                    filaFacultad = DataSet.XFacultades.Select("facultad = '" + EscaparFiltro(Me.cbFacultad.Text) + "'").FirstOrDefault
+                    HSResultados.UnionWith(GenerarAsignaciones(filaFacultad, gruposAplicacion, usa_Parametros))
                 End If
             Next
 
@@ -145,11 +145,11 @@ Public Class FGeneraCodigoxProcedimiento
 
     Private Function Busca_ProcedimientoXaplicacion(ByVal nombre As String, ByRef usa_Parametros As Boolean)
         Dim aplicaciones As New List(Of String)
-        Dim paquete() = DataSet.XProcedimientos.Select("prodecimiento = '" & EscaparFiltro(nombre) & "'")
-        If paquete.Length = 0 Then
+        Dim procedimientos() = DataSet.XProcedimientos.Select("prodecimiento = '" & EscaparFiltro(nombre) & "'")
+        If procedimientos.Length = 0 Then
             Return Nothing
         End If
-        Dim tablaDatos As DataTable = XProcedimientos_Regresa_BD(paquete(0)("id_procedimiento"), New SqlClient.SqlConnection(My.Settings.conexion))
+        Dim tablaDatos As DataTable = XProcedimientos_Regresa_BD(procedimientos(0)("id_procedimiento"), New SqlClient.SqlConnection(My.Settings.conexion))
 
         If tablaDatos IsNot Nothing AndAlso tablaDatos.Rows.Count > 0 Then
             If tablaDatos.Rows(0)("usa_parametros") <> 0 Then
@@ -199,8 +199,8 @@ Public Class FGeneraCodigoxProcedimiento
     End Function
 
     Private Function Busca_GruposXAplicacion(ByVal nombre As String) As DataRow()
-        Dim paquete() = DataSet.XGrupos_x_XAplicacion.Select("aplicacion = '" & EscaparFiltro(nombre) & "'")
-        Return paquete
+        Dim grupos() = DataSet.XGrupos_x_XAplicacion.Select("aplicacion = '" & EscaparFiltro(nombre) & "'")
+        Return grupos
     End Function
 
     Private Shared Function EscaparFiltro(ByVal valor As String) As String

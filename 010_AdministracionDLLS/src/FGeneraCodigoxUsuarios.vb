@@ -117,24 +117,24 @@ Public Class FGeneraCodigoxUsuarios
             'recupera los grupos del combo
 
             'Se recuperan los usuarios
-            Dim usuarios As String = ""
+            Dim prefijo As String = ""
             Dim usuariosSC As String = ""
 
             For indice As Short = 0 To lGruposFinal.Count - 1
                 ' The prefix is re-read on every pass because the WEB branch blanks it.
-                usuarios = cbFacultad.SelectedItem(2).ToString
+                prefijo = cbFacultad.SelectedItem(2).ToString
                 ' ClearBeforeFill is set in the designer, so the table holds only this group's
                 ' users for this faculty.
                 Me.XUsuariosxGrupoTableAdapter.Fill(Me.DataSet1.XUsuariosxGrupo, CType(lGruposFinal(indice), GRUPOS).id_grupo, cbFacultad.SelectedItem(0).ToString)
 
                 ' The WEB group's users get no prefix. Other groups get the third column of the
                 ' selected faculty row, followed by a backslash.
-                If CType(lGruposFinal(indice), GRUPOS).grupo.ToString = "WEB" Then
-                    usuarios = ""
+                If CType(lGruposFinal(indice), GRUPOS).grupo = "WEB" Then
+                    prefijo = ""
                 Else
                     ' A blank prefix adds no backslash, so the name is used bare.
-                    If usuarios.Trim <> "" Then
-                        usuarios = usuarios & "\"
+                    If prefijo.Trim <> "" Then
+                        prefijo = prefijo & "\"
                     End If
                 End If
                 usuariosSC = ""
@@ -147,10 +147,10 @@ Public Class FGeneraCodigoxUsuarios
                                 ' Each user name is wrapped in double quotes with any embedded
                                 ' double quote doubled, so the name stays one quoted identifier.
                                 ' For example, prefix X plus user a"b gives "X\a""b".
-                                usuariosSC = quote & usuarios & Replace(Me.DataSet1.XUsuariosxGrupo.Rows(rowNum).Item("usuario").ToString, quote, quote & quote) & quote & " "
+                                usuariosSC = quote & prefijo & Replace(Me.DataSet1.XUsuariosxGrupo.Rows(rowNum).Item("usuario").ToString, quote, quote & quote) & quote & " "
 
                             Else
-                                usuariosSC += (", " & quote & usuarios & Replace(Me.DataSet1.XUsuariosxGrupo.Rows(rowNum).Item("usuario").ToString, quote, quote & quote) & quote & " ")
+                                usuariosSC += (", " & quote & prefijo & Replace(Me.DataSet1.XUsuariosxGrupo.Rows(rowNum).Item("usuario").ToString, quote, quote & quote) & quote & " ")
 
                             End If
 
@@ -256,9 +256,9 @@ Public Class FGeneraCodigoxUsuarios
     End Sub
 
     Private Sub CambiarConexion()
-        Dim soy As DialogResult = MessageBox.Show("¿Te gustaría ingresar nuevos datos de  conexión?", "INGRESAR CONEXIÓN", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        Dim respuesta As DialogResult = MessageBox.Show("¿Te gustaría ingresar nuevos datos de  conexión?", "INGRESAR CONEXIÓN", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
-        If soy = Windows.Forms.DialogResult.Yes Then
+        If respuesta = Windows.Forms.DialogResult.Yes Then
             ConectarBaseAsignacion()
         End If
     End Sub
@@ -502,8 +502,8 @@ Public Class FGeneraCodigoxUsuarios
 
             If rows IsNot Nothing Then
                 Dim alColumnas As New ArrayList()
-                alColumnas.Add(New COLUMNAS("clave", CType("0", Short)))
-                alColumnas.Add(New COLUMNAS("Aplicacion", CType("300", Short)))
+                alColumnas.Add(New COLUMNAS("clave", 0S))
+                alColumnas.Add(New COLUMNAS("Aplicacion", 300S))
 
                 Dim dLista As New ArrayList
                 For fila As Short = 0 To rows.Count - 1
