@@ -85,23 +85,23 @@ namespace Verifica_Empalmes
             SqlConnection conexion = new SqlConnection(My.MySettingsProperty.Settings.conexion);
             DataSet DataSet_Datos =null;
 
-            SqlDataAdapter DataApter = new SqlDataAdapter("Consulta_InscripcionesxClaveUnica4", conexion);
-            DataApter.SelectCommand.CommandType = System.Data.CommandType.StoredProcedure;
+            SqlDataAdapter dataAdapter = new SqlDataAdapter("Consulta_InscripcionesxClaveUnica4", conexion);
+            dataAdapter.SelectCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
             // clave_unica is passed as a string to an Int parameter. A non-numeric value fails
             // during Fill and is reported through the error dialog.
-            DataApter.SelectCommand.Parameters.Add("@clave_unica", SqlDbType.Int, 7);
-            DataApter.SelectCommand.Parameters["@clave_unica"].Value = clave_unica;
-            DataApter.SelectCommand.Parameters.Add("@ciclo", SqlDbType.Char, 9);
-            DataApter.SelectCommand.Parameters["@ciclo"].Value = ciclo_inscribir;
-            DataApter.SelectCommand.Parameters.Add("@periodo", SqlDbType.Char, 2);
-            DataApter.SelectCommand.Parameters["@periodo"].Value = periodo_inscribir;
-            DataApter.SelectCommand.Parameters.Add("@plan", SqlDbType.Int, 4);
-            DataApter.SelectCommand.Parameters["@plan"].Value = plan;
-            DataApter.SelectCommand.Parameters.Add("@carrera", SqlDbType.Char, 3);
-            DataApter.SelectCommand.Parameters["@carrera"].Value = carrera;
-            DataApter.SelectCommand.Parameters.Add("@generacion", SqlDbType.Int, 4);
-            DataApter.SelectCommand.Parameters["@generacion"].Value = generacion;
+            dataAdapter.SelectCommand.Parameters.Add("@clave_unica", SqlDbType.Int, 7);
+            dataAdapter.SelectCommand.Parameters["@clave_unica"].Value = clave_unica;
+            dataAdapter.SelectCommand.Parameters.Add("@ciclo", SqlDbType.Char, 9);
+            dataAdapter.SelectCommand.Parameters["@ciclo"].Value = ciclo_inscribir;
+            dataAdapter.SelectCommand.Parameters.Add("@periodo", SqlDbType.Char, 2);
+            dataAdapter.SelectCommand.Parameters["@periodo"].Value = periodo_inscribir;
+            dataAdapter.SelectCommand.Parameters.Add("@plan", SqlDbType.Int, 4);
+            dataAdapter.SelectCommand.Parameters["@plan"].Value = plan;
+            dataAdapter.SelectCommand.Parameters.Add("@carrera", SqlDbType.Char, 3);
+            dataAdapter.SelectCommand.Parameters["@carrera"].Value = carrera;
+            dataAdapter.SelectCommand.Parameters.Add("@generacion", SqlDbType.Int, 4);
+            dataAdapter.SelectCommand.Parameters["@generacion"].Value = generacion;
 
             try
             {
@@ -115,8 +115,8 @@ namespace Verifica_Empalmes
 
                 DataSet_Datos = new DataSet();
 
-                DataApter.Fill(DataSet_Datos);
-                DataApter.Dispose();
+                dataAdapter.Fill(DataSet_Datos);
+                dataAdapter.Dispose();
 
                 conexion.Close();
 
@@ -159,7 +159,7 @@ namespace Verifica_Empalmes
             {
                 conexion.Close();
             }
-            DataApter.Dispose();
+            dataAdapter.Dispose();
             conexion.Close();
             hubo_error = true;
             return null;
@@ -286,13 +286,13 @@ namespace Verifica_Empalmes
             System.Double hora_i_p = System.Convert.ToDouble(materiaXInscribir.horaInicio) * 60;
             System.Double hora_f_p = System.Convert.ToDouble(materiaXInscribir.horaFin) * 60;
 
-            // Despite its name, this flag is true only when both subjects are modular and their
+            // This flag is true only when both subjects are modular and their
             // validity ranges do not overlap (one ends on or before the other starts). In that
             // case the time comparison is skipped and the result is ESTA_FUERA_HORAS, so modular
             // subjects in separate date ranges never clash.
-            System.Boolean modular =  System.Convert.ToBoolean(VerificaMateriasModulares(materiaInscrita, materiaXInscribir));
+            System.Boolean modularesEnFechasSeparadas =  VerificaMateriasModulares(materiaInscrita, materiaXInscribir);
 
-            if (!modular)
+            if (!modularesEnFechasSeparadas)
             {
                 // Order matters: equality is tested before containment, and both "before" and
                 // "after" are tested before the partial-overlap case. Shared endpoints fall into
@@ -320,7 +320,7 @@ namespace Verifica_Empalmes
             return HORA.ESTA_FUERA_HORAS;
         }
 
-        private Object VerificaMateriasModulares(HORARIO materiaInscrita, HORARIO materiaXInscribir)
+        private bool VerificaMateriasModulares(HORARIO materiaInscrita, HORARIO materiaXInscribir)
         {
             // Only a pair in which both subjects are modular can be separated by dates. If either
             // subject is not modular, the hours alone decide.
