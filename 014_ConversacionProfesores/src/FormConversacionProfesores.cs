@@ -259,12 +259,12 @@ namespace ConversacionProfesores
         /// </summary>
         private void panelConversacion_Paint(object sender, PaintEventArgs e)
         {
-            int leftpt = panelConversacion.AutoScrollPosition.X;
-            int geightpt = panelConversacion.AutoScrollPosition.Y;
+            int desplazamientoX = panelConversacion.AutoScrollPosition.X;
+            int desplazamientoY = panelConversacion.AutoScrollPosition.Y;
             // Shifting by AutoScrollPosition (zero or negative) lets bubbles be drawn in content
             // coordinates while the panel scrolls.
-            e.Graphics.TranslateTransform((float)leftpt, (float)geightpt);
-            float geight = 10;
+            e.Graphics.TranslateTransform((float)desplazamientoX, (float)desplazamientoY);
+            float alto = 10;
             float left = 0;
             for (int i = 0; i < CONVERSACION.Rows.Count; i++)
             {
@@ -279,7 +279,7 @@ namespace ConversacionProfesores
                 // A new SolidBrush is created for each message on every paint.
                 SolidBrush brush = es_prof ? new SolidBrush(Color.Snow) : new SolidBrush(Color.FromArgb(224,255,196));
                 RectangleF rectangulo = new RectangleF(left,
-                                                      geight, 
+                                                      alto, 
                                                       tamaño.Width,
                                                       tamaño.Height);
                 // The corner without rounding is the side the bubble points from: upper-left for
@@ -292,16 +292,16 @@ namespace ConversacionProfesores
                 strformat_etiqueta.Alignment = StringAlignment.Far;
                 strformat_etiqueta.LineAlignment = StringAlignment.Far;
                 e.Graphics.DrawString(formateaFechaHora(CONVERSACION.Rows[i]), FUENTE_FECHA, Brushes.Gray, rectangulo, strformat_etiqueta);
-                // Bubbles are stacked with a 10-pixel gap; geight ends up as the total content
+                // Bubbles are stacked with a 10-pixel gap; alto ends up as the total content
                 // height.
-                geight += tamaño.Height + 10;
+                alto += tamaño.Height + 10;
             }
             if (CARGANDO_CONVERSAION)// Por si hay cambio de perfesor seleccionado, sí hacemos el scrollbar hasta abajo, pero si se AE un nuevo ren solo se mantiene la vista
             {
                 // The minimum scroll size is never below the 480-pixel panel height, so a short
                 // conversation does not show a scrollbar.
-                int tam1 = geight < 480 ? 480 : (int)geight;
-                int tam2 = (int)geight;
+                int tam1 = alto < 480 ? 480 : (int)alto;
+                int tam2 = (int)alto;
                 panelConversacion.AutoScrollMinSize = new Size(0, tam1);    // EJE DE COORDENADAS DEL AUTO SCROLL MIN, NO SE TOCA
                 panelConversacion.AutoScrollPosition = new Point(0, tam2);
                 // The flag is cleared after the first paint following a load, so later paints

@@ -1,5 +1,5 @@
-// The typed data set the form binds its pending-conversations grid to (escolarDataSet.xsd and its
-// generated file are absent), with the table adapter that fills it from the procedure
+// The typed data set the form binds its pending-conversations grid to,
+// with the table adapter that fills it from the procedure
 // ConversacionesPendientes (db/014_ConversacionProfesores.sql). Only the members the form uses.
 #pragma warning disable 1591
 namespace ConversacionProfesores {

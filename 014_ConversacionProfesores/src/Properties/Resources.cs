@@ -1,6 +1,6 @@
 namespace ConversacionProfesores.Properties
 {
-    // The project's resources (.resx) are absent: the hourglass shown while the pending conversations
+    // The project's resources: the hourglass shown while the pending conversations
     // load is a blank placeholder.
     internal class Resources
     {
