@@ -64,14 +64,14 @@ public class Consulta
                 // cannot be reused in another command.
                 if (parametros != null) MyCom.Parameters.AddRange(parametros);
                 MyCom.Connection.Open();
-                SqlDataAdapter MyDataTable = new SqlDataAdapter(MyCom);
-                MyDataTable.Fill(DATA_TABLE);
+                SqlDataAdapter MyAdapter = new SqlDataAdapter(MyCom);
+                MyAdapter.Fill(DATA_TABLE);
                 MyCom.Connection.Close();
                 MyCom.Connection.Dispose();
                 MyCon.Close();
                 MyCon.Dispose();
-                MyDataTable.Dispose();
-                MyDataTable = null;
+                MyAdapter.Dispose();
+                MyAdapter = null;
             }
         }
         catch (Exception ex)
