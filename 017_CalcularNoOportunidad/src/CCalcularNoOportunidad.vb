@@ -100,7 +100,7 @@ Public Class CCalcularNoOportunidad
                 If (tmp_num_oportunidad_calculada > 2) Then
 
                     oportunidad_insertar = IIf((tmp_num_oportunidadReg_calculada = 0), 1, tmp_num_oportunidadReg_calculada)
-                    tipo_examen_insertar = 4
+                    tipo_examen_insertar = EXAMENESS.REG
                 Else
                     oportunidad_insertar = tmp_num_oportunidad_calculada
                     ' The stored exam type is offset by the number of partial exams:
@@ -112,9 +112,9 @@ Public Class CCalcularNoOportunidad
                 ' Without insertion, an offset type of exactly 4 reports the regularization
                 ' count. Every other type reports the ordinary count.
                 If (tipo_examen - parcialesxmateria) > 3 Then
-                    If (tipo_examen - parcialesxmateria) = 4 Then
+                    If (tipo_examen - parcialesxmateria) = EXAMENESS.REG Then
                         oportunidad_insertar = tmp_num_oportunidadReg_calculada
-                        tipo_examen_insertar = 4
+                        tipo_examen_insertar = EXAMENESS.REG
                     Else
                         oportunidad_insertar = tmp_num_oportunidad_calculada
                         tipo_examen_insertar = (tipo_examen - parcialesxmateria)
@@ -182,10 +182,10 @@ Public Class CCalcularNoOportunidad
         Dim tmp_clave_materia As String
 
         Dim Oportunidad_Ordinario As Short = 0
-        Dim tmp_Oportunidad_Regular As Short = 0
-        Dim intentos As Integer = 0
-        Dim oportunidadsp_LOS_INTENTOS As Short = 0
-        Dim contadorOportunidadRegulariza As Integer = 0
+        Dim tmp_num_extras As Short = 0
+        Dim tmp_num_titulos As Integer = 0
+        Dim tmp_num_regus As Short = 0
+        Dim tmp_num_pasantia As Integer = 0
         Dim NEXAMENES As Compartida.N_EXAMENESS
         Dim validado As Boolean = False
         Dim TEXAMEN As Compartida.TEXAMENN
@@ -201,9 +201,9 @@ Public Class CCalcularNoOportunidad
                 tmp_clave_materia = clave_materia
                 tmp_ciclo_escolar = DT_KARDEX.Rows(index).Item("clave_ciclo_escolar")
                 tmp_ciclo_periodo = DT_KARDEX.Rows(index).Item("periodo")
-                NEXAMENES = Compartida.Incrementa_Examenes(DT_KARDEX.Rows(index).Item("clave_tipo_examen"), NEXAMENES, TEXAMEN, Oportunidad_Ordinario, tmp_Oportunidad_Regular, intentos, oportunidadsp_LOS_INTENTOS, contadorOportunidadRegulariza)
+                NEXAMENES = Compartida.Incrementa_Examenes(DT_KARDEX.Rows(index).Item("clave_tipo_examen"), NEXAMENES, TEXAMEN, Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, tmp_num_pasantia)
 
-                If DT_KARDEX.Rows(index).Item("clave_tipo_examen") = 4 Then
+                If DT_KARDEX.Rows(index).Item("clave_tipo_examen") = CInt(EXAMENESS.REG) Then
                     'resgstro la oprtunidad de regularizacion en la BD
                     tmp_num_oportunidadReg_bd = DT_KARDEX.Rows(index).Item("numero_oportunidad")
                 Else
@@ -215,28 +215,28 @@ Public Class CCalcularNoOportunidad
                 ' the attempt count below rather than to the pass check.
                 If tmp_calificacion <> 0 Then
                     'valido si la materiaa para no calcular el numero de oportunidad
-                    bd_edo_materia_aprobada = Compartida.Validar_Materia_Aprobada(DT_KARDEX.Rows(index).Item("calificacion"), DT_KARDEX.Rows(index).Item("estado_materia"), tmp_num_oportunidad_calculada, Oportunidad_Ordinario, tmp_Oportunidad_Regular, intentos, oportunidadsp_LOS_INTENTOS, edo, tmp_num_oportunidadReg_calculada, obj_tipo_examen, contadorOportunidadRegulariza)
+                    bd_edo_materia_aprobada = Compartida.Validar_Materia_Aprobada(DT_KARDEX.Rows(index).Item("calificacion"), DT_KARDEX.Rows(index).Item("estado_materia"), tmp_num_oportunidad_calculada, Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, edo, tmp_num_oportunidadReg_calculada, obj_tipo_examen, tmp_num_pasantia)
 
                     ' These are requested types 4, 5 and 6. Past the second ordinary attempt,
                     ' the pass check runs again with type 7.
                     If (obj_tipo_examen - 3) = 1 OrElse (obj_tipo_examen - 3) = 2 OrElse (obj_tipo_examen - 3) = 3 Then
                         If tmp_num_oportunidad_calculada > 2 Then
-                            bd_edo_materia_aprobada = Compartida.Validar_Materia_Aprobada(DT_KARDEX.Rows(index).Item("calificacion"), DT_KARDEX.Rows(index).Item("estado_materia"), tmp_num_oportunidad_calculada, Oportunidad_Ordinario, tmp_Oportunidad_Regular, intentos, oportunidadsp_LOS_INTENTOS, edo, tmp_num_oportunidadReg_calculada, 7, contadorOportunidadRegulariza)
+                            bd_edo_materia_aprobada = Compartida.Validar_Materia_Aprobada(DT_KARDEX.Rows(index).Item("calificacion"), DT_KARDEX.Rows(index).Item("estado_materia"), tmp_num_oportunidad_calculada, Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, edo, tmp_num_oportunidadReg_calculada, 7, tmp_num_pasantia)
                         End If
                     End If
 
                 Else
-                    If (DT_KARDEX.Rows(index).Item("clave_tipo_examen") = 4) Then
+                    If (DT_KARDEX.Rows(index).Item("clave_tipo_examen") = CInt(EXAMENESS.REG)) Then
                         ' And needs both cycle and period to differ. A regularization row that
                         ' shares either one with the current term is not counted.
                         If (ciclo <> tmp_ciclo_escolar And periodo <> tmp_ciclo_periodo) Then
-                            tmp_num_oportunidadReg_calculada = Compartida.Valida_Num_Oportunidad(Oportunidad_Ordinario, tmp_Oportunidad_Regular, intentos, oportunidadsp_LOS_INTENTOS, True, obj_tipo_examen, contadorOportunidadRegulariza)
+                            tmp_num_oportunidadReg_calculada = Compartida.Valida_Num_Oportunidad(Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, True, obj_tipo_examen, tmp_num_pasantia)
                         End If
                     Else
-                        tmp_num_oportunidad_calculada = Compartida.Valida_Num_Oportunidad(Oportunidad_Ordinario, tmp_Oportunidad_Regular, intentos, oportunidadsp_LOS_INTENTOS, False, obj_tipo_examen, contadorOportunidadRegulariza)
+                        tmp_num_oportunidad_calculada = Compartida.Valida_Num_Oportunidad(Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, False, obj_tipo_examen, tmp_num_pasantia)
                         If (obj_tipo_examen - 3) = 1 OrElse (obj_tipo_examen - 3) = 2 OrElse (obj_tipo_examen - 3) = 3 Then
                             If tmp_num_oportunidad_calculada > 2 Then
-                                bd_edo_materia_aprobada = Compartida.Validar_Materia_Aprobada(DT_KARDEX.Rows(index).Item("calificacion"), DT_KARDEX.Rows(index).Item("estado_materia"), tmp_num_oportunidad_calculada, Oportunidad_Ordinario, tmp_Oportunidad_Regular, intentos, oportunidadsp_LOS_INTENTOS, edo, tmp_num_oportunidadReg_calculada, 7, contadorOportunidadRegulariza)
+                                bd_edo_materia_aprobada = Compartida.Validar_Materia_Aprobada(DT_KARDEX.Rows(index).Item("calificacion"), DT_KARDEX.Rows(index).Item("estado_materia"), tmp_num_oportunidad_calculada, Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, edo, tmp_num_oportunidadReg_calculada, 7, tmp_num_pasantia)
                             End If
                         End If
 
@@ -288,7 +288,7 @@ ByVal generacion As Short) As Short
         End If
         ' For types 4 and 5 the regularization number is copied into the ordinary output, so
         ' callers read one value either way. The Short return is never assigned, so it is 0.
-        If tipo_examen = 4 OrElse tipo_examen = 5 Then
+        If tipo_examen = EXAMENESS.REG OrElse tipo_examen = EXAMENESS.PAS Then
             tmp_num_oportunidad_bd = tmp_num_oportunidadReg_bd
         End If
     End Function
@@ -350,7 +350,7 @@ ByVal generacion As Short) As Boolean
                     aplican_regus = False
                 End If
                 ' Only type 1 counts as ordinary here; types 2 and 3 are not counted.
-                If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = 1 Then
+                If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = CInt(EXAMENESS.ORD) Then
 
                     If DT_KARDEX.Rows(indice).Item("clave_ciclo_escolar") = ciclo AndAlso DT_KARDEX.Rows(indice).Item("periodo") = periodo Then
                     Else
@@ -360,7 +360,7 @@ ByVal generacion As Short) As Boolean
 
 
                 End If
-                If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = 4 Then
+                If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = CInt(EXAMENESS.REG) Then
                     If DT_KARDEX.Rows(indice).Item("clave_ciclo_escolar") = ciclo AndAlso DT_KARDEX.Rows(indice).Item("periodo") = periodo Then
                     Else
                         num_oportunidad_reg = DT_KARDEX.Rows(indice).Item("numero_oportunidad")
@@ -373,7 +373,7 @@ ByVal generacion As Short) As Boolean
             ' When rows exist, only type 4 takes the regularization count and type 5 takes the
             ' ordinary one. In the empty-table branch below, type 5 takes the regularization
             ' count.
-            If obj_tipo_examen <> 4 Then
+            If obj_tipo_examen <> EXAMENESS.REG Then
                 ' The net result is the count of earlier-term type-1 rows plus one, whatever
                 ' numero_oportunidad held. Rows numbered 1 and 3 give 2 + 1 = 3. Rows of the
                 ' current cycle and period never count.
@@ -392,7 +392,7 @@ ByVal generacion As Short) As Boolean
         Else
             ' With no rows both counts are 0, so the result is attempt 1 of the ordinary or
             ' regularization kind.
-            If obj_tipo_examen <> 4 AndAlso obj_tipo_examen <> 5 Then
+            If obj_tipo_examen <> EXAMENESS.REG AndAlso obj_tipo_examen <> EXAMENESS.PAS Then
                 If num_oportunidad_ord <> num_oportunidad_ord_map Then
                     num_oportunidad_ord = num_oportunidad_ord_map
                 End If
@@ -606,12 +606,12 @@ ByVal periodo As String) As Boolean
                 val = True
                 tmp_calificacion = Compartida.Valida_Calificacion(DT_KARDEX.Rows(indice).Item("calificacion"))
 
-                If obj_tipo_examen = 1 Then
-                    If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = 1 Then
+                If obj_tipo_examen = EXAMENESS.ORD Then
+                    If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = CInt(EXAMENESS.ORD) Then
                         oportunidad_ordinaria = oportunidad_ordinaria + 1
                     End If
-                ElseIf obj_tipo_examen = 2 OrElse obj_tipo_examen = 3 Then
-                    If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = 1 Then
+                ElseIf obj_tipo_examen = EXAMENESS.EXTRA OrElse obj_tipo_examen = EXAMENESS.TIT Then
+                    If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = CInt(EXAMENESS.ORD) Then
                         If DT_KARDEX.Rows(indice).Item("clave_CICLO_ESCOLAR") & "-" & DT_KARDEX.Rows(indice).Item("periodo") = ciclo & "-" & periodo Then
                         Else
                             oportunidad_ordinaria = oportunidad_ordinaria + 1
@@ -619,7 +619,7 @@ ByVal periodo As String) As Boolean
                     End If
                 End If
 
-                If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = 4 Then
+                If DT_KARDEX.Rows(indice).Item("clave_tipo_examen") = CInt(EXAMENESS.REG) Then
                     num_oportunidad_reg = DT_KARDEX.Rows(indice).Item("numero_oportunidad")
                     oportuidad_reguarizaciones = oportuidad_reguarizaciones + 1
                 End If
@@ -627,7 +627,7 @@ ByVal periodo As String) As Boolean
 
             ' Type 5 takes this branch, and since no ordinary rows are counted for it, it gets
             ' attempt 1.
-            If obj_tipo_examen <> 4 Then 'no es regularizacion
+            If obj_tipo_examen <> EXAMENESS.REG Then 'no es regularizacion
                 num_oportunidad_ord = oportunidad_ordinaria
                 num_oportunidad_ord = num_oportunidad_ord + 1
             Else
@@ -639,7 +639,7 @@ ByVal periodo As String) As Boolean
             Return True
 
         Else
-            If obj_tipo_examen <> 4 Then
+            If obj_tipo_examen <> EXAMENESS.REG Then
                 num_oportunidad_ord = oportunidad_ordinaria
                 num_oportunidad_ord = num_oportunidad_ord + 1
             Else
@@ -676,7 +676,7 @@ DT_Kardex.Rows.Count > 0 Then
                 ' yields its stored number unchanged and sets aplican_regus to False.
                 If DT_Kardex.Rows(indice).Item("clave_ciclo_escolar") = clave_ciclo_escolar AndAlso DT_Kardex.Rows(indice).Item("periodo") = periodo Then
                     val = True
-                    If (obj_tipo_examen = 4 OrElse obj_tipo_examen = 5) AndAlso obj_tipo_examen = DT_Kardex.Rows(indice).Item("clave_tipo_examen") Then
+                    If (obj_tipo_examen = EXAMENESS.REG OrElse obj_tipo_examen = EXAMENESS.PAS) AndAlso obj_tipo_examen = DT_Kardex.Rows(indice).Item("clave_tipo_examen") Then
                         aplican_regus = True
                         num_oportunidad_reg = DT_Kardex.Rows(indice).Item("numero_oportunidad")
                         num_oportunidad_reg = num_oportunidad_reg + 1
@@ -732,7 +732,7 @@ ByRef tipo_examen As Short, _
         DT_KARDEX.Rows.Count > 0 Then
             For index As Short = 0 To DT_KARDEX.Rows.Count - 1
                 If caso_examen_acreditacion = False Then
-                    If obj_tipo_examen = 1 OrElse obj_tipo_examen = 2 OrElse obj_tipo_examen = 3 Then
+                    If obj_tipo_examen = EXAMENESS.ORD OrElse obj_tipo_examen = EXAMENESS.EXTRA OrElse obj_tipo_examen = EXAMENESS.TIT Then
                         ' Only rows of the same exam type in strictly earlier terms count, and
                         ' "earlier" is decided by ordinal comparison of the "cycle-period"
                         ' text. That order matches time only while cycle codes share one
@@ -740,13 +740,13 @@ ByRef tipo_examen As Short, _
                         If DT_KARDEX.Rows(index).Item("clave_tipo_examen") = obj_tipo_examen AndAlso String.CompareOrdinal((ciclo & "-" & periodo), (DT_KARDEX.Rows(index).Item("clave_CICLO_ESCOLAR") & "-" & DT_KARDEX.Rows(index).Item("periodo"))) > 0 Then
                             oportunidad_Ordinario = oportunidad_Ordinario + 1
                         End If
-                    ElseIf obj_tipo_examen = 4 OrElse obj_tipo_examen = 5 Then
+                    ElseIf obj_tipo_examen = EXAMENESS.REG OrElse obj_tipo_examen = EXAMENESS.PAS Then
                         If DT_KARDEX.Rows(index).Item("clave_tipo_examen") = obj_tipo_examen AndAlso String.CompareOrdinal((ciclo & "-" & periodo), (DT_KARDEX.Rows(index).Item("clave_CICLO_ESCOLAR") & "-" & DT_KARDEX.Rows(index).Item("periodo"))) > 0 Then
                             oportunidad_regula = oportunidad_regula + 1
                         End If
                     End If
                 Else
-                    If obj_tipo_examen = 1 Then
+                    If obj_tipo_examen = EXAMENESS.ORD Then
                         ' For accreditation, rows from the current term also count (>= 0), but
                         ' only those whose examen_acreditacion is false. CBool throws on a
                         ' DBNull in that column.
@@ -757,7 +757,7 @@ ByRef tipo_examen As Short, _
                 End If
             Next
 
-            If obj_tipo_examen = 1 OrElse obj_tipo_examen = 2 OrElse obj_tipo_examen = 3 Then
+            If obj_tipo_examen = EXAMENESS.ORD OrElse obj_tipo_examen = EXAMENESS.EXTRA OrElse obj_tipo_examen = EXAMENESS.TIT Then
                 ' Two earlier ordinary attempts use up the ordinary route. The exam type is
                 ' rewritten to 4 through the ByRef argument, and numbering restarts from
                 ' regularizations. oportunidad_regula only grows when the requested type is 4
@@ -766,7 +766,7 @@ ByRef tipo_examen As Short, _
                 If oportunidad_Ordinario < 2 Then
                     num_oportunidad = oportunidad_Ordinario + 1
                 Else
-                    obj_tipo_examen = 4
+                    obj_tipo_examen = EXAMENESS.REG
                     num_oportunidad = oportunidad_regula + 1
                 End If
             Else

@@ -201,7 +201,7 @@ Module Compartida
                 calificacion = "0.0"
                 Exit Try
             End If
-            ' If this conversion fails the exception is swallowed, and CDbl at 195 runs again on
+            ' If this conversion fails the exception is swallowed, and the CDbl in the Return below runs again on
             ' the unchanged text, so the error surfaces from the Return.
             calificacion = CDbl(calificacion.Trim)
         Catch ex As Exception
@@ -308,7 +308,7 @@ Module Compartida
             Dim cal_ent As String = ""
             Dim cal_dec As String = ""
             ' The Double is formatted with the current culture. When the text has no period (a
-            ' whole value, or a comma decimal separator), the branch at 309 returns the trimmed
+            ' whole value, or a comma decimal separator), the Else branch below returns the trimmed
             ' input instead.
             cal = cal_d
             ' Grades of 6.0 or less are returned trimmed but not rounded.
