@@ -38,7 +38,7 @@ namespace SeleccionaInscripcion
             SeleccionaInscripcion.My.MySettings.Default.ChangeConnectionString = SeleccionaInscripcion.My.MySettings.Default.conexion;
             this.clave_carrera = "004";
             this.clave_plan_estudios = 1998;
-            this.clave_unica = Conversions.ToString(116821);
+            this.clave_unica = "116821";
             this.grupo = "SupervisoresEscolarVisual";
             this.usuario = "";
             this.ciclo_act = "2011-2012";
