@@ -237,23 +237,23 @@ namespace BoletaCalificaciones.Rendering
         {
             // Bloque completo: 16.2 cm de ancho, 2.82 cm de alto.
             // Se centra en cada página para que la boleta quede alineada aunque tenga pocas columnas.
-            double wFoto = PdfTools.Cm(16.2);
+            double anchoBloque = PdfTools.Cm(16.2);
             double anchoFoto = PdfTools.Cm(2.1);
             double labelW = PdfTools.Cm(2.7);
-            double valueW = wFoto - anchoFoto - labelW;
+            double valueW = anchoBloque - anchoFoto - labelW;
 
             double hHeader = PdfTools.Cm(0.42);
             double h = PdfTools.Cm(0.48);
             // Header strip plus five data rows: 0.42 + 5 x 0.48 = 2.82 cm.
             double hTotal = hHeader + (h * 5);
 
-            double x = _x + (_anchoUtil - wFoto) / 2;
+            double x = _x + (_anchoUtil - anchoBloque) / 2;
             double top = _y;
 
             XBrush grisMembretes = new XSolidBrush(XColor.FromArgb(196, 200, 191));
 
             // Foto alineada a 5 filas de datos. No se recorta.
-            _g.DrawRectangle(PdfTools.Linea, x, top, wFoto, hTotal);
+            _g.DrawRectangle(PdfTools.Linea, x, top, anchoBloque, hTotal);
 
             double photoX = x;
             double photoY = top;
