@@ -475,49 +475,49 @@ namespace ListasAsistenciaProfesores
 
 
                     // RECORRIENDO DÍA
-                    string clave_preparatoria = "", nclave_preparatoria = "";
-                    string jus = "", tip_fal = "", tip_fal_re = "";
-                    string njus = "", ntip_fal = "", ntip_fal_re = "";
+                    string clave_materia = "", nclave_materia = "";
+                    string jus = "", clave_grupo = "", tipo_falta_celda = "";
+                    string njus = "", nclave_grupo = "", ntipo_falta_celda = "";
                     while (n < 15)
                     {
                         // Each cell holds '~'-separated fields. Fields 0, 3, 5, 19 and 20 are
                         // read, so a filled cell needs at least 21 fields or indexing throws.
-                        string[] tds = INFO_CELDAS[ndia, n].Split('~');
+                        string[] datos_celda = INFO_CELDAS[ndia, n].Split('~');
 
                         int ninicio = n;
-                        clave_preparatoria = tds[0];
-                        tip_fal = tds[3];
-                        jus = tds[19];
-                        tip_fal_re = tds[20];
+                        clave_materia = datos_celda[0];
+                        clave_grupo = datos_celda[3];
+                        jus = datos_celda[19];
+                        tipo_falta_celda = datos_celda[20];
 
-                        nclave_preparatoria = clave_preparatoria;
-                        ntip_fal = tip_fal;
+                        nclave_materia = clave_materia;
+                        nclave_grupo = clave_grupo;
                         njus = jus;
-                        ntip_fal_re = tip_fal_re;
+                        ntipo_falta_celda = tipo_falta_celda;
 
 
-                        // Extends the block while the cells keep the same key, absence type and
+                        // Extends the block while the cells keep the same subject, group and
                         // justification. By the time a differing cell has been read, n has already
                         // moved one cell past it.
                         while (n < 15 &&
-                            nclave_preparatoria == clave_preparatoria &&
-                            ntip_fal == tip_fal &&
+                            nclave_materia == clave_materia &&
+                            nclave_grupo == clave_grupo &&
                             njus == jus &&
-                            ntip_fal_re == tip_fal_re &&
+                            ntipo_falta_celda == tipo_falta_celda &&
                             INFO_CELDAS[ndia, n] != "")
                         {
-                            string[] tds_actuales = INFO_CELDAS[ndia, n].Split('~');
+                            string[] datos_celda_actual = INFO_CELDAS[ndia, n].Split('~');
 
-                            nclave_preparatoria = tds_actuales[0];
-                            ntip_fal = tds_actuales[3];
-                            njus = tds_actuales[19];
+                            nclave_materia = datos_celda_actual[0];
+                            nclave_grupo = datos_celda_actual[3];
+                            njus = datos_celda_actual[19];
 
                             n++;
                         }
 
                         if (jus != njus ||
-                            clave_preparatoria != nclave_preparatoria ||
-                            tip_fal != ntip_fal)
+                            clave_materia != nclave_materia ||
+                            clave_grupo != nclave_grupo)
                         {
                             // Steps back onto the first differing cell so the next block starts
                             // there. For cells a,a,b the loop leaves n at 3; it drops back to 2,
@@ -530,25 +530,25 @@ namespace ListasAsistenciaProfesores
                         // SI EN LA INFORMACIÓN DE LA CELDA APARECE EL CAMPO DEL RANGO EN JUSTIFICACIÓN ENTONCES SIGNIFICA QUE HAY QUE TRATARLO DIFERENTE
                         if (jus != "(falta n/d)") // RANGO VÁLIDO
                         {
-                            // A "000" in field 5 sends "00" as the start marker. Otherwise field 3
+                            // A "000" in field 5 sends group "00". Otherwise field 3
                             // is sent, padded to three digits.
-                            string inicio_falta_def = tds[5] == "000" ? "00" : tds[3].PadLeft(3, '0');
+                            string clave_grupo_envio = datos_celda[5] == "000" ? "00" : datos_celda[3].PadLeft(3, '0');
 
                             // Cell index k stands for hour k+7, and n is exclusive. For cells
                             // 2..4, n is 5, so the record runs 9 to 12 with length 3. The day code
                             // sent is 1-based (ndia + 1).
                             profesores_InasistenciasTableAdapter.AgregaRegistro(RPE_PROFESOR,
-                                Convert.ToInt32(tds[0]),
-                                inicio_falta_def,
+                                Convert.ToInt32(datos_celda[0]),
+                                clave_grupo_envio,
                                 CLAVE_CICLO_ESCOLAR,
                                 PERIODO,
                                 ((DateTime)fecha).Date,
                                 n - ninicio,
-                                Convert.ToInt32(tds[19].Split('⌂')[0]),
+                                Convert.ToInt32(datos_celda[19].Split('⌂')[0]),
                                 ninicio + 7,
                                 n + 7,
                                 (ndia + 1).ToString(),
-                                tds[20]);
+                                datos_celda[20]);
                         }
 
 

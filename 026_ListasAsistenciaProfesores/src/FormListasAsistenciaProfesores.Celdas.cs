@@ -15,50 +15,50 @@ namespace ListasAsistenciaProfesores
 
             if (fecha_ref != null)
             {
-                var fecha_lunes = fecha_ref.Value.Date;
+                var fecha_dia = fecha_ref.Value.Date;
 
                 //ubica el domingo previo al lunes
-                while (fecha_lunes.Date.DayOfWeek != System.DayOfWeek.Sunday) fecha_lunes = fecha_lunes.AddDays(-1);
+                while (fecha_dia.Date.DayOfWeek != System.DayOfWeek.Sunday) fecha_dia = fecha_dia.AddDays(-1);
 
                 //mueve a cada día de lunes a sabado
                 do
                 {
-                    fecha_lunes = fecha_lunes.AddDays(1);
+                    fecha_dia = fecha_dia.AddDays(1);
                     // The branches assume obtenNumeroDiaSemana gives 1 to 6 for Monday to
                     // Saturday. Sunday is never reached here, because the loop stops on Saturday.
-                    if(obtenNumeroDiaSemana(fecha_lunes.Date.DayOfWeek) == 1)
+                    if(obtenNumeroDiaSemana(fecha_dia.Date.DayOfWeek) == 1)
                     {
-                        textBoxLunes.Text = "LUNES " + fecha_lunes.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_lunes.Date.Month);
+                        textBoxLunes.Text = "LUNES " + fecha_dia.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_dia.Date.Month);
                         // INICIO_SEMANA holds the Monday at midnight. Together with TERMINO_SEMANA
                         // it bounds the absence query in muestraCeldasNombramiento, so
                         // asignaSemana has to run before that method.
-                        INICIO_SEMANA = new DateTime(fecha_lunes.Date.Year, fecha_lunes.Month, fecha_lunes.Day);
+                        INICIO_SEMANA = new DateTime(fecha_dia.Date.Year, fecha_dia.Month, fecha_dia.Day);
                     }
-                    else if(obtenNumeroDiaSemana(fecha_lunes.Date.DayOfWeek) == 2)
+                    else if(obtenNumeroDiaSemana(fecha_dia.Date.DayOfWeek) == 2)
                     {
-                        textBoxMartes.Text = "MARTES " + fecha_lunes.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_lunes.Date.Month);
+                        textBoxMartes.Text = "MARTES " + fecha_dia.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_dia.Date.Month);
                     }
-                    else if (obtenNumeroDiaSemana(fecha_lunes.Date.DayOfWeek) == 3)
+                    else if (obtenNumeroDiaSemana(fecha_dia.Date.DayOfWeek) == 3)
                     {
-                        textBoxMiercoles.Text = "MIÉRCOLES " + fecha_lunes.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_lunes.Date.Month);
+                        textBoxMiercoles.Text = "MIÉRCOLES " + fecha_dia.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_dia.Date.Month);
                     }
-                    else if (obtenNumeroDiaSemana(fecha_lunes.Date.DayOfWeek) == 4)
+                    else if (obtenNumeroDiaSemana(fecha_dia.Date.DayOfWeek) == 4)
                     {
-                        textBoxJueves.Text = "JUEVES " + fecha_lunes.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_lunes.Date.Month);
+                        textBoxJueves.Text = "JUEVES " + fecha_dia.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_dia.Date.Month);
                     }
-                    else if (obtenNumeroDiaSemana(fecha_lunes.Date.DayOfWeek) == 5)
+                    else if (obtenNumeroDiaSemana(fecha_dia.Date.DayOfWeek) == 5)
                     {
-                        textBoxViernes.Text = "VIERNES " + fecha_lunes.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_lunes.Date.Month);
+                        textBoxViernes.Text = "VIERNES " + fecha_dia.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_dia.Date.Month);
                     }
-                    else if (obtenNumeroDiaSemana(fecha_lunes.Date.DayOfWeek) == 6)
+                    else if (obtenNumeroDiaSemana(fecha_dia.Date.DayOfWeek) == 6)
                     {
-                        textBoxSabado.Text = "SÁBADO " + fecha_lunes.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_lunes.Date.Month);
+                        textBoxSabado.Text = "SÁBADO " + fecha_dia.Date.Day.ToString() + " " + obtenMesAbreviado(fecha_dia.Date.Month);
                     }
-                } while (fecha_lunes.Date.DayOfWeek != System.DayOfWeek.Saturday);
+                } while (fecha_dia.Date.DayOfWeek != System.DayOfWeek.Saturday);
 
                 // TERMINO_SEMANA is Saturday at 00:00, not the end of Saturday, so any comparison
                 // against it sees only the date.
-                TERMINO_SEMANA = new DateTime(fecha_lunes.Date.Year, fecha_lunes.Month, fecha_lunes.Day);
+                TERMINO_SEMANA = new DateTime(fecha_dia.Date.Year, fecha_dia.Month, fecha_dia.Day);
             }
             else
             {
@@ -113,8 +113,8 @@ namespace ListasAsistenciaProfesores
                 System.Data.SqlClient.SqlDataAdapter adaptador = new System.Data.SqlClient.SqlDataAdapter(SQL, CADENA_CONEXION);
                 // A null key is sent as an empty pattern. Because the columns are compared with
                 // LIKE, the keys act as patterns, not exact values.
-                adaptador.SelectCommand.Parameters.AddWithValue("@clave_entidad", (object)CLAVE_ENTIDAD ?? "");
-                adaptador.SelectCommand.Parameters.AddWithValue("@clave_subentidad", (object)CLAVE_SUBENTIDAD ?? "");
+                adaptador.SelectCommand.Parameters.AddWithValue("@clave_entidad", CLAVE_ENTIDAD ?? "");
+                adaptador.SelectCommand.Parameters.AddWithValue("@clave_subentidad", CLAVE_SUBENTIDAD ?? "");
                 adaptador.Fill(lectura);
 
                 // The teacher is accepted only if a row exists for the current entity and
@@ -909,7 +909,7 @@ namespace ListasAsistenciaProfesores
                 {
                     // This is the alpha channel of every cell colour in this column. The reference
                     // date's own day is drawn opaque (255) and the other days faded (100).
-                    int otro_dia = d == (obtenNumeroDiaSemana(fecha_ref.Value.DayOfWeek) - 1) ? 255 : 100;
+                    int alfa_dia = d == (obtenNumeroDiaSemana(fecha_ref.Value.DayOfWeek) - 1) ? 255 : 100;
 
                     marcaEncabezadoDia(obtenNumeroDiaSemana(fecha_ref.Value.DayOfWeek));
 
@@ -937,7 +937,7 @@ namespace ListasAsistenciaProfesores
                                  // "0", which is an absence with no recorded excuse.
                                  if(JUSTIFICACION == "")
                                  {
-                                    celda.casilla.BackColor = System.Drawing.Color.FromArgb(otro_dia, 255, 127, 80);
+                                    celda.casilla.BackColor = System.Drawing.Color.FromArgb(alfa_dia, 255, 127, 80);
                                     string tipo_fal = TIPO_FALTA == "E" ? "Entrada" : TIPO_FALTA == "S" ? "Salida" : TIPO_FALTA == "A" ? "Entrada/Salida" : "Entrada/Salida";
                                     descripcion_firma = "FALTA NO JUSTIFICADA (" + tipo_fal + ")";
                                     // Fields 19 and 20 are written back into the cell text so that
@@ -950,7 +950,7 @@ namespace ListasAsistenciaProfesores
                                  }
                                 else
                                  {
-                                    celda.casilla.BackColor = System.Drawing.Color.FromArgb(otro_dia, 144, 238, 144);
+                                    celda.casilla.BackColor = System.Drawing.Color.FromArgb(alfa_dia, 144, 238, 144);
                                     string tipo_fal = TIPO_FALTA == "E" ? "Entrada" : TIPO_FALTA == "S" ? "Salida" : TIPO_FALTA == "A" ? "Entrada/Salida" : "Entrada/Salida";
                                     // JUSTIFICACION has the form "motivo⌂descripcion". Index 1 is
                                     // the description shown to staff.
@@ -966,7 +966,7 @@ namespace ListasAsistenciaProfesores
                             }
                             else
                             {
-                                celda.casilla.BackColor = System.Drawing.Color.FromArgb(otro_dia, 240, 248, 255);
+                                celda.casilla.BackColor = System.Drawing.Color.FromArgb(alfa_dia, 240, 248, 255);
                                 // Field 18 holds the signature flag, which is read only when no
                                 // absence covers this hour.
                                 descripcion_firma = obtenDescFirma(datos_celda[18]);
@@ -982,7 +982,7 @@ namespace ListasAsistenciaProfesores
                         }
                         else
                         {
-                            celda.casilla.BackColor = System.Drawing.Color.FromArgb(otro_dia, 255, 255, 255);
+                            celda.casilla.BackColor = System.Drawing.Color.FromArgb(alfa_dia, 255, 255, 255);
                             celda.info.Text = "";
                             toolTip1.SetToolTip(celda.casilla, "HORA LIBRE");
                             toolTip1.SetToolTip(celda.info, "HORA LIBRE");

@@ -1,5 +1,5 @@
-// The form's designer part (the .Designer.cs and .resx are absent): the controls, data components and event
-// wiring that the five pieces of FormListasAsistenciaProfesores name. The 90 grid cells (panelCelda_DD_HH with its
+// The form's designer part: the controls, data components and event
+// wiring that the partial files of FormListasAsistenciaProfesores name. The 90 grid cells (panelCelda_DD_HH with its
 // labelCelda_DD_HH, DD = day 0-5 Monday-Saturday, HH = hour row 0-14 for 7:00-21:00) are laid out by configuraCelda.
 namespace ListasAsistenciaProfesores
 {

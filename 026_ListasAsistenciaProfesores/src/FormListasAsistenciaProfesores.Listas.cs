@@ -5,7 +5,7 @@ using System.Windows.Forms;
 
 namespace ListasAsistenciaProfesores
 {
-    // The form's members that the five pieces call and the checkout lacks: the date helpers, the second loading
+    // The form's members that the other partial files call: the date helpers, the second loading
     // step (timerCargaYConfigura) and the attendance lists of tab 1 (combos, buttonGeneraLista and its timers).
     public partial class FormListasAsistenciaProfesores : Form
     {

@@ -65,10 +65,10 @@ namespace ListasAsistenciaProfesores
                             dataGridViewTablaFaltas.Rows[i].Cells[4].Value = tablaInasistencias.Rows[i]["inicio"].ToString().Split('.')[0];
                             dataGridViewTablaFaltas.Rows[i].Cells[5].Value = tablaInasistencias.Rows[i]["fin"].ToString().Split('.')[0];
 
-                            string DESC_INICIA_JUSTIFICADA = "";
-                            string DESC_TERMINA_JUSTIFICADA = "";
+                            string HORA_INICIO_AJUSTADA = "";
+                            string HORA_FIN_AJUSTADA = "";
 
-                            string CADENA_DIAS = obtenDiasReferencia(tablaInasistencias.Rows[i], ref DESC_INICIA_JUSTIFICADA, ref DESC_TERMINA_JUSTIFICADA);
+                            string CADENA_DIAS = obtenDiasReferencia(tablaInasistencias.Rows[i], ref HORA_INICIO_AJUSTADA, ref HORA_FIN_AJUSTADA);
 
                             // An empty day string means the absence matched no class day. The row
                             // is queued for the delete that buttonAtencion offers.
@@ -110,12 +110,12 @@ namespace ListasAsistenciaProfesores
                                 PARAMETROS_ESPACIOS_BLANCOS.Add(new KeyValuePair<string, object>("@inicio" + n, tablaInasistencias.Rows[i]["inicio"]));
                             }
 
-                            // A justified range, when present, replaces the start and end times
+                            // An adjusted range, when present, replaces the start and end times
                             // written above.
-                            if (DESC_INICIA_JUSTIFICADA != "")
+                            if (HORA_INICIO_AJUSTADA != "")
                             {
-                                dataGridViewTablaFaltas.Rows[i].Cells[4].Value = DESC_INICIA_JUSTIFICADA;
-                                dataGridViewTablaFaltas.Rows[i].Cells[5].Value = DESC_TERMINA_JUSTIFICADA;
+                                dataGridViewTablaFaltas.Rows[i].Cells[4].Value = HORA_INICIO_AJUSTADA;
+                                dataGridViewTablaFaltas.Rows[i].Cells[5].Value = HORA_FIN_AJUSTADA;
                             }
 
                             dataGridViewTablaFaltas.Rows[i].Cells[6].Value = CADENA_DIAS;
@@ -317,14 +317,14 @@ namespace ListasAsistenciaProfesores
                 string consultaEliminaFaltas = " DELETE FROM Profesores_Inasistencias "+
                                                 "  WHERE " + BUSCA_ESPACIOS_BLANCOS;
 
-                DataTable TABLA_ESTATUS_INASISTENCIAS = new DataTable();
+                DataTable TABLA_ELIMINA_FALTAS = new DataTable();
 
-                SqlDataAdapter daEstatusInasistencias = new SqlDataAdapter(consultaEliminaFaltas, CADENA_CONEXION);
+                SqlDataAdapter daEliminaFaltas = new SqlDataAdapter(consultaEliminaFaltas, CADENA_CONEXION);
                 foreach (KeyValuePair<string, object> parametro in PARAMETROS_ESPACIOS_BLANCOS)
-                    daEstatusInasistencias.SelectCommand.Parameters.AddWithValue(parametro.Key, parametro.Value);
+                    daEliminaFaltas.SelectCommand.Parameters.AddWithValue(parametro.Key, parametro.Value);
                 // Fill runs the DELETE as the adapter's select command. The table stays empty, and
                 // the call exists only to execute the statement with the bound parameters.
-                daEstatusInasistencias.Fill(TABLA_ESTATUS_INASISTENCIAS);
+                daEliminaFaltas.Fill(TABLA_ELIMINA_FALTAS);
 
                 // Rebuilding the report also clears BUSCA_ESPACIOS_BLANCOS and its parameters, so
                 // the same rows can't be deleted twice.

@@ -1,4 +1,4 @@
-// The typed data set and table adapters the form uses (escolarDataSet.xsd and its generated file are absent).
+// The typed data set and table adapters the form uses.
 // Each adapter runs the stored procedure of db/026_ListasAsistenciaProfesores.sql named in it, on the
 // connection the form gives it (cambiaCadenasDeConexion). Only the members the form uses.
 #pragma warning disable 1591

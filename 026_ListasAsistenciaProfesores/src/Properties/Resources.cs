@@ -1,6 +1,6 @@
 namespace ListasAsistenciaProfesores.Properties
 {
-    // The project's resources (.resx) are absent: the wait image and the picture shown for a professor without
+    // The wait image and the picture shown for a professor without
     // photograph are blank placeholders of the size of the picture boxes that show them.
     internal class Resources
     {
