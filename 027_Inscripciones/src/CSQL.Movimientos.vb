@@ -211,42 +211,42 @@ Partial Class CSQL
     ''' only for a positive value other than 10 or 11. The connection is closed on every exit.
     ''' </summary>
     Friend Function Inserta_inscripcion_Solicitada_BD(ByVal clave_unica As String, ByVal clave_materia As String, ByVal clave_grupo As String, ByVal ciclo_inscribir As String, ByVal periodo_inscribir As String, ByVal clave_carrera As String, ByVal oportunidad As Short, ByVal tipo_modalidad As Integer, ByVal sqlconexion As System.Data.SqlClient.SqlConnection, ByVal edo_inscripcion As EDO_INSCRIPCION, ByVal plan As Short, ByVal generacion As Short) As Boolean
-        Dim sqladoptador As New SqlDataAdapter("Inserta_inscripcion_Solicitada2", sqlconexion)
+        Dim sqladapter As New SqlDataAdapter("Inserta_inscripcion_Solicitada2", sqlconexion)
         Dim dt_busca As DataTable = Nothing
-        sqladoptador.SelectCommand.CommandType = CommandType.StoredProcedure
-        sqladoptador.SelectCommand.Parameters.Add("@clave_unica", SqlDbType.Int, 7)
-        sqladoptador.SelectCommand.Parameters("@clave_unica").Value = clave_unica
-        sqladoptador.SelectCommand.Parameters.Add("@clave_materia", SqlDbType.Int, 5)
-        sqladoptador.SelectCommand.Parameters("@clave_materia").Value = clave_materia
-        sqladoptador.SelectCommand.Parameters.Add("@clave_grupo", SqlDbType.Char, 3)
-        sqladoptador.SelectCommand.Parameters("@clave_grupo").Value = clave_grupo
-        sqladoptador.SelectCommand.Parameters.Add("@ciclo", SqlDbType.Char, 9)
-        sqladoptador.SelectCommand.Parameters("@ciclo").Value = ciclo_inscribir
-        sqladoptador.SelectCommand.Parameters.Add("@periodo", SqlDbType.Char, 2)
-        sqladoptador.SelectCommand.Parameters("@periodo").Value = periodo_inscribir
-        sqladoptador.SelectCommand.Parameters.Add("@clave_carrera", SqlDbType.Char, 3)
-        sqladoptador.SelectCommand.Parameters("@clave_carrera").Value = clave_carrera
-        sqladoptador.SelectCommand.Parameters.Add("@oportunidad", SqlDbType.Int, 1)
+        sqladapter.SelectCommand.CommandType = CommandType.StoredProcedure
+        sqladapter.SelectCommand.Parameters.Add("@clave_unica", SqlDbType.Int, 7)
+        sqladapter.SelectCommand.Parameters("@clave_unica").Value = clave_unica
+        sqladapter.SelectCommand.Parameters.Add("@clave_materia", SqlDbType.Int, 5)
+        sqladapter.SelectCommand.Parameters("@clave_materia").Value = clave_materia
+        sqladapter.SelectCommand.Parameters.Add("@clave_grupo", SqlDbType.Char, 3)
+        sqladapter.SelectCommand.Parameters("@clave_grupo").Value = clave_grupo
+        sqladapter.SelectCommand.Parameters.Add("@ciclo", SqlDbType.Char, 9)
+        sqladapter.SelectCommand.Parameters("@ciclo").Value = ciclo_inscribir
+        sqladapter.SelectCommand.Parameters.Add("@periodo", SqlDbType.Char, 2)
+        sqladapter.SelectCommand.Parameters("@periodo").Value = periodo_inscribir
+        sqladapter.SelectCommand.Parameters.Add("@clave_carrera", SqlDbType.Char, 3)
+        sqladapter.SelectCommand.Parameters("@clave_carrera").Value = clave_carrera
+        sqladapter.SelectCommand.Parameters.Add("@oportunidad", SqlDbType.Int, 1)
         ' A constant 0 is sent here, whatever value the oportunidad argument holds.
-        sqladoptador.SelectCommand.Parameters("@oportunidad").Value = 0
-        sqladoptador.SelectCommand.Parameters.Add("@tipo_modalidad", SqlDbType.Int, 2)
-        sqladoptador.SelectCommand.Parameters("@tipo_modalidad").Value = tipo_modalidad
-        sqladoptador.SelectCommand.Parameters.Add("@edo_inscripcion", SqlDbType.Int, 2)
-        sqladoptador.SelectCommand.Parameters("@edo_inscripcion").Value = edo_inscripcion
-        sqladoptador.SelectCommand.Parameters.Add("@plan", SqlDbType.Int, 4)
-        sqladoptador.SelectCommand.Parameters("@plan").Value = plan
-        sqladoptador.SelectCommand.Parameters.Add("@generacion", SqlDbType.Int, 4)
-        sqladoptador.SelectCommand.Parameters("@generacion").Value = generacion
+        sqladapter.SelectCommand.Parameters("@oportunidad").Value = 0
+        sqladapter.SelectCommand.Parameters.Add("@tipo_modalidad", SqlDbType.Int, 2)
+        sqladapter.SelectCommand.Parameters("@tipo_modalidad").Value = tipo_modalidad
+        sqladapter.SelectCommand.Parameters.Add("@edo_inscripcion", SqlDbType.Int, 2)
+        sqladapter.SelectCommand.Parameters("@edo_inscripcion").Value = edo_inscripcion
+        sqladapter.SelectCommand.Parameters.Add("@plan", SqlDbType.Int, 4)
+        sqladapter.SelectCommand.Parameters("@plan").Value = plan
+        sqladapter.SelectCommand.Parameters.Add("@generacion", SqlDbType.Int, 4)
+        sqladapter.SelectCommand.Parameters("@generacion").Value = generacion
         Try
             ' This opens the connection directly rather than through Existe_Conexion_SQL. An
             ' unreachable or already-open connection therefore lands in the Catch with the generic
             ' message, not the exception text.
             sqlconexion.Open()
             dt_busca = New DataTable
-            sqladoptador.Fill(dt_busca)
+            sqladapter.Fill(dt_busca)
             ' The adapter is disposed right after Fill. The second Dispose further down has no
             ' further effect.
-            sqladoptador.Dispose()
+            sqladapter.Dispose()
             sqlconexion.Close()
             'Verificar si se ingresó
             If dt_busca IsNot Nothing Then
@@ -279,7 +279,7 @@ Partial Class CSQL
         If sqlconexion.State = ConnectionState.Open Then
             sqlconexion.Close()
         End If
-        sqladoptador.Dispose()
+        sqladapter.Dispose()
         If dt_busca IsNot Nothing Then
             dt_busca.Dispose()
             dt_busca = Nothing
@@ -404,56 +404,56 @@ Partial Class CSQL
                                                                      ByVal aplico As String, _
                                                                      ByVal autorizar_aplicar As Boolean) As Boolean
         Dim dt_respuesta As New DataTable
-        Dim sqladoptador As New SqlDataAdapter("Actualiza_Autorizo_Aplico_AutorizacionAlumnos", sqlconexion)
+        Dim sqladapter As New SqlDataAdapter("Actualiza_Autorizo_Aplico_AutorizacionAlumnos", sqlconexion)
 
         ' CommandTimeout is in seconds, so 20000 allows about 5.5 hours (20000 / 3600 ≈ 5.56)
         ' before the command is abandoned.
-        sqladoptador.SelectCommand.CommandTimeout = 20000
+        sqladapter.SelectCommand.CommandTimeout = 20000
 
-        sqladoptador.SelectCommand.CommandType = CommandType.StoredProcedure
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_unica", SqlDbType.Int, 7))
-        sqladoptador.SelectCommand.Parameters("@clave_unica").Value = claveUnica
+        sqladapter.SelectCommand.CommandType = CommandType.StoredProcedure
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_unica", SqlDbType.Int, 7))
+        sqladapter.SelectCommand.Parameters("@clave_unica").Value = claveUnica
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_carrera", SqlDbType.Char, 3))
-        sqladoptador.SelectCommand.Parameters("@clave_carrera").Value = claveCarrera
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_carrera", SqlDbType.Char, 3))
+        sqladapter.SelectCommand.Parameters("@clave_carrera").Value = claveCarrera
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@generacion", SqlDbType.Int, 4))
-        sqladoptador.SelectCommand.Parameters("@generacion").Value = generacion
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@generacion", SqlDbType.Int, 4))
+        sqladapter.SelectCommand.Parameters("@generacion").Value = generacion
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_plan_estudios", SqlDbType.Int, 4))
-        sqladoptador.SelectCommand.Parameters("@clave_plan_estudios").Value = clavePlanEstudios
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_plan_estudios", SqlDbType.Int, 4))
+        sqladapter.SelectCommand.Parameters("@clave_plan_estudios").Value = clavePlanEstudios
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_ciclo_escolar", SqlDbType.Char, 9))
-        sqladoptador.SelectCommand.Parameters("@clave_ciclo_escolar").Value = ciclo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_ciclo_escolar", SqlDbType.Char, 9))
+        sqladapter.SelectCommand.Parameters("@clave_ciclo_escolar").Value = ciclo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@periodo", SqlDbType.Char, 2))
-        sqladoptador.SelectCommand.Parameters("@periodo").Value = periodo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@periodo", SqlDbType.Char, 2))
+        sqladapter.SelectCommand.Parameters("@periodo").Value = periodo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@id", SqlDbType.BigInt))
-        sqladoptador.SelectCommand.Parameters("@id").Value = idAutorizacion
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@id", SqlDbType.BigInt))
+        sqladapter.SelectCommand.Parameters("@id").Value = idAutorizacion
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@autorizo", SqlDbType.VarChar, 50))
-        sqladoptador.SelectCommand.Parameters("@autorizo").Value = autorizo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@autorizo", SqlDbType.VarChar, 50))
+        sqladapter.SelectCommand.Parameters("@autorizo").Value = autorizo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@justificacion_rechazo", SqlDbType.VarChar, 300))
-        sqladoptador.SelectCommand.Parameters("@justificacion_rechazo").Value = justificacion_rechazo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@justificacion_rechazo", SqlDbType.VarChar, 300))
+        sqladapter.SelectCommand.Parameters("@justificacion_rechazo").Value = justificacion_rechazo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@aplico", SqlDbType.VarChar, 50))
-        sqladoptador.SelectCommand.Parameters("@aplico").Value = aplico
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@aplico", SqlDbType.VarChar, 50))
+        sqladapter.SelectCommand.Parameters("@aplico").Value = aplico
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@autorizar_aplicar", SqlDbType.Bit))
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@autorizar_aplicar", SqlDbType.Bit))
         ' IIf returns Object 1 or 0, which the Bit parameter sends as true or false.
-        sqladoptador.SelectCommand.Parameters("@autorizar_aplicar").Value = IIf(autorizar_aplicar, 1, 0)
+        sqladapter.SelectCommand.Parameters("@autorizar_aplicar").Value = IIf(autorizar_aplicar, 1, 0)
 
         Try
             Dim ok2 As Boolean = True
             ' Opened directly, so an already-open connection throws and is caught below as an
             ' exception.
             sqlconexion.Open()
-            sqladoptador.Fill(dt_respuesta)
-            If sqladoptador IsNot Nothing Then
-                sqladoptador.Dispose()
-                sqladoptador = Nothing
+            sqladapter.Fill(dt_respuesta)
+            If sqladapter IsNot Nothing Then
+                sqladapter.Dispose()
+                sqladapter = Nothing
             End If
 
             sqlconexion.Close()
@@ -471,9 +471,9 @@ Partial Class CSQL
             ' message from the "10" in Cancela_AutorizacionAlumnos_BD.
             msgError = "Ocurrió una excepción 9..."
         End Try
-        If sqladoptador IsNot Nothing Then
-            sqladoptador.Dispose()
-            sqladoptador = Nothing
+        If sqladapter IsNot Nothing Then
+            sqladapter.Dispose()
+            sqladapter = Nothing
         End If
         If dt_respuesta IsNot Nothing Then
             dt_respuesta = Nothing
@@ -499,46 +499,46 @@ Partial Class CSQL
                                                                      ByRef idAutorizacion As Long, _
                                                                      ByRef justificacion_cancelacion As String) As Boolean
         Dim dt_respuesta As New DataTable
-        Dim sqladoptador As New SqlDataAdapter("Cancela_AutorizacionAlumnos", sqlconexion)
+        Dim sqladapter As New SqlDataAdapter("Cancela_AutorizacionAlumnos", sqlconexion)
 
         ' Same 20000-second limit, about 5.5 hours, as the authorize/apply call.
-        sqladoptador.SelectCommand.CommandTimeout = 20000
+        sqladapter.SelectCommand.CommandTimeout = 20000
 
-        sqladoptador.SelectCommand.CommandType = CommandType.StoredProcedure
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_unica", SqlDbType.Int, 7))
-        sqladoptador.SelectCommand.Parameters("@clave_unica").Value = claveUnica
+        sqladapter.SelectCommand.CommandType = CommandType.StoredProcedure
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_unica", SqlDbType.Int, 7))
+        sqladapter.SelectCommand.Parameters("@clave_unica").Value = claveUnica
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_carrera", SqlDbType.Char, 3))
-        sqladoptador.SelectCommand.Parameters("@clave_carrera").Value = claveCarrera
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_carrera", SqlDbType.Char, 3))
+        sqladapter.SelectCommand.Parameters("@clave_carrera").Value = claveCarrera
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@generacion", SqlDbType.Int, 4))
-        sqladoptador.SelectCommand.Parameters("@generacion").Value = generacion
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@generacion", SqlDbType.Int, 4))
+        sqladapter.SelectCommand.Parameters("@generacion").Value = generacion
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_plan_estudios", SqlDbType.Int, 4))
-        sqladoptador.SelectCommand.Parameters("@clave_plan_estudios").Value = clavePlanEstudios
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_plan_estudios", SqlDbType.Int, 4))
+        sqladapter.SelectCommand.Parameters("@clave_plan_estudios").Value = clavePlanEstudios
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@clave_ciclo_escolar", SqlDbType.Char, 9))
-        sqladoptador.SelectCommand.Parameters("@clave_ciclo_escolar").Value = ciclo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@clave_ciclo_escolar", SqlDbType.Char, 9))
+        sqladapter.SelectCommand.Parameters("@clave_ciclo_escolar").Value = ciclo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@periodo", SqlDbType.Char, 2))
-        sqladoptador.SelectCommand.Parameters("@periodo").Value = periodo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@periodo", SqlDbType.Char, 2))
+        sqladapter.SelectCommand.Parameters("@periodo").Value = periodo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@id", SqlDbType.BigInt))
-        sqladoptador.SelectCommand.Parameters("@id").Value = idAutorizacion
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@id", SqlDbType.BigInt))
+        sqladapter.SelectCommand.Parameters("@id").Value = idAutorizacion
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@cancelo", SqlDbType.VarChar, 50))
-        sqladoptador.SelectCommand.Parameters("@cancelo").Value = cancelo
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@cancelo", SqlDbType.VarChar, 50))
+        sqladapter.SelectCommand.Parameters("@cancelo").Value = cancelo
 
-        sqladoptador.SelectCommand.Parameters.Add(New SqlParameter("@justificacion_cancelacion", SqlDbType.VarChar, 300))
-        sqladoptador.SelectCommand.Parameters("@justificacion_cancelacion").Value = justificacion_cancelacion
+        sqladapter.SelectCommand.Parameters.Add(New SqlParameter("@justificacion_cancelacion", SqlDbType.VarChar, 300))
+        sqladapter.SelectCommand.Parameters("@justificacion_cancelacion").Value = justificacion_cancelacion
 
         Try
             Dim ok2 As Boolean = True
             sqlconexion.Open()
-            sqladoptador.Fill(dt_respuesta)
-            If sqladoptador IsNot Nothing Then
-                sqladoptador.Dispose()
-                sqladoptador = Nothing
+            sqladapter.Fill(dt_respuesta)
+            If sqladapter IsNot Nothing Then
+                sqladapter.Dispose()
+                sqladapter = Nothing
             End If
 
             sqlconexion.Close()
@@ -555,9 +555,9 @@ Partial Class CSQL
             ' Only exceptions set msgError, and "10" marks it as coming from the cancel call.
             msgError = "Ocurrió una excepción 10..."
         End Try
-        If sqladoptador IsNot Nothing Then
-            sqladoptador.Dispose()
-            sqladoptador = Nothing
+        If sqladapter IsNot Nothing Then
+            sqladapter.Dispose()
+            sqladapter = Nothing
         End If
         If dt_respuesta IsNot Nothing Then
             dt_respuesta = Nothing

@@ -125,7 +125,7 @@ Partial Public Class FMapaCurricular
                                 'Si se trata de una moralidad revalidación parcial / con equivalencia
                                 'se actualiza la materia del plan de estudios, ya que la materia que se guarda en la colección de mat_inscrita
                                 'es la materia que se revalida 
-                                If (mat_inscrita_resp.RegresaTipoModalidad = 6 OrElse mat_inscrita_resp.RegresaTipoModalidad = 5) AndAlso mat_inscrita_resp.RegresaMateriaPlanEstudio = mat_inscrita_resp.RegresaMateriaRevalidada Then
+                                If (mat_inscrita_resp.RegresaTipoModalidad = TIPO_MODALIDAD_PRE.EQUIVALENCIA OrElse mat_inscrita_resp.RegresaTipoModalidad = TIPO_MODALIDAD_PRE.POR_REVALIDACION) AndAlso mat_inscrita_resp.RegresaMateriaPlanEstudio = mat_inscrita_resp.RegresaMateriaRevalidada Then
                                     mat_inscrita_resp.AgregaMateriaPlanEstudio(mat_inscrita.RegresaMateriaPlanEstudio)
                                 End If
 

@@ -26,7 +26,7 @@ Partial Public Class FMapaCurricular
         ' Exit path used during pre-enrollment periods. Both Or operands are always evaluated,
         ' which is harmless here because they only compare values. The other exit handler follows
         ' the same branches.
-        If (bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION_NUEVOS Or bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION) AndAlso obj_proceso_realizar <> 1 Then
+        If (bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION_NUEVOS Or bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION) AndAlso obj_proceso_realizar <> ForAll.PROCESO_REALIZAR.INSCRIBIR Then
 
             If Valida_Grupo_PreInscribir(str_grupos) Then
                 If TIPO_APLICACION = APLICACION.ECONSULTAS Or TIPO_APLICACION = APLICACION.EALUMNOS Then
@@ -96,7 +96,7 @@ Partial Public Class FMapaCurricular
 
         ' Same branches as the other exit handler. A change to one of them usually needs the same
         ' change in the other.
-        If (bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION_NUEVOS Or bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION) AndAlso obj_proceso_realizar <> 1 Then
+        If (bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION_NUEVOS Or bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.PREINSCRIPCION) AndAlso obj_proceso_realizar <> ForAll.PROCESO_REALIZAR.INSCRIBIR Then
 
             If Valida_Grupo_PreInscribir(str_grupos) Then
                 If TIPO_APLICACION = ForAll.APLICACION.ECONSULTAS Or TIPO_APLICACION = ForAll.APLICACION.EALUMNOS Then
@@ -200,7 +200,7 @@ Partial Public Class FMapaCurricular
         ' An empty or missing pre-enrollment list falls through to the "no subjects" warning at
         ' the end of the method.
         If list_mat_preinscritas IsNot Nothing AndAlso list_mat_preinscritas.Count > 0 Then
-            Dim msgError As AUTORIZARXENVIO_CORREO = AUTORIZARXENVIO_CORREO.NADA
+            Dim estadoAutorizacion As AUTORIZARXENVIO_CORREO = AUTORIZARXENVIO_CORREO.NADA
             Dim dtEnvio_Correo As New DataTable
             Dim boolExistenCondicionadas As Boolean = False
 
@@ -213,20 +213,20 @@ Partial Public Class FMapaCurricular
             Dim msgErrorEstadoEnvioCorreo As String = ""
 
             If str_facultad = "015" Then 'Si es de computacion
-                Dim xFCorreos As New FCorreos(SqlConnection, Compartida, list_materias, list_mat_preinscritas, str_grupos)
+                Dim obj_correos As New FCorreos(SqlConnection, Compartida, list_materias, list_mat_preinscritas, str_grupos)
                 ' The returned text alone decides the branch below, by substring match, and the
                 ' first match wins. If the wording in FCorreos changes, the branching breaks. This
                 ' call also fills dtEnvio_Correo, which later branches read.
-                msgErrorEstadoEnvioCorreo = xFCorreos.ValidarEstadoEnvioCorreo(lInscripcionxConsejo, dtEnvio_Correo)
+                msgErrorEstadoEnvioCorreo = obj_correos.ValidarEstadoEnvioCorreo(lInscripcionxConsejo, dtEnvio_Correo)
 
                 'Puede iniciar autorizar-Envio de Correo
                 If msgErrorEstadoEnvioCorreo = "" Then
                     MessageBox.Show("Opción no válida" + ControlChars.CrLf + ControlChars.CrLf + "No fueron autorizadas las preinscripciones.", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    msgError = AUTORIZARXENVIO_CORREO.ERROR
+                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.ERROR
                     Exit Sub
                 Else
                     If msgErrorEstadoEnvioCorreo.Contains("no hay autorizaciones") Then
-                        msgError = AUTORIZARXENVIO_CORREO.TODO
+                        estadoAutorizacion = AUTORIZARXENVIO_CORREO.TODO
 
                     ElseIf msgErrorEstadoEnvioCorreo.Contains("Ya se encuentra confirmado el correo") Then
                         ' The e-mail is already confirmed. Authorization continues only if at
@@ -242,10 +242,10 @@ Partial Public Class FMapaCurricular
                         Next
 
                         If banderaEncontrada Then
-                            msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                            estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                         Else
                             MessageBox.Show(msgErrorEstadoEnvioCorreo, "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                            msgError = AUTORIZARXENVIO_CORREO.ERROR
+                            estadoAutorizacion = AUTORIZARXENVIO_CORREO.ERROR
                             Exit Sub
                         End If
 
@@ -256,20 +256,20 @@ Partial Public Class FMapaCurricular
                         ' non-conditional subjects are authorized.
                         If str_grupos.Contains("supervisoresescolarvisual") Then
                             If MessageBox.Show("Ya fué enviado el correo de confirmación para materias condicionadas, pero aún no ha sido respondido" + ControlChars.CrLf + ControlChars.CrLf + "¿ Aún así, desea autorizar las materias condicionadas ?", "PREGUNTA", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = Windows.Forms.DialogResult.Yes Then
-                                xFCorreos.ActualizarFechaCorreoCondicional_BD(dtEnvio_Correo.Rows(0)("id_envioCorreoCondicional"), SqlConnection, msgErrorEstadoEnvioCorreo, str_clave, str_carrera, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_plan, generacion, 0)
+                                obj_correos.ActualizarFechaCorreoCondicional_BD(dtEnvio_Correo.Rows(0)("id_envioCorreoCondicional"), SqlConnection, msgErrorEstadoEnvioCorreo, str_clave, str_carrera, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_plan, generacion, 0)
 
                                 If msgErrorEstadoEnvioCorreo = "" Then
-                                    msgError = AUTORIZARXENVIO_CORREO.TODO
+                                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.TODO
                                 Else
                                     MessageBox.Show(msgErrorEstadoEnvioCorreo + ControlChars.CrLf + ControlChars.CrLf + "Solo serán autorizadas las preinscripciones sin autorizaciones.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Stop)
-                                    msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                                 End If
                             Else
                                 ' termina
-                                msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                                estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                             End If
                         Else
-                            msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                            estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                         End If
 
                     ElseIf msgErrorEstadoEnvioCorreo.Contains("Continua") Then 'Buscar las materias condicionadas 
@@ -278,16 +278,16 @@ Partial Public Class FMapaCurricular
                         ' table. Everyone else either has to send the conditional e-mail first, or
                         ' only gets non-conditional subjects authorized.
                         If str_grupos.Contains("supervisoresescolarvisual") AndAlso MessageBox.Show("No ha sido enviado el correo de confirmación de las materias condicionadas." + ControlChars.CrLf + ControlChars.CrLf + "¿ Aún así, desea autorizar las materias condicionadas ?", "PREGUNTA", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = Windows.Forms.DialogResult.Yes Then
-                            Dim dtCorreosCondicionales As DataTable = xFCorreos.Inserta_EnvioCorreoCondicional_BD("avisos@facultad.example", SqlConnection, dtEnvio_Correo, msgErrorEstadoEnvioCorreo, "")
+                            Dim dtCorreosCondicionales As DataTable = obj_correos.Inserta_EnvioCorreoCondicional_BD("avisos@facultad.example", SqlConnection, dtEnvio_Correo, msgErrorEstadoEnvioCorreo, "")
 
                             If msgErrorEstadoEnvioCorreo = "" Then
-                                xFCorreos.ActualizarFechaCorreoCondicional_BD(dtCorreosCondicionales.Rows(0).Item(1), SqlConnection, msgErrorEstadoEnvioCorreo, str_clave, str_carrera, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_plan, generacion, 0)
+                                obj_correos.ActualizarFechaCorreoCondicional_BD(dtCorreosCondicionales.Rows(0).Item(1), SqlConnection, msgErrorEstadoEnvioCorreo, str_clave, str_carrera, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, str_plan, generacion, 0)
 
                                 If msgErrorEstadoEnvioCorreo = "" Then
-                                    msgError = AUTORIZARXENVIO_CORREO.TODO
+                                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.TODO
                                 Else
                                     MessageBox.Show(msgErrorEstadoEnvioCorreo + ControlChars.CrLf + ControlChars.CrLf + "Solo serán autorizadas las preinscripciones sin autorizaciones.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Stop)
-                                    msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                                 End If
                             End If
                         Else
@@ -296,25 +296,25 @@ Partial Public Class FMapaCurricular
                             If str_grupos.Contains("grupo-computacion") Then
                                 MessageBox.Show("Es necesario que presione el botón..." + ControlChars.CrLf + ControlChars.CrLf + "'CORREO CONDICIONAL'" +
                                                  ControlChars.CrLf + ControlChars.CrLf + "y enviar el correo al alumno," + ControlChars.CrLf + "para poder continuar con la autorización de la preinscripción.", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Stop)
-                                msgError = AUTORIZARXENVIO_CORREO.NADA
+                                estadoAutorizacion = AUTORIZARXENVIO_CORREO.NADA
                                 Exit Sub
                             Else
                                 If Not str_grupos.Contains("grupo-computacion") AndAlso Not str_grupos.Contains("supervisoresescolarvisual") Then
-                                    msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                                 Else
-                                    msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
+                                    estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES
                                 End If
                             End If
                         End If
                     Else
                         MessageBox.Show(msgErrorEstadoEnvioCorreo + ControlChars.CrLf + ControlChars.CrLf + "No fueron autorizadas las preinscripciones.", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        msgError = AUTORIZARXENVIO_CORREO.ERROR
+                        estadoAutorizacion = AUTORIZARXENVIO_CORREO.ERROR
                         Exit Sub
                     End If
                 End If
             Else
                 'Es diferente de Computación 
-                msgError = AUTORIZARXENVIO_CORREO.TODO
+                estadoAutorizacion = AUTORIZARXENVIO_CORREO.TODO
             End If
 
             ' Pending subjects are those with Autorizada = 0. Subjects that are already authorized
@@ -326,25 +326,25 @@ Partial Public Class FMapaCurricular
                 End If
             Next
 
-            If msgError = AUTORIZARXENVIO_CORREO.TODO Then
+            If estadoAutorizacion = AUTORIZARXENVIO_CORREO.TODO Then
                 If lInscripcionxConsejo IsNot Nothing AndAlso lInscripcionxConsejo.Count > 0 Then
-                    Dim bandera_EliminarRevalidacion As Boolean = False
+                    Dim existe_clave As Boolean = False
                     For i As Short = 0 To lInscripcionxConsejo.Count - 1
                         For j As Short = 0 To LclavesMaterias.Count - 1
                             If DirectCast(lInscripcionxConsejo(i), ForAll.INSCRIPCIONXCONSEJO).Regresa_claveMateriaRev = LclavesMaterias.Item(j) Then
-                                bandera_EliminarRevalidacion = True
+                                existe_clave = True
                                 Exit For
                             End If
                         Next
 
-                        If Not bandera_EliminarRevalidacion Then
+                        If Not existe_clave Then
                             LclavesMaterias.Add(DirectCast(lInscripcionxConsejo(i), ForAll.INSCRIPCIONXCONSEJO).Regresa_claveMateriaRev)
                         End If
-                        bandera_EliminarRevalidacion = False
+                        existe_clave = False
                     Next
                 End If
 
-            ElseIf msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES Then
+            ElseIf estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES Then
                 ' SIN_AUTORIZACIONES removes each council key from the pending list and records
                 ' that conditional subjects were left out. For example, pending {A, B} with
                 ' council keys {B} gives {A}. RemoveAt is followed at once by Exit For, so the
@@ -388,9 +388,9 @@ Partial Public Class FMapaCurricular
                     If str_facultad = "015" Then
                         ' Explains a partial authorization. This message is not shown when the
                         ' e-mail was already confirmed.
-                        If (str_grupos.Contains("grupo-computacion") AndAlso msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES AndAlso Not msgErrorEstadoEnvioCorreo.Contains("Ya se encuentra confirmado el correo")) Then
+                        If (str_grupos.Contains("grupo-computacion") AndAlso estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES AndAlso Not msgErrorEstadoEnvioCorreo.Contains("Ya se encuentra confirmado el correo")) Then
                             MessageBox.Show("Solo fueron autorizadas las materias que no son condicionadas." + ControlChars.CrLf + ControlChars.CrLf + "Para las materias condicionadas, es necesario que el alumno entre al portal de la facultad y las confirme, y le serán autorizadas automáticamente.", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        ElseIf (Not str_grupos.Contains("grupo-computacion") AndAlso Not str_grupos.Contains("supervisoresescolarvisual") AndAlso msgError = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES AndAlso Not msgErrorEstadoEnvioCorreo.Contains("Ya se encuentra confirmado el correo")) Then
+                        ElseIf (Not str_grupos.Contains("grupo-computacion") AndAlso Not str_grupos.Contains("supervisoresescolarvisual") AndAlso estadoAutorizacion = AUTORIZARXENVIO_CORREO.SIN_AUTORIZACIONES AndAlso Not msgErrorEstadoEnvioCorreo.Contains("Ya se encuentra confirmado el correo")) Then
 
                             If boolExistenCondicionadas Then
                                 MessageBox.Show("Solo fueron autorizadas las materias que no son condicionadas." + ControlChars.CrLf + ControlChars.CrLf + "Para las materias condicionadas, es necesario que el alumno entre al portal de la facultad, las confirme, y le serán autorizadas automáticamente.", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -530,7 +530,7 @@ Partial Public Class FMapaCurricular
     ''' Actualiza_SolicitudAutorizacionBD succeeds first.
     ''' </summary>
     Private Function GeneraAutorizaciones(ByRef dtClaves As DataTable)
-        Dim list_Cargar_Doctoresxclavemateria As New ArrayList()
+        Dim lMateriasNoAutorizadas As New ArrayList()
         Dim lMateriasAutorizar As New ArrayList
 
         If (Actualiza_SolicitudAutorizacionBD() = True) Then
@@ -545,7 +545,7 @@ Partial Public Class FMapaCurricular
                     lMateriasAutorizar.Add(row.Item(0))
                 Else
                     ' Keys whose update failed are collected here and do not reach the map update.
-                    list_Cargar_Doctoresxclavemateria.Add(row.Item(0))
+                    lMateriasNoAutorizadas.Add(row.Item(0))
                 End If
             Next
 

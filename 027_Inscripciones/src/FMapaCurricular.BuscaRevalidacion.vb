@@ -31,7 +31,7 @@ Partial Public Class FMapaCurricular
             Me.Visible = False
             ' Apply-on-authorize is True only for supervisores who chose the "AUTORIZAR Y APLICAR
             ' SOLICITUD" item. Table 7 must have at least one row, or this line throws.
-            Dim obj_autorizaciones As FAutorizaciondeSolicitudesAutorizacionAlumnos = New FAutorizaciondeSolicitudesAutorizacionAlumnos(Me.str_clave, Me.str_carrera, Me.generacion, Me.str_plan, Me.cicloEscolarInscripcion.Ciclo, Me.cicloEscolarInscripcion.Periodo, Me.str_usuario, Me.clave_materia_preinscrita, IIf(Me.str_grupos.Contains("supervisoresescolarvisual") AndAlso DirectCast(sender, ToolStripMenuItem).Text.Contains("AUTORIZAR Y APLICAR SOLICITUD"), True, False), Me.nombre, Me.correo, Me.correoNormal, Me.str_facultad, DS_datosAlumno.Tables(7).Rows(0)("correo_soporte"))
+            Dim obj_autorizaciones As FAutorizaciondeSolicitudesAutorizacionAlumnos = New FAutorizaciondeSolicitudesAutorizacionAlumnos(Me.str_clave, Me.str_carrera, Me.generacion, Me.str_plan, Me.cicloEscolarInscripcion.Ciclo, Me.cicloEscolarInscripcion.Periodo, Me.str_usuario, Me.clave_materia_preinscrita, Me.str_grupos.Contains("supervisoresescolarvisual") AndAlso DirectCast(sender, ToolStripMenuItem).Text.Contains("AUTORIZAR Y APLICAR SOLICITUD"), Me.nombre, Me.correo, Me.correoNormal, Me.str_facultad, DS_datosAlumno.Tables(7).Rows(0)("correo_soporte"))
             Dim v_pendiente As Boolean = False
             ' It starts as PENDIENTE; only ACEPTADA and RECHAZADA take action below.
             Dim v_estatus As ESTATUS_AUTORIZACION = ESTATUS_AUTORIZACION.PENDIENTE
@@ -254,7 +254,7 @@ Partial Public Class FMapaCurricular
             ' department and type fields keep their previous values.
             For Each obj_materia As CBotonMateria In Me.Array_materias
                 If obj_materia.Regresa_Boton.Name = nombre_boton Then
-                    Dim indice_cambio As Short = CType(obj_materia.Regresa_Boton.Text, String).LastIndexOf(vbNewLine)
+                    Dim indice_cambio As Short = obj_materia.Regresa_Boton.Text.LastIndexOf(vbNewLine)
                     clave_tipo_materiaGG = obj_materia.Regresa_Tipo_Materia_Base_Datos
                     nivel_preinscrita = obj_materia.Regresa_Nivel
                     area = obj_materia.Regresa_Area

@@ -23,7 +23,7 @@ Partial Public Class FMapaCurricular
             ' Levels 0 to 11 are the twelve columns the assignments below use. Rows 7 to 13 are
             ' set only at levels 0 to 4 and 11, and rows 15 and 16 only at levels 0 to 4. So
             ' levels 5 to 10 of rows 7 to 12 stay at the white on white default.
-            For i As Compartida.ForAll.NIVELES = CType(0, Compartida.ForAll.NIVELES) To CType(11, Compartida.ForAll.NIVELES)
+            For i As Compartida.ForAll.NIVELES = NIVELES.NIVEL_0 To NIVELES.NIVEL_11
                 ' A cell left at this default shows white text on a white background, so its text
                 ' is not visible. A new COLORxCARRERA is built for every cell.
                 Me.col_fondo(j, i) = New COLORxCARRERA(Color.White, Color.White)

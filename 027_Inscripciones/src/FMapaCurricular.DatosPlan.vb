@@ -29,10 +29,10 @@ Partial Public Class FMapaCurricular
     Private Function Regresa_MaxLinea_Conocimiento(ByRef num_maximo As Short) As Short
         Dim maxlinea As Short = 0
         Dim linea As Short = 0
-        Dim DT_Datos2 As DataTable = DS_datosAlumno.Tables(1)
-        For i As Short = 0 To DT_Datos2.Rows.Count - 1
+        Dim dtMaterias As DataTable = DS_datosAlumno.Tables(1)
+        For i As Short = 0 To dtMaterias.Rows.Count - 1
             ' A DBNull linea_conocimiento makes CShort throw.
-            linea = CShort(DT_Datos2.Rows(i)("linea_conocimiento"))
+            linea = CShort(dtMaterias.Rows(i)("linea_conocimiento"))
             If linea > maxlinea Then maxlinea = linea
         Next i
         num_maximo = maxlinea
@@ -40,7 +40,7 @@ Partial Public Class FMapaCurricular
         If intercambiar_niveles = -1 Then
             Return maxlinea * 74
         Else
-            Return maxlinea * (118 + ANCHO_AJUSTE)
+            Return maxlinea * (CBotonMateria.ANCHO + ANCHO_AJUSTE)
         End If
 
     End Function
@@ -137,29 +137,29 @@ Partial Public Class FMapaCurricular
     ''' results are only ever raised, so the caller's starting values act as a floor and repeated
     ''' calls keep the largest seen.
     ''' </summary>
-    Private Sub Regresa_Num_Maximo_Linea_Conocimiento_y_Departamentos(ByVal itable As Short, ByVal facultad As String, ByVal dpto As DEPART, ByVal area As Compartida.ForAll.AREAS, ByVal inivel As Short, ByRef num_max_depart As Short, ByRef num_max_linea As Short)
+    Private Sub Regresa_Num_Maximo_Linea_Conocimiento_y_Departamentos(ByVal fila As Short, ByVal facultad As String, ByVal dpto As DEPART, ByVal area As Compartida.ForAll.AREAS, ByVal inivel As Short, ByRef num_max_depart As Short, ByRef num_max_linea As Short)
         Dim nivel As Compartida.ForAll.NIVELES
 
-        Dim NIVEL_aux As Short = 0
+        Dim num_materias As Short = 0
         Dim linea_aux As Short = 0
-        Dim DT_Datos2 As DataTable = DS_datosAlumno.Tables(1)
+        Dim dtMaterias As DataTable = DS_datosAlumno.Tables(1)
 
-        itable = 0
-        While itable < DT_Datos2.Rows.Count
+        fila = 0
+        While fila < dtMaterias.Rows.Count
             ' The level comes from Ajusta_NivelxFacultad_de_Materia, not straight from the nivel
             ' column.
-            nivel = Ajusta_NivelxFacultad_de_Materia(facultad, DT_Datos2.Rows(itable))
+            nivel = Ajusta_NivelxFacultad_de_Materia(facultad, dtMaterias.Rows(fila))
             If inivel = nivel Then
-                If dpto = DT_Datos2.Rows(itable)("clave_departamento") Then
-                    If area = DT_Datos2.Rows(itable)("clave_area") Then
-                        NIVEL_aux = NIVEL_aux + 1
-                        linea_aux = DT_Datos2.Rows(itable)("linea_conocimiento")
-                        If num_max_depart < NIVEL_aux Then num_max_depart = NIVEL_aux
+                If dpto = dtMaterias.Rows(fila)("clave_departamento") Then
+                    If area = dtMaterias.Rows(fila)("clave_area") Then
+                        num_materias = num_materias + 1
+                        linea_aux = dtMaterias.Rows(fila)("linea_conocimiento")
+                        If num_max_depart < num_materias Then num_max_depart = num_materias
                         If num_max_linea < linea_aux Then num_max_linea = linea_aux
                     End If
                 End If
             End If
-            itable = itable + 1
+            fila = fila + 1
         End While
     End Sub
 
@@ -168,21 +168,21 @@ Partial Public Class FMapaCurricular
     ''' Tables(1) with that department and level, and returns the highest of these.
     ''' </summary>
     Private Function Regresa_Numero_Maximo_MateriasxDpto(ByVal dpto As Short, ByRef clave_area As Short) As Short
-        Dim DT_datos_alumno As DataTable = DS_datosAlumno.Tables(12)
-        Dim DT_datos_adicionales As DataTable = DS_datosAlumno.Tables(1)
+        Dim DT_niveles As DataTable = DS_datosAlumno.Tables(12)
+        Dim dtMaterias As DataTable = DS_datosAlumno.Tables(1)
         Dim nivel As Short = 0 'NIVEL QUE SE VA A VALIDAR 
         Dim linea As Short = 0 'LINEA DE CONOCIMIENTO A LA QUE PERTENECE LA MATERIA
         Dim numero_maximo As Short = 0 'NUMERO MAXIMO DE MATERIAS
 
-        For i As Short = 0 To DT_datos_alumno.Rows.Count - 1
-            nivel = DT_datos_alumno.Rows(i)(1)
-            For j As Short = 0 To DT_datos_adicionales.Rows.Count - 1
-                If dpto = DT_datos_adicionales.Rows(j)("clave_departamento") Then
-                    If nivel = DT_datos_adicionales.Rows(j)("nivel") Then
-                        linea = DT_datos_adicionales.Rows(j)("linea_conocimiento")
+        For i As Short = 0 To DT_niveles.Rows.Count - 1
+            nivel = DT_niveles.Rows(i)(1)
+            For j As Short = 0 To dtMaterias.Rows.Count - 1
+                If dpto = dtMaterias.Rows(j)("clave_departamento") Then
+                    If nivel = dtMaterias.Rows(j)("nivel") Then
+                        linea = dtMaterias.Rows(j)("linea_conocimiento")
                     End If
                 End If
-                clave_area = DT_datos_adicionales.Rows(j)("clave_area")
+                clave_area = dtMaterias.Rows(j)("clave_area")
             Next
             If numero_maximo < linea Then numero_maximo = linea
             ' Reset so a level with no matching row contributes 0 instead of the previous level's
@@ -319,10 +319,10 @@ Partial Public Class FMapaCurricular
         Dim nivelLlevar As Short = 0
         Dim clave_materia As String = ""
         Dim antiguo_plan As Boolean = False
-        Dim obj_tmp As Compartida.ForAll.VALIDA_NIVEL_PLAN_ESTUDIO
+        Dim valida_nivel As Compartida.ForAll.VALIDA_NIVEL_PLAN_ESTUDIO
         Dim nivel_llevar_old As Integer
 
-        obj_tmp = Me.Compartida.Existira_Materia_Vs_PlanEstudios4(claveGrado, carrera, cicloEscolarInscripcion, periodoLectivo, plan, ultimoPlan, claveMateria, "", False, 10000, DT_Plan_Estudios, DT_Planes_Estudios, DT_Ingles, lplanes, seAbriraPlanEstudios, nivelPreinscrita, My.Settings.TMP_escolarConnectionString.ToString(), esPreincripcionPorMateriaPlan)
+        valida_nivel = Me.Compartida.Existira_Materia_Vs_PlanEstudios4(claveGrado, carrera, cicloEscolarInscripcion, periodoLectivo, plan, ultimoPlan, claveMateria, "", False, 10000, DT_Plan_Estudios, DT_Planes_Estudios, DT_Ingles, lplanes, seAbriraPlanEstudios, nivelPreinscrita, My.Settings.TMP_escolarConnectionString.ToString(), esPreincripcionPorMateriaPlan)
         nivel_llevar_old = obj_fun_edo.GetNivelLlevar(str_clave, carrera, ultimoPlan, generacion, area_especializacion, cicloEscolarInscripcion)
         nivelxGeneracion = obj_fun_edo.GetNivelGeneracion(carrera, ultimoPlan, area_especializacion, generacion, cicloEscolarInscripcion)
 
@@ -335,9 +335,9 @@ Partial Public Class FMapaCurricular
         End If
 
 
-        obj_tmp = Me.Compartida.Existira_Materia_Vs_PlanEstudios4(claveGrado, carrera, cicloEscolarInscripcion, periodoLectivo, plan, ultimoPlan, claveMateria, clave_materia, antiguo_plan, nivelLlevar, DT_Plan_Estudios, DT_Planes_Estudios, DT_Ingles, lplanes, seAbriraPlanEstudios, nivelPreinscrita, My.Settings.TMP_escolarConnectionString.ToString(), esPreincripcionPorMateriaPlan)
+        valida_nivel = Me.Compartida.Existira_Materia_Vs_PlanEstudios4(claveGrado, carrera, cicloEscolarInscripcion, periodoLectivo, plan, ultimoPlan, claveMateria, clave_materia, antiguo_plan, nivelLlevar, DT_Plan_Estudios, DT_Planes_Estudios, DT_Ingles, lplanes, seAbriraPlanEstudios, nivelPreinscrita, My.Settings.TMP_escolarConnectionString.ToString(), esPreincripcionPorMateriaPlan)
 
-        Return obj_tmp
+        Return valida_nivel
     End Function
 
     ''' <summary>
@@ -377,8 +377,8 @@ Partial Public Class FMapaCurricular
     Private Function RegresaDatoxFiltro(ByVal DT As DataTable, ByVal clave_materia As String) As Boolean
         ' The key goes into the filter unquoted, so it must be numeric text. If no row matches,
         ' reading row 0 throws.
-        Dim row_edoelectivas() As DataRow = DT.Select("clave_materia = " & clave_materia)
-        Return row_edoelectivas(0)("acepta_literales")
+        Dim filas_materia() As DataRow = DT.Select("clave_materia = " & clave_materia)
+        Return filas_materia(0)("acepta_literales")
     End Function
 
     ''' <summary>
@@ -408,8 +408,8 @@ Partial Public Class FMapaCurricular
                             num_autorizaciones += 1
                         Else
                             existe_asunto = False
-                            For appendIndex As Short = 0 To listaAsuntos.Count - 1
-                                punto_comparar = listaAsuntos(appendIndex)
+                            For j As Short = 0 To listaAsuntos.Count - 1
+                                punto_comparar = listaAsuntos(j)
                                 If punto_comparar.X = DT.Rows(i)("id_asunto") Then
                                     existe_asunto = True
                                     Exit For
@@ -443,7 +443,7 @@ Partial Public Class FMapaCurricular
         Dim edo_materia_alta As Boolean = False 'SI ENTRA EN UNO DE ESTOS CASOS ES UN EDO DE ALTA
         Dim es_materia_revalidada As Boolean = False
 
-        Dim edo_materia_tmp As Boolean = False
+        Dim es_materia_preinscrita As Boolean = False
 
 
         For i As Short = 0 To lmaterias.Count - 1
@@ -452,11 +452,11 @@ Partial Public Class FMapaCurricular
 
             edo_materia_alta = Not ({EDOMATERIAS.APROBADA, EDOMATERIAS.APROBADA_NORMAL, EDOMATERIAS.APROBADA_REVALIDADA}.Contains(CType(obj_rect.Width, EDOMATERIAS)))
             es_materia_revalidada = (obj_rect.Height = clave_materia_revalidada)
-            edo_materia_tmp = (obj_rect.X = clave_materia_preinscrita)
+            es_materia_preinscrita = (obj_rect.X = clave_materia_preinscrita)
 
             If es_materia_revalidada Then
                 If edo_materia_alta Then
-                    If edo_materia_tmp = False Then
+                    If es_materia_preinscrita = False Then
                         If Compartida.Esta_PreInscrita(obj_rect.X, list_mat_preinscritas) Then
                             indice_encontrado = i
                             Exit For
@@ -539,11 +539,11 @@ Partial Public Class FMapaCurricular
     ''' </summary>
     Private Function RegresaTipoElectivaLibre(ByVal dtTiposElectiva As DataTable, ByVal electiva As String) As Compartida.ForAll.ELECTIVA_LIBRE
         If dtTiposElectiva IsNot Nothing AndAlso dtTiposElectiva.Rows.Count > 0 Then
-            For appendIndex As Short = 0 To dtTiposElectiva.Rows.Count - 1
-                If CStr(dtTiposElectiva.Rows(appendIndex)("nombre")).Contains(electiva) Then
-                    Return CType(dtTiposElectiva.Rows(appendIndex)("id_tipo_electiva"), Compartida.ForAll.ELECTIVA_LIBRE)
+            For i As Short = 0 To dtTiposElectiva.Rows.Count - 1
+                If CStr(dtTiposElectiva.Rows(i)("nombre")).Contains(electiva) Then
+                    Return CType(dtTiposElectiva.Rows(i)("id_tipo_electiva"), Compartida.ForAll.ELECTIVA_LIBRE)
                 End If
-            Next appendIndex
+            Next i
         End If
 
         Return ELECTIVA_LIBRE.NO_ELECTIVA_LIBRE
@@ -559,16 +559,16 @@ Partial Public Class FMapaCurricular
         If list_matinscritas IsNot Nothing Then
             If list_matinscritas.Count > 0 Then
                 Respalda_Lista_Inscritas = New ArrayList
-                Dim mau As MAT_INSCRITAA
+                Dim mat_inscrita As MAT_INSCRITAA
                 For i As Short = 0 To list_matinscritas.Count - 1
-                    mau = CType(list_matinscritas(i), MAT_INSCRITAA)
+                    mat_inscrita = CType(list_matinscritas(i), MAT_INSCRITAA)
                     If verificar Then
-                        If mau.Regresa_Edo_Inscripcion <> EDO_INSCRIPCION.PREINSCRITA Then
-                            Respalda_Lista_Inscritas.Add(New MAT_INSCRITAA(mau.RegresaMateriaPlanEstudio, mau.Regresa_Oportunidad, mau.RegresaMateriaRevalidada, mau.RegresaTipoModalidad, mau.Regresa_Nivel, mau.Regresa_TipoMateria_PreInscrita, mau.Regresa_Edo_Inscripcion, mau.Regresa_Paquete, mau.Regresa_Clave_Grupo, mau.Regresa_ClaveTipoMateria))
+                        If mat_inscrita.Regresa_Edo_Inscripcion <> EDO_INSCRIPCION.PREINSCRITA Then
+                            Respalda_Lista_Inscritas.Add(New MAT_INSCRITAA(mat_inscrita.RegresaMateriaPlanEstudio, mat_inscrita.Regresa_Oportunidad, mat_inscrita.RegresaMateriaRevalidada, mat_inscrita.RegresaTipoModalidad, mat_inscrita.Regresa_Nivel, mat_inscrita.Regresa_TipoMateria_PreInscrita, mat_inscrita.Regresa_Edo_Inscripcion, mat_inscrita.Regresa_Paquete, mat_inscrita.Regresa_Clave_Grupo, mat_inscrita.Regresa_ClaveTipoMateria))
                         End If
                     Else
                         'AQUI GUARDA TODAS, INDEPENDIENTEMENTE QUE SEAN PREINSCRITAS O NO
-                        Respalda_Lista_Inscritas.Add(New MAT_INSCRITAA(mau.RegresaMateriaPlanEstudio, mau.Regresa_Oportunidad, mau.RegresaMateriaRevalidada, mau.RegresaTipoModalidad, mau.Regresa_Nivel, mau.Regresa_TipoMateria_PreInscrita, mau.Regresa_Edo_Inscripcion, mau.Regresa_Paquete, mau.Regresa_Clave_Grupo, mau.Regresa_ClaveTipoMateria))
+                        Respalda_Lista_Inscritas.Add(New MAT_INSCRITAA(mat_inscrita.RegresaMateriaPlanEstudio, mat_inscrita.Regresa_Oportunidad, mat_inscrita.RegresaMateriaRevalidada, mat_inscrita.RegresaTipoModalidad, mat_inscrita.Regresa_Nivel, mat_inscrita.Regresa_TipoMateria_PreInscrita, mat_inscrita.Regresa_Edo_Inscripcion, mat_inscrita.Regresa_Paquete, mat_inscrita.Regresa_Clave_Grupo, mat_inscrita.Regresa_ClaveTipoMateria))
                     End If
                 Next
             End If

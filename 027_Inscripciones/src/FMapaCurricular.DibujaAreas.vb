@@ -117,10 +117,10 @@ Partial Public Class FMapaCurricular
     Private Sub Configura_ToolTipxProceso(ByVal obj_proceso_realizar As PROCESO_REALIZAR)
 
 
-        ' Case 0 and Case 1 test the numeric enum values. With INSCRIPCION_EXTRATIEMPO or
-        ' INSCRIPCION_OPTATIVAS, Case 1 leaves both buttons as they were.
+        ' In the INSCRIBIR case, with INSCRIPCION_EXTRATIEMPO or
+        ' INSCRIPCION_OPTATIVAS, the code leaves both buttons as they were.
         Select Case obj_proceso_realizar
-            Case 0
+            Case PROCESO_REALIZAR.PRE_INSCRIPCION
                 Asignar_Texto_Tooltip(ToolTip_info, "PRE-INSCRIBIR")
                 If bandera_periodo_preinscripcion = TIPO_PERIODO_PREINSCRIPCION.CON_REVALIDACIONES Then
                     Mostrar_b_inscribirxhoras(False, str_grupos)
@@ -130,7 +130,7 @@ Partial Public Class FMapaCurricular
                     Mostrar_b_autorizar(False, str_grupos)
                 End If
 
-            Case 1
+            Case PROCESO_REALIZAR.INSCRIBIR
                 Asignar_Texto_Tooltip(ToolTip_info, "INSCRIBIR")
 
                 If (tipo_inscripcion <> PROCESO_FINAL_REALIZAR.INSCRIPCION_EXTRATIEMPO And tipo_inscripcion <> PROCESO_FINAL_REALIZAR.INSCRIPCION_OPTATIVAS) Then
@@ -355,7 +355,7 @@ Partial Public Class FMapaCurricular
             lniveles = Compartida.Inserta_Nivel_lniveles(lniveles, dtMaterias.Rows(k).Item("nivel"))
         Next
 
-        Dim tm_tmax_x_dep As Short = 0
+        Dim materias_nivel_dep As Short = 0
         Dim tmax_x_dep As Short = 0
         Dim lineas_x_nivel_dep As ArrayList = Nothing
         Dim departamento_reasignado As Short = 0
@@ -364,11 +364,11 @@ Partial Public Class FMapaCurricular
             ' lineas_x_nivel_dep is reset per department, not per level, so its count is the
             ' number of distinct knowledge lines across all levels. tmax_x_dep is the most
             ' subjects the department has in any single level.
-            tm_tmax_x_dep = 0 : tmax_x_dep = 0
+            materias_nivel_dep = 0 : tmax_x_dep = 0
             lineas_x_nivel_dep = New ArrayList
 
             For n As Short = 0 To lniveles.Count - 1
-                tm_tmax_x_dep = 0
+                materias_nivel_dep = 0
                 For p As Short = 0 To dtMaterias.Rows.Count - 1
                     ' Type 5 subjects are excluded from the count. Electives are counted under
                     ' the department that lelectviasxdpto reassigns them to, not under their
@@ -382,7 +382,7 @@ Partial Public Class FMapaCurricular
 
                         If departamento_reasignado = CType(lnum_materias_dpto(m), NUM_MATXDEP).departamento _
                             AndAlso dtMaterias.Rows(p).Item("nivel") = lniveles(n) Then
-                            tm_tmax_x_dep += 1
+                            materias_nivel_dep += 1
                             lineas_x_nivel_dep = Inserta_Llineas_Conocimiento(lineas_x_nivel_dep, dtMaterias.Rows(p).Item("linea_conocimiento"))
                         End If
                     End If
@@ -390,8 +390,8 @@ Partial Public Class FMapaCurricular
 
                 ' Example: a department with 2 subjects at level 1 and 4 at level 2 keeps
                 ' tmax_x_dep = 4.
-                If tmax_x_dep < tm_tmax_x_dep Then
-                    tmax_x_dep = tm_tmax_x_dep
+                If tmax_x_dep < materias_nivel_dep Then
+                    tmax_x_dep = materias_nivel_dep
                 End If
             Next
 
@@ -427,9 +427,9 @@ Partial Public Class FMapaCurricular
             '********************* PARA PLANES ANTIGUOS NORMAL *********************************
         End If
 
-        ' The returned width is one subject column (118 + ANCHO_AJUSTE) times the
+        ' The returned width is one subject column (CBotonMateria.ANCHO + ANCHO_AJUSTE) times the
         ' knowledge-line total, whichever area layout was drawn.
-        total_ancho_areas = CalculaTotalAnchoAreas(CShort(118 + ANCHO_AJUSTE))
+        total_ancho_areas = CalculaTotalAnchoAreas(CShort(CBotonMateria.ANCHO + ANCHO_AJUSTE))
         Return total_ancho_areas
 
         '************** Fin manda a llamar a dibujar las areas ************************
@@ -441,7 +441,7 @@ Partial Public Class FMapaCurricular
 
         Dim dtMaterias As DataTable = DS_datosAlumno.Tables(1)
 
-        Dim cu As New POS_AREAS
+        Dim pos_area As New POS_AREAS
 
         boton = New Button()
         ' For grade "L" outside faculty 019 headers are 30 px high; otherwise they are 45 px.
@@ -451,7 +451,7 @@ Partial Public Class FMapaCurricular
         End If
 
         For k As Short = 0 To lpos_areas.Count - 1
-            cu = lpos_areas.Item(k)
+            pos_area = lpos_areas.Item(k)
             Dim punto As New Point()
             Dim tamanio As New Size()
 
@@ -459,20 +459,20 @@ Partial Public Class FMapaCurricular
             ' 15. The multiplier stays 1.5 there, so the height is 45 - 15 = 30 px.
             If str_facultad = "019" Then
                 'PUNTO COORDENADAS 
-                punto = New System.Drawing.Point(((118 + ANCHO_AJUSTE) * k) + 15, 5)
-                tamanio = New System.Drawing.Size((118 + ANCHO_AJUSTE), CInt((30 * multiplica_altura_boton) - 15))
+                punto = New System.Drawing.Point(((CBotonMateria.ANCHO + ANCHO_AJUSTE) * k) + 15, 5)
+                tamanio = New System.Drawing.Size((CBotonMateria.ANCHO + ANCHO_AJUSTE), CInt((30 * multiplica_altura_boton) - 15))
 
             Else
 
                 '************ Aqui se calcula un punto en la cual se va a dibujar - EN BASE A LA POSICION DE CADA AREA Y EL NUMERO DE MATERIAS POR ÁREA *************
                 If CDbl(str_plan) >= 2013 Or str_facultad = "020" Then
                     '***** PARA PLANES NUEVOS *****
-                    If cu.matxareas = 0 Then
+                    If pos_area.matxareas = 0 Then
                         Continue For
                     End If
 
-                    punto = New System.Drawing.Point(cu.posx_areas, 5)
-                    tamanio = New System.Drawing.Size(((118 + ANCHO_AJUSTE) * cu.matxareas), CInt(30 * multiplica_altura_boton))
+                    punto = New System.Drawing.Point(pos_area.posx_areas, 5)
+                    tamanio = New System.Drawing.Size(((CBotonMateria.ANCHO + ANCHO_AJUSTE) * pos_area.matxareas), CInt(30 * multiplica_altura_boton))
 
                 Else
                     '****** PARA PLANES ANTIGUOS *****
@@ -480,25 +480,25 @@ Partial Public Class FMapaCurricular
                     'A). CALCULO DEL TAMAÑO MÁXIMO EN LÍNEAS DE CONOCIMIENTO QUE REQUIERE EL DEPARTAMENTO
 
                     'Del DATATABLE SELECCIONA clave_departamento que ES NUMERICO, SIN REPETIR, de las filas en que la clave de área es igual al área que se está procesando, todo ello en un objeto que se conoce como IENUMERABLE
-                    Dim clave_departamento As IEnumerable(Of Decimal) = (From row In dtMaterias Where row.Field(Of Decimal)("clave_area") = cu.area Select row.Field(Of Decimal)("clave_departamento")).Distinct
+                    Dim clave_departamento As IEnumerable(Of Decimal) = (From row In dtMaterias Where row.Field(Of Decimal)("clave_area") = pos_area.area Select row.Field(Of Decimal)("clave_departamento")).Distinct
 
                     'tmax_x_dep es la suma de las líneas de conocimiento máximas de los departamentos del área
                     Dim tmax_x_dep As Integer = 0
 
                     For Each dpto As Decimal In clave_departamento
 
-                        tmax_x_dep += Convert.ToInt32(dtMaterias.Compute("MAX(linea_conocimiento)", String.Format("clave_departamento = {0} AND clave_area = {1}", dpto, cu.area)))
+                        tmax_x_dep += Convert.ToInt32(dtMaterias.Compute("MAX(linea_conocimiento)", String.Format("clave_departamento = {0} AND clave_area = {1}", dpto, pos_area.area)))
 
                     Next
 
-                    punto = New System.Drawing.Point(cu.posx_areas, 5)
-                    tamanio = New System.Drawing.Size(((118 + ANCHO_AJUSTE) * tmax_x_dep), CInt(30 * multiplica_altura_boton))
+                    punto = New System.Drawing.Point(pos_area.posx_areas, 5)
+                    tamanio = New System.Drawing.Size(((CBotonMateria.ANCHO + ANCHO_AJUSTE) * tmax_x_dep), CInt(30 * multiplica_altura_boton))
                 End If
 
             End If
 
 
-            boton = Crea_Boton("area_" & cu.nombre, cu.nombre, punto, tamanio, 1, cu.color_fondo, cu.color_letra)
+            boton = Crea_Boton("area_" & pos_area.nombre, pos_area.nombre, punto, tamanio, 1, pos_area.color_fondo, pos_area.color_letra)
 
             If str_facultad = "019" Then
                 boton.Font = New System.Drawing.Font("Arial", 7.0!)
@@ -511,22 +511,22 @@ Partial Public Class FMapaCurricular
     End Sub
 
     Private Sub DibujarAreasPorMaximo()
-        Dim cu As New POS_AREAS
+        Dim pos_area As New POS_AREAS
         Dim boton As Button
         Dim matxareas_anteriores As Integer = 0
         For k As Short = 0 To lpos_areas.Count - 1
-            cu = lpos_areas.Item(k)
+            pos_area = lpos_areas.Item(k)
 
             If k > 0 Then
-                Dim cu_ant As POS_AREAS = lpos_areas.Item(k - 1)
+                Dim pos_area_anterior As POS_AREAS = lpos_areas.Item(k - 1)
                 ' Each area starts after the columns used by all earlier areas. Example: areas
                 ' of 3, 2 and 4 subjects with a 120 px column start at x = 15, 375 and 615. An
                 ' area with 0 subjects still gets a zero-width button.
-                matxareas_anteriores += cu_ant.matxareas
+                matxareas_anteriores += pos_area_anterior.matxareas
             End If
 
-            nombre = cu.nombre
-            boton = Crea_Boton("area_" & nombre, nombre, New System.Drawing.Size(((118 + ANCHO_AJUSTE) * matxareas_anteriores) + 15, 5), New System.Drawing.Size(((118 + ANCHO_AJUSTE) * cu.matxareas), 30), 1, cu.color_fondo, cu.color_letra)
+            nombre = pos_area.nombre
+            boton = Crea_Boton("area_" & nombre, nombre, New System.Drawing.Size(((CBotonMateria.ANCHO + ANCHO_AJUSTE) * matxareas_anteriores) + 15, 5), New System.Drawing.Size(((CBotonMateria.ANCHO + ANCHO_AJUSTE) * pos_area.matxareas), 30), 1, pos_area.color_fondo, pos_area.color_letra)
 
             panel2.Controls.Add(boton)
 
@@ -544,17 +544,17 @@ Partial Public Class FMapaCurricular
         Dim posy_areas As Short = 0
         Dim posx_areas As Short = 0
 
-        Dim cu As New POS_AREAS
+        Dim pos_area As New POS_AREAS
 
         For k As Short = 0 To lpos_areas.Count - 1
-            cu = lpos_areas.Item(k)
-            nombre_area = cu.nombre
+            pos_area = lpos_areas.Item(k)
+            nombre_area = pos_area.nombre
 
             ' The first label starts at the first area's posx_areas + 5 as its vertical
             ' offset. Each later label moves down by the previous label's height, which is why
             ' altura_label_vertical is only recomputed after this step.
             If posy_areas = 0 Then
-                posy_areas = CShort(cu.posx_areas + 5)
+                posy_areas = CShort(pos_area.posx_areas + 5)
                 posx_areas = CShort(13 + IIf(lpos_areas.Count < 5, 22, 0))
             Else
                 posy_areas = CShort(posy_areas + (altura_label_vertical + 5))
@@ -571,7 +571,7 @@ Partial Public Class FMapaCurricular
 
             End If
 
-            lbl_vertical = Crea_Label_Vertical("area_" & nombre_area, nombre_area, New System.Drawing.Size(posx_areas, posy_areas), New System.Drawing.Size(15, altura_label_vertical), 1, cu.color_letra, cu.color_letra)
+            lbl_vertical = Crea_Label_Vertical("area_" & nombre_area, nombre_area, New System.Drawing.Size(posx_areas, posy_areas), New System.Drawing.Size(15, altura_label_vertical), 1, pos_area.color_letra, pos_area.color_letra)
             lbl_vertical.Font = New System.Drawing.Font("Arial", If(lpos_areas.Count < 5, 11.0!, 9.0!))
 
             ' Vertical labels go on the form itself rather than on panel2, unlike the buttons
@@ -683,7 +683,7 @@ Partial Public Class FMapaCurricular
                         ' order, each tmax_x_dep columns wide as left by the previous call.
                         ' Example: start 150, widths 2 and 3 columns of 120 px give headers at
                         ' 150 and 390.
-                        boton_dep.Width = tmax_x_dep * (118 + ANCHO_AJUSTE)
+                        boton_dep.Width = tmax_x_dep * (CBotonMateria.ANCHO + ANCHO_AJUSTE)
                         boton_dep.Name = boton_dep.Text
                         boton_dep.FlatStyle = FlatStyle.Standard
                         boton_dep.BackColor = Color.FromArgb(255, 255, 255)

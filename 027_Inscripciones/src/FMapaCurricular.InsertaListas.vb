@@ -128,9 +128,9 @@ Partial Public Class FMapaCurricular
     ' ########################################################################################
     Private Sub Inserta_ArrayMaterias(ByVal Array_materias As Collection, ByVal indice As Int16, ByVal clave_materia_revalidada As String, ByVal esta_preinscrita_autorizada As Int16)
         ' A VB Collection is 1-based, so indice must be between 1 and Count.
-        Dim area As CBotonMateria = CType(Me.Array_materias.Item(indice), CBotonMateria)
-        area.str_clave_materia_revalidada = clave_materia_revalidada
-        area.Asigna_Preinscrita_Autorizada(esta_preinscrita_autorizada)
+        Dim boton_materia As CBotonMateria = CType(Me.Array_materias.Item(indice), CBotonMateria)
+        boton_materia.str_clave_materia_revalidada = clave_materia_revalidada
+        boton_materia.Asigna_Preinscrita_Autorizada(esta_preinscrita_autorizada)
     End Sub
 
     ' ########################################################################################################################################################################
@@ -251,7 +251,7 @@ Partial Public Class FMapaCurricular
         Dim posx_area As POS_AREAS
         Dim posx_dpto As POS_DPTOS
         Dim pos_areas_en_array As Short
-        Dim act_posx As Boolean
+        Dim existe_clave As Boolean
 
         ' A Nothing list is replaced by a new one, so the caller must use the returned list.
         If arreglo Is Nothing Then
@@ -259,13 +259,13 @@ Partial Public Class FMapaCurricular
         End If
 
         pos_areas_en_array = -1
-        act_posx = False
+        existe_clave = False
         If areas Then
             'si lo que llega es un area hacer lo siguiente
             For i As Short = 0 To arreglo.Count - 1
                 posx_area = CType(arreglo.Item(i), POS_AREAS)
                 If posx_area.area = clave Then
-                    act_posx = True
+                    existe_clave = True
                     ' Only the first entry with the same key is examined, and its x is replaced
                     ' only by a smaller one, so the leftmost position is kept. For example, a
                     ' stored 300 with a new 120 becomes 120, while a new 400 leaves 300.
@@ -275,7 +275,7 @@ Partial Public Class FMapaCurricular
                     End If
                 End If
             Next
-            If Not act_posx Then
+            If Not existe_clave Then
                 ' New keys are stored with nummax 0.
                 arreglo.Add(New POS_AREAS(clave, posx, 0))
             Else
@@ -294,7 +294,7 @@ Partial Public Class FMapaCurricular
             For i As Short = 0 To arreglo.Count - 1
                 posx_dpto = CType(arreglo.Item(i), POS_DPTOS)
                 If posx_dpto.dpto = clave Then
-                    act_posx = True
+                    existe_clave = True
                     If posx < posx_dpto.posx_dptos Then
                         pos_areas_en_array = i
                         Exit For
@@ -302,7 +302,7 @@ Partial Public Class FMapaCurricular
 
                 End If
             Next
-            If Not act_posx Then
+            If Not existe_clave Then
                 arreglo.Add(New POS_DPTOS(clave, posx, 0))
             Else
 

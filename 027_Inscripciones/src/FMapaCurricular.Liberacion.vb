@@ -22,16 +22,16 @@ Partial Public Class FMapaCurricular
         ''' structure copies only the array references, so copies share Depa, Num_max, pos_ini and
         ''' num_col.
         ''' </summary>
-        Friend Sub New(ByVal a As AREAS, ByVal a1 As Short, ByVal a2 As Short, ByVal a3 As Short)
+        Friend Sub New(ByVal area As AREAS, ByVal depa0 As Short, ByVal depa1 As Short, ByVal depa2 As Short)
             ReDim Me.Depa(2)
             ReDim Me.Num_max(2)
             ReDim Me.pos_ini(2)
             ReDim Me.num_col(2)
             ' AREAS is stored as its underlying Short value.
-            Me.Area = CShort(a)
-            Me.Depa(0) = a1
-            Me.Depa(1) = a2
-            Me.Depa(2) = a3
+            Me.Area = CShort(area)
+            Me.Depa(0) = depa0
+            Me.Depa(1) = depa1
+            Me.Depa(2) = depa2
             Me.Num_max(0) = 0
             Me.Num_max(1) = 0
             Me.Num_max(2) = 0
@@ -137,7 +137,7 @@ Partial Public Class FMapaCurricular
             ' from CARRERAS.ARQ through 4 in its first dimension and 0 through 11 in its second. A
             ' smaller array throws IndexOutOfRangeException here during disposal.
             For i_carrera As CARRERAS = CARRERAS.ARQ To CType(4, CARRERAS)
-                For i_niveles As NIVELES = CType(0, NIVELES) To CType(11, NIVELES)
+                For i_niveles As NIVELES = NIVELES.NIVEL_0 To NIVELES.NIVEL_11
                     Me.col_fondo(CInt(i_carrera), CInt(i_niveles)) = Nothing
                 Next
             Next

@@ -299,7 +299,7 @@ Partial Public Class FMapaCurricular
     ''' <summary>
     ''' Evento que pone mensaje de Cerrado y entonces pregunta si se ha realizado alguna solicitud de autorizaciones
     ''' </summary>
-    Private Sub FSolcitudAutorizacionAlumnos_Closed(sender As Object, e As System.EventArgs)
+    Private Sub FSolicitudAutorizaciones_Closed(sender As Object, e As System.EventArgs)
 
         ' Runs only when the closed dialog reports that a request was added. Closing without
         ' adding changes nothing on the map.
@@ -403,16 +403,16 @@ Partial Public Class FMapaCurricular
 
                     'VERIFICO SI YA HA PAGADO SU INSCRIPCION PARA PODER PEDIR AUTORIZACIONES
                     Dim obj_forall As ForAll
-                    Dim numero_pago As String
+                    Dim mensaje_pago As String
 
                     obj_forall = New ForAll
 
                     ' Payment is looked up for cicloEscolarActual, while the request is filed
                     ' under cicloEscolarInscripcion.
-                    numero_pago = obj_forall.Consulta_Pago_inscripcion_BD(str_clave, cicloEscolarActual.Ciclo, cicloEscolarActual.Periodo, SqlConnection)
+                    mensaje_pago = obj_forall.Consulta_Pago_inscripcion_BD(str_clave, cicloEscolarActual.Ciclo, cicloEscolarActual.Periodo, SqlConnection)
 
 
-                    If numero_pago <> "" Then
+                    If mensaje_pago <> "" Then
 
                         MessageBox.Show("No tiene registrado el Pago de su Inscripción", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
@@ -426,14 +426,14 @@ Partial Public Class FMapaCurricular
                 ' ordinario requests and their cancellations go to deletion instead.
                 If obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.SOLICITAR_AUTORIZACION AndAlso
             estadoMateria <> EDOMATERIAS.PENDIENTE Then
-                    Dim __all As Boolean = True
-                    Dim __opacity__ As Boolean = False
-                    Dim __reference__ As Boolean = True
+                    Dim flotante As Boolean = True
+                    Dim transparencia As Boolean = False
+                    Dim mostrar As Boolean = True
                     Dim __dock__ As Boolean = False
 
                     '1.- Verificar volver a abrirla
 
-                    If __all Then
+                    If flotante Then
 
                         ' Closes any previous request window, matched by form name
                         ' (case-insensitive under Option Compare Text), so only one is owned at a
@@ -462,36 +462,36 @@ Partial Public Class FMapaCurricular
                         New FSolicitudAutorizaciones(str_clave, str_carrera, generacion, str_plan, cicloEscolarInscripcion.Ciclo, cicloEscolarInscripcion.Periodo, usuario_a_guardar, _
                                                      IIf(clave_materia_preinscrita = "", clave_materia_inscribir_preinscribir, clave_materia_preinscrita), estadoMateria, SolicitudFueraFechas)
 
-                    If __all Then
+                    If flotante Then
 
                         ' Anchors the dialog to the map's left edge, with its bottom edge
                         ' ANCHO_AREAS_EXTRA above the map's bottom.
                         objFSolicitudAutorizaciones.Location = New Point(Me.Location.X, Me.Location.Y + Me.Height - objFSolicitudAutorizaciones.Height - ANCHO_AREAS_EXTRA)
                         objFSolicitudAutorizaciones.myCaller = Me
 
-                        objFSolicitudAutorizaciones.AllowTransparency = __opacity__
+                        objFSolicitudAutorizaciones.AllowTransparency = transparencia
 
                         Me.AddOwnedForm(objFSolicitudAutorizaciones)
 
                         ' The close handler is attached only to the floating dialog. The modal
                         ' branch gets no map refresh on close.
-                        AddHandler objFSolicitudAutorizaciones.FormClosed, AddressOf FSolcitudAutorizacionAlumnos_Closed
+                        AddHandler objFSolicitudAutorizaciones.FormClosed, AddressOf FSolicitudAutorizaciones_Closed
 
                     Else
 
-                        objFSolicitudAutorizaciones.AllowTransparency = __opacity__
+                        objFSolicitudAutorizaciones.AllowTransparency = transparencia
 
                     End If
 
-                    objFSolicitudAutorizaciones.Inicia_Dialogo(__all,
-                                                               __reference__,
+                    objFSolicitudAutorizaciones.Inicia_Dialogo(flotante,
+                                                               mostrar,
                                                                materia_preinscrita,
                                                                RegresaTextoEstadoMateria(estadoMateria),
                                                                str_grupos,
                                                                Compartida.Busca_Nombre_Materia2(clave_materia_inscribir_preinscribir, list_materias),
                                                                clave_materia_inscribir_preinscribir, Compartida.RegresaNombreElectivaLibre(idElectivaLibre), CType(Compartida.Busca_ClaveTipoMateria(clave_materia_inscribir_preinscribir, list_materias), TIPOS_MATERIAS))
 
-                    If __all Then
+                    If flotante Then
 
                         objFSolicitudAutorizaciones.Show()
 
@@ -797,32 +797,32 @@ Partial Public Class FMapaCurricular
     End Sub
 
 
-    Dim ah As Int16
+    Dim fase_parpadeo As Int16
 
     Public Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
 
-        ' ah cycles 1 (red), 2 (no change), 3 (blue), then reset to 0. Over 15 ticks this shows
+        ' fase_parpadeo cycles 1 (red), 2 (no change), 3 (blue), then reset to 0. Over 15 ticks this shows
         ' red on ticks 1, 5, 9 and 13 and blue on ticks 3, 7, 11 and 15.
-        ah = ah + 1
+        fase_parpadeo = fase_parpadeo + 1
         tiempo_activacion -= 1
 
-        If ah = 1 Then
+        If fase_parpadeo = 1 Then
 
             theShape.BorderColor = Color.Red
 
-        ElseIf ah = 2 Then
+        ElseIf fase_parpadeo = 2 Then
 
 
-        ElseIf ah = 3 Then
+        ElseIf fase_parpadeo = 3 Then
 
             theShape.BorderColor = Color.Blue
 
         Else
 
-            ah = 4
+            fase_parpadeo = 4
 
-            ah = 0
+            fase_parpadeo = 0
 
         End If
 

@@ -282,9 +282,9 @@ Partial Public Class FMapaCurricular
         ' Throws if the list is Nothing. When the course and career are not found, it returns 0.
         Dim lar_a As Int16 = lelectviasxdpto.Count - 1
         For i As Int16 = 0 To lar_a
-            Dim CE As ELECTIVASXDPTO = DirectCast(lelectviasxdpto.Item(i), ELECTIVASXDPTO)
-            If CE.clave_carrera = clave_carrera AndAlso CE.clave_materia = clave_materia Then
-                Return CE.clave_departamento
+            Dim electiva_dpto As ELECTIVASXDPTO = DirectCast(lelectviasxdpto.Item(i), ELECTIVASXDPTO)
+            If electiva_dpto.clave_carrera = clave_carrera AndAlso electiva_dpto.clave_materia = clave_materia Then
+                Return electiva_dpto.clave_departamento
             End If
         Next
         Return 0

@@ -199,9 +199,9 @@ Partial Public Class FMapaCurricular
 
         Dim list_materias_no_plan_aux As ArrayList = New ArrayList()
         Dim contador_for As Short
-        Dim otempDataTable As DataTable
+        Dim DT_UltimoPlan As DataTable
         ' Table 6 of the student dataset is handed to Busca_Materia_Autorizada on every iteration.
-        otempDataTable = DS_datosAlumno.Tables(6)
+        DT_UltimoPlan = DS_datosAlumno.Tables(6)
 
         'Variable para no modificar el caso 3ra revalidacion al cargar las materias inscritas no encontradas en plan de estudio
         Dim no_modificar_3ravez_revalida As Boolean = False
@@ -255,7 +255,7 @@ Partial Public Class FMapaCurricular
                                                  bandera_existe_materia_revalidar_encontrada,
                                                  obj_tipo_modalida_pre, False,
                                                  bandera_caso_3avez_revalidacion, cicloEscolarInscripcion, str_carrera,
-                                                 obj_materia.Regresa_Nivel(), otempDataTable,
+                                                 obj_materia.Regresa_Nivel(), DT_UltimoPlan,
                                                  CType(str_plan, Short), CType(generacion, Short),
                                                  CType(int_ultimo_plan, Short), False, no_modificar_3ravez_revalida, "",
                                                  DT_Ingles, str_clave, "", list_mat_revalidadas_encontrada,
@@ -357,7 +357,7 @@ Partial Public Class FMapaCurricular
         If Not list_matrevalidadas Is Nothing Then
             For Each obj_matREVALIDADA As MAT_REVALIDADAA In list_matrevalidadas
                 If obj_matREVALIDADA.MateriaLlevada = clave_materia_buscar _
-            AndAlso CType(obj_matREVALIDADA.Plan, Double) = ultimo_plan Then
+            AndAlso obj_matREVALIDADA.Plan = ultimo_plan Then
                     Dim t_materia_nueva_plan As String = obj_matREVALIDADA.MateriaRevalidada
                     Dim obj_mat_temp As CBotonMateria = Regresa_ObjMateria(t_materia_nueva_plan, 0)
                     If Not obj_mat_temp Is Nothing Then
@@ -517,7 +517,7 @@ Partial Public Class FMapaCurricular
         Dim linea_max As Integer = 0
         Dim linea_max_aux As Integer = 0
 
-        Dim dt_mat_combinada As DataTable = DS_datosAlumno.Tables(1)
+        Dim dtMaterias As DataTable = DS_datosAlumno.Tables(1)
 
 
         For contador_niveles_c As Int16 = 0 To DS_datosAlumno.Tables(12).Rows.Count - 1
@@ -526,14 +526,14 @@ Partial Public Class FMapaCurricular
             ' levels.
             linea_min = 100
 
-            For contador_fc As Int16 = 0 To dt_mat_combinada.Rows.Count - 1
-                If dt_mat_combinada.Rows(contador_fc)("nivel") = DS_datosAlumno.Tables(12).Rows(contador_niveles_c)("nivel") Then
-                    If dt_mat_combinada.Rows(contador_fc)("clave_area") = obj_area.area Then
-                        If linea_max_aux < dt_mat_combinada.Rows(contador_fc)("linea_conocimiento") Then
-                            linea_max_aux = dt_mat_combinada.Rows(contador_fc)("linea_conocimiento")
+            For contador_fc As Int16 = 0 To dtMaterias.Rows.Count - 1
+                If dtMaterias.Rows(contador_fc)("nivel") = DS_datosAlumno.Tables(12).Rows(contador_niveles_c)("nivel") Then
+                    If dtMaterias.Rows(contador_fc)("clave_area") = obj_area.area Then
+                        If linea_max_aux < dtMaterias.Rows(contador_fc)("linea_conocimiento") Then
+                            linea_max_aux = dtMaterias.Rows(contador_fc)("linea_conocimiento")
                         End If
-                        If linea_min > dt_mat_combinada.Rows(contador_fc)("linea_conocimiento") Then
-                            linea_min = dt_mat_combinada.Rows(contador_fc)("linea_conocimiento")
+                        If linea_min > dtMaterias.Rows(contador_fc)("linea_conocimiento") Then
+                            linea_min = dtMaterias.Rows(contador_fc)("linea_conocimiento")
                         End If
 
                     End If
@@ -568,7 +568,7 @@ Partial Public Class FMapaCurricular
         nET.Add("area1", 3)
         nET.Add("area2", 9)
 
-        Dim aniosEscolares As List(Of Dictionary(Of String, Object)) = _
+        Dim paresAreas As List(Of Dictionary(Of String, Object)) = _
           New List(Of Dictionary(Of String, Object))() From {nFB, nET}
 
         Dim posicion1 As Integer
@@ -578,16 +578,16 @@ Partial Public Class FMapaCurricular
 
 
         If Not lpos_areasAux Is Nothing And lpos_areasAux.Count > 0 Then
-            For i As Integer = 0 To aniosEscolares.Count - 1
+            For i As Integer = 0 To paresAreas.Count - 1
                 posicion1 = -1
                 posicion2 = -1
-                Dim mapaAnio As Dictionary(Of String, Object) = aniosEscolares(i)
+                Dim parAreas As Dictionary(Of String, Object) = paresAreas(i)
 
                 For n As Integer = 0 To lpos_areasAux.Count - 1
                     reg1 = CType(lpos_areasAux(n), POS_AREAS)
-                    If reg1.area = mapaAnio("area1") Then
+                    If reg1.area = parAreas("area1") Then
                         posicion1 = n
-                    ElseIf reg1.area = mapaAnio("area2") Then
+                    ElseIf reg1.area = parAreas("area2") Then
                         posicion2 = n
                     End If
                     ' Stop scanning once both areas of the pair have been located.

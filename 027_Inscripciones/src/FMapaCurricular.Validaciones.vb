@@ -176,43 +176,43 @@ Partial Public Class FMapaCurricular
     Private Function ValidaIncrementaCapacidadesGrupo_BD(clave_materia As String, ciclo As String, periodo As String, sqlconection As SqlClient.SqlConnection, clave_grupo As String, ByRef [error] As String, carrera As String, esComun As Boolean) As Boolean
 
         Dim dataTable_aux As New DataTable
-        Dim consulta_sqlcommand As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("ValidaIncrementaCapacidadesGrupo", sqlconection)
+        Dim da As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("ValidaIncrementaCapacidadesGrupo", sqlconection)
 
-        consulta_sqlcommand.SelectCommand.CommandType = CommandType.StoredProcedure
+        da.SelectCommand.CommandType = CommandType.StoredProcedure
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_materia", SqlDbType.Int, 5))
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_materia", SqlDbType.Int, 5))
         ' The key arrives as a String into an Int parameter and is converted when Fill runs. A
         ' non-numeric key fails inside the Try and sets the "(2)" message.
-        consulta_sqlcommand.SelectCommand.Parameters("@clave_materia").Value = clave_materia
+        da.SelectCommand.Parameters("@clave_materia").Value = clave_materia
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@ciclo", SqlDbType.VarChar, 9))
-        consulta_sqlcommand.SelectCommand.Parameters("@ciclo").Value = ciclo
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@ciclo", SqlDbType.VarChar, 9))
+        da.SelectCommand.Parameters("@ciclo").Value = ciclo
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@periodo", SqlDbType.Char, 2))
-        consulta_sqlcommand.SelectCommand.Parameters("@periodo").Value = periodo
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@periodo", SqlDbType.Char, 2))
+        da.SelectCommand.Parameters("@periodo").Value = periodo
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_grupo", SqlDbType.Char, 3))
-        consulta_sqlcommand.SelectCommand.Parameters("@clave_grupo").Value = clave_grupo
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_grupo", SqlDbType.Char, 3))
+        da.SelectCommand.Parameters("@clave_grupo").Value = clave_grupo
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
-        consulta_sqlcommand.SelectCommand.Parameters("@carrera").Value = carrera
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
+        da.SelectCommand.Parameters("@carrera").Value = carrera
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@es_comun", SqlDbType.Int, 1))
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@es_comun", SqlDbType.Int, 1))
         ' The stored procedure receives the Boolean as 1 or 0.
-        consulta_sqlcommand.SelectCommand.Parameters("@es_comun").Value = IIf(esComun, 1, 0)
+        da.SelectCommand.Parameters("@es_comun").Value = IIf(esComun, 1, 0)
 
         Try
 
             ' The connection is opened here and closed on every path. The caller must pass it
             ' closed, because Open on an open connection throws InvalidOperationException.
             sqlconection.Open()
-            consulta_sqlcommand.Fill(dataTable_aux)
+            da.Fill(dataTable_aux)
 
             If Not (dataTable_aux Is Nothing) Then
                 If (dataTable_aux.Rows.Count > 0) Then
-                    If Not (consulta_sqlcommand Is Nothing) Then
-                        consulta_sqlcommand.Dispose()
-                        consulta_sqlcommand = Nothing
+                    If Not (da Is Nothing) Then
+                        da.Dispose()
+                        da = Nothing
                     End If
                     sqlconection.Close()
                     If CInt(dataTable_aux.Rows(0)(0)) = 1 OrElse _
@@ -238,9 +238,9 @@ Partial Public Class FMapaCurricular
             dataTable_aux = Nothing
         End If
 
-        If Not (consulta_sqlcommand Is Nothing) Then
-            consulta_sqlcommand.Dispose()
-            consulta_sqlcommand = Nothing
+        If Not (da Is Nothing) Then
+            da.Dispose()
+            da = Nothing
         End If
 
         sqlconection.Close()
@@ -435,7 +435,7 @@ Partial Public Class FMapaCurricular
     Private Function ValidarNumeroOportunidad(claveMateria As String, existeAutorizacion As Boolean) As Boolean
         Dim mensaje As String = String.Empty
         If estadoMateria = EDOMATERIAS.REVALIDADA_ANT AndAlso existeAutorizacion = False Then
-            lInscripcionXConsejoLocal.Add(New ForAll.INSCRIPCIONXCONSEJO(claveMateria, 0, ForAll.TIPOSCONDICION.REGLAMENTO_INSCRIP, claveMateria, CStr(0)))
+            lInscripcionXConsejoLocal.Add(New ForAll.INSCRIPCIONXCONSEJO(claveMateria, 0, ForAll.TIPOSCONDICION.REGLAMENTO_INSCRIP, claveMateria, "0"))
             MessageBox.Show("No se puede Pre-Inscribir la materia  por 3RA. VEZ.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
@@ -577,7 +577,7 @@ Partial Public Class FMapaCurricular
     Private Function Esta_Pre_Inscrita_Servicio_Social(nivel_materia As Int16, DT_Nivel_ServicioSocial As DataTable) As Boolean
         If Not list_mat_preinscritas Is Nothing Then
             For Each mat As Compartida.ForAll.MAT_PRE_INSCRITAA In list_mat_preinscritas
-                If mat.Area = 5 AndAlso Compartida.Valida_NivelServicioSocial(DT_Nivel_ServicioSocial, nivel_materia) Then
+                If mat.Area = ForAll.AREAS.SERVICIO_SOCIAL AndAlso Compartida.Valida_NivelServicioSocial(DT_Nivel_ServicioSocial, nivel_materia) Then
 
                     Return True
                 End If
@@ -593,48 +593,48 @@ Partial Public Class FMapaCurricular
     Private Function Verifica_GrupoInscrito_BD(claveMateria As String, ByRef [error] As String, sqlconection As SqlClient.SqlConnection, ciclo As String, periodo As String, carrera As String, plan As String, generacion As Int16, claveGrupoNuevo As String) As Boolean
 
         Dim dataTable_aux As New DataTable
-        Dim consulta_sqlcommand As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("Verifica_GrupoInscrito", sqlconection)
+        Dim da As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter("Verifica_GrupoInscrito", sqlconection)
         ' CommandTimeout is measured in seconds.
-        consulta_sqlcommand.SelectCommand.CommandTimeout = 20000
+        da.SelectCommand.CommandTimeout = 20000
 
-        consulta_sqlcommand.SelectCommand.CommandType = CommandType.StoredProcedure
+        da.SelectCommand.CommandType = CommandType.StoredProcedure
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@cve_unica", SqlDbType.Int, 7))
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@cve_unica", SqlDbType.Int, 7))
         ' The student key comes from the str_clave field, not from a parameter.
-        consulta_sqlcommand.SelectCommand.Parameters("@cve_unica").Value = str_clave
+        da.SelectCommand.Parameters("@cve_unica").Value = str_clave
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
-        consulta_sqlcommand.SelectCommand.Parameters("@carrera").Value = carrera
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
+        da.SelectCommand.Parameters("@carrera").Value = carrera
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@plan", SqlDbType.Int, 4))
-        consulta_sqlcommand.SelectCommand.Parameters("@plan").Value = plan
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@plan", SqlDbType.Int, 4))
+        da.SelectCommand.Parameters("@plan").Value = plan
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@generacion", SqlDbType.Int, 4))
-        consulta_sqlcommand.SelectCommand.Parameters("@generacion").Value = generacion
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@generacion", SqlDbType.Int, 4))
+        da.SelectCommand.Parameters("@generacion").Value = generacion
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@ciclo", SqlDbType.Char, 9))
-        consulta_sqlcommand.SelectCommand.Parameters("@ciclo").Value = ciclo
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@ciclo", SqlDbType.Char, 9))
+        da.SelectCommand.Parameters("@ciclo").Value = ciclo
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@periodo", SqlDbType.Char, 2))
-        consulta_sqlcommand.SelectCommand.Parameters("@periodo").Value = periodo
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@periodo", SqlDbType.Char, 2))
+        da.SelectCommand.Parameters("@periodo").Value = periodo
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_materia", SqlDbType.Int, 5))
-        consulta_sqlcommand.SelectCommand.Parameters("@clave_materia").Value = claveMateria
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_materia", SqlDbType.Int, 5))
+        da.SelectCommand.Parameters("@clave_materia").Value = claveMateria
 
-        consulta_sqlcommand.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_grupo", SqlDbType.Char, 3))
-        consulta_sqlcommand.SelectCommand.Parameters("@clave_grupo").Value = claveGrupoNuevo
+        da.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_grupo", SqlDbType.Char, 3))
+        da.SelectCommand.Parameters("@clave_grupo").Value = claveGrupoNuevo
 
         Try
 
             sqlconection.Open()
-            consulta_sqlcommand.Fill(dataTable_aux)
+            da.Fill(dataTable_aux)
 
             If Not (dataTable_aux Is Nothing) Then
                 If (dataTable_aux.Rows.Count > 0) Then
                     sqlconection.Close()
-                    If Not consulta_sqlcommand Is Nothing Then
-                        consulta_sqlcommand.Dispose()
-                        consulta_sqlcommand = Nothing
+                    If Not da Is Nothing Then
+                        da.Dispose()
+                        da = Nothing
                     End If
                     'Si ya esta inscrito debe inicar diciendo que ya esta inscrito....
                     If dataTable_aux.Rows(0)(0) > 0 AndAlso dataTable_aux.Rows(0)(0) <> -1 Then
