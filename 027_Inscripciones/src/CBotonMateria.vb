@@ -290,7 +290,7 @@ Friend Class CBotonMateria
     ''' </summary>
     Private Function Ajusta_Texto_Materia(ByVal nombre As String) As String
         Dim nombre1, nombre2 As String
-        Dim pos, valor As Integer
+        Dim pos, pos2 As Integer
 
         nombre1 = ""
         nombre2 = ""
@@ -300,7 +300,7 @@ Friend Class CBotonMateria
             ' The search starts at index 10 and includes it, so a space exactly at index 10 is a
             ' valid break.
             pos = nombre.IndexOf(" "c, 10)
-            valor = 0
+            pos2 = 0
 
             If pos <> -1 Then
                 nombre1 = nombre.Substring(0, pos)
@@ -311,18 +311,18 @@ Friend Class CBotonMateria
                     ' Molecular Avanzada" breaks at 10. The 29-character remainder " Celular y
                     ' Molecular Avanzada" then breaks at its own index 10. The result is
                     ' "Fisiologia", " Celular y" and " Molecular Avanzada".
-                    valor = nombre.Substring(pos).IndexOf(" "c, 10)
+                    pos2 = nombre.Substring(pos).IndexOf(" "c, 10)
 
-                    If valor <> -1 Then
-                        nombre2 = nombre.Substring(pos).Substring(0, valor)
+                    If pos2 <> -1 Then
+                        nombre2 = nombre.Substring(pos).Substring(0, pos2)
                     End If
                 End If
 
                 If nombre2 <> "" Then
-                    ' pos + valor turns the remainder's index back into an index in the full name.
+                    ' pos + pos2 turns the remainder's index back into an index in the full name.
                     ' The third line keeps its leading space and is not wrapped again, however
                     ' long it is.
-                    nombre = nombre1 + vbCrLf + nombre2 + vbCrLf + nombre.Substring(pos + valor)
+                    nombre = nombre1 + vbCrLf + nombre2 + vbCrLf + nombre.Substring(pos + pos2)
                 Else
                     ' Reached when the remainder is 15 characters or fewer, or has no second
                     ' break. The second line keeps the leading space from the break.

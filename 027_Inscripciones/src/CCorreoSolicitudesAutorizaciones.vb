@@ -273,8 +273,8 @@ Public Class CCorreoSolicitudesAutorizaciones
         Dim HTML_CORREO As String = ""
 
         Dim strDocumento As String = "<!DOCTYPE HTML><HTML><HEAD><META http-equiv=""Content-Type"" content=""text/html; charset=utf-8""/></HEAD>"
-        Dim H3 As String = "<h2"
-        Dim H3F As String = "</h2>"
+        Dim H2 As String = "<h2"
+        Dim H2F As String = "</h2>"
         Dim SPAN As String = "<span"
         Dim SPANF As String = "</span>"
 
@@ -302,7 +302,7 @@ Public Class CCorreoSolicitudesAutorizaciones
 
         strDocumento &= BODY & DIV
 
-        strSegundoDatos = H3 & SPAN & " style=""text-align: center; font-family: arial, helvetica, sans-serif; font-size: 10pt;"">" & BOLD & "Te informamos el estatus de las siguientes solicitudes: " & BOLD_F & SPANF & H3F & "<p>&nbsp;</p>"
+        strSegundoDatos = H2 & SPAN & " style=""text-align: center; font-family: arial, helvetica, sans-serif; font-size: 10pt;"">" & BOLD & "Te informamos el estatus de las siguientes solicitudes: " & BOLD_F & SPANF & H2F & "<p>&nbsp;</p>"
 
         strDocumento &= strSegundoDatos
 
@@ -312,7 +312,7 @@ Public Class CCorreoSolicitudesAutorizaciones
                    & strTH & " style=""background-color:blue; width: 15.0%;"">" & SPAN & " style=""font-family: arial, helvetica, sans-serif; color: white; font-size: 10pt;"">" & BOLD & "Datos Grupo" & BOLD_F & SPANF & TH1F _
                    & strTH & " style=""background-color:blue; width: 10.0%;"">" & SPAN & " style=""font-family: arial, helvetica, sans-serif; color: white; font-size: 10pt;"">" & BOLD & "Estatus" & BOLD_F & SPANF & TH1F & TRF & THEADF & "<tbody>"
 
-        Dim AsuntoAnterior As String = ""
+        Dim strAsuntos As String = ""
 
         Dim strColor1 As Object = "whitesmoke"
         Dim strColor2 As Object = "white"
@@ -320,7 +320,7 @@ Public Class CCorreoSolicitudesAutorizaciones
 
 
         For i As Int16 = 0 To (DT_gridview.Rows.Count - 1)
-            AsuntoAnterior = CType(DT_gridview.Rows(i).Item("asuntos"), String)
+            strAsuntos = CType(DT_gridview.Rows(i).Item("asuntos"), String)
             ' Background alternates by row index: row 0 is whitesmoke, row 1 white, row 2
             ' whitesmoke.
             If i Mod 2 = 0 Then
@@ -334,15 +334,15 @@ Public Class CCorreoSolicitudesAutorizaciones
             ' previous-materia text already hold <br> markup. Encoding them would print the tags
             ' as text.
             strTablaContenido &= strTR & _
-                        TD & " style=""background-color: " & strColorTemp & "; width: 28.0%;""> <br>" & ValidaMateriaAnterior(DT_gridview.Rows(i), DTPreinscripciones, AsuntoAnterior, DTInscripciones) & TDF & _
+                        TD & " style=""background-color: " & strColorTemp & "; width: 28.0%;""> <br>" & ValidaMateriaAnterior(DT_gridview.Rows(i), DTPreinscripciones, strAsuntos, DTInscripciones) & TDF & _
                        TD & " style = ""background-color:  " & strColorTemp & "; width: 28.0%;"" > <br>" & DT_gridview.Rows(i)("revalidada") & TDF & _
-                       TD & " style = ""background-color:  " & strColorTemp & "; width: 19.0%;"" > <br>" & AsuntoAnterior & TDF & _
+                       TD & " style = ""background-color:  " & strColorTemp & "; width: 19.0%;"" > <br>" & strAsuntos & TDF & _
                        TD & " style = ""background-color:  " & strColorTemp & "; width: 15.0%;"" > <br>" & ValidaDatosNuevoGrupo(DT_gridview.Rows(i)) & TDF & _
                        TD & " style = ""background-color:  " & strColorTemp & "; width: 10.0%;"" > <br>" & ValidaEstatus(DT_gridview.Rows(i)) & TDF & TRF
-            AsuntoAnterior = ""
+            strAsuntos = ""
         Next
 
-        strTBODY = "</tbody>" & TABLEF & "<p>&nbsp;</p>" & H3 & " Fecha ..." & H3F & "<p>&nbsp;</p>"
+        strTBODY = "</tbody>" & TABLEF & "<p>&nbsp;</p>" & H2 & " Fecha ..." & H2F & "<p>&nbsp;</p>"
 
         strDocumento &= strTablaPrincipal & strTablaContenido & strTBODY
 
@@ -350,11 +350,11 @@ Public Class CCorreoSolicitudesAutorizaciones
         ' lacks the contact note, the year footer and the closing BODY and HTML tags.
         correoBD = strDocumento
 
-        Dim H5 As String = "<h4"
-        Dim H5F As String = "</h4>"
+        Dim H4 As String = "<h4"
+        Dim H4F As String = "</h4>"
         Dim strOtroDatos As String = ""
-        strOtroDatos = H5 & " style=""color: #2f2c2c;"">" & BOLD & "Para cualquier aclaraci&oacute;n acude a la" & BOLD_F & SPAN & " style=""color: #3d00df;"">" & BOLD & " Secretar&iacute;a Escolar" & BOLD_F & SPANF & BOLD & " de la Facultad." & BOLD_F & _
-                BOLD & " No respondas a este correo. Esta es una cuenta que no se monitorea." & BOLD_F & H5F
+        strOtroDatos = H4 & " style=""color: #2f2c2c;"">" & BOLD & "Para cualquier aclaraci&oacute;n acude a la" & BOLD_F & SPAN & " style=""color: #3d00df;"">" & BOLD & " Secretar&iacute;a Escolar" & BOLD_F & SPANF & BOLD & " de la Facultad." & BOLD_F & _
+                BOLD & " No respondas a este correo. Esta es una cuenta que no se monitorea." & BOLD_F & H4F
         strDocumento &= strOtroDatos & BR
 
         ' The footer year comes from the system date when the e-mail is built.
@@ -363,23 +363,23 @@ Public Class CCorreoSolicitudesAutorizaciones
     End Function
 
     Private Function ValidaMateriaAnterior(ByVal objItem As DataRow, ByVal DTPreinscripciones As DataTable, ByVal asuntos As String, ByVal DTInscripciones As DataTable) As String
-        Dim strClaveMateria As String = ""
+        Dim strMateriaAnterior As String = ""
         ' This is true only for clave_tipo_materia 4, 6 or 7. Those rows add the preinscribed
         ' materia name in parentheses, as in "name<br> (other) <br>". A materia with no row in
         ' table 6 gets type 1 and shows only its name.
-        If Not (CType(objItem("clave_tipo_materia"), Int16) <> 6 AndAlso CType(objItem("clave_tipo_materia"), Int16) <> 4) OrElse CType(objItem("clave_tipo_materia"), Int16) = 7 Then
-            strClaveMateria = objItem("materia") & "<br> (" & RegresaMateriaAnteriorPreinscrita(objItem("clave_materia"), DTPreinscripciones) & ") <br>"
+        If Not (CType(objItem("clave_tipo_materia"), Int16) <> TIPOS_MATERIAS.ELECTIVA_LIBRE AndAlso CType(objItem("clave_tipo_materia"), Int16) <> TIPOS_MATERIAS.ELECTIVA) OrElse CType(objItem("clave_tipo_materia"), Int16) = TIPOS_MATERIAS.ELECTIVA_PROFESIONAL Then
+            strMateriaAnterior = objItem("materia") & "<br> (" & RegresaMateriaAnteriorPreinscrita(objItem("clave_materia"), DTPreinscripciones) & ") <br>"
         Else
-            strClaveMateria = objItem("materia")
+            strMateriaAnterior = objItem("materia")
         End If
 
         ' String.Contains is ordinal and case-sensitive even under Option Compare Text, so asuntos
         ' must hold these phrases exactly as written.
         If asuntos.Contains("Alta de Materia") OrElse asuntos.Contains("Cambio de Grupo") Then
-            strClaveMateria &= "<br>" & vbCrLf & vbCrLf & "( " & RegresaHorarioAnterior(objItem("clave_materia"), DTInscripciones) & " ) <br>"
+            strMateriaAnterior &= "<br>" & vbCrLf & vbCrLf & "( " & RegresaHorarioAnterior(objItem("clave_materia"), DTInscripciones) & " ) <br>"
         End If
 
-        Return strClaveMateria
+        Return strMateriaAnterior
     End Function
 
     Private Function RegresaHorarioAnterior(ByVal clave_materia As String, ByVal dtGrupos As DataTable) As String
@@ -393,7 +393,7 @@ Public Class CCorreoSolicitudesAutorizaciones
             For i As Int16 = 0 To (dtGrupos.Rows.Count - 1)
                 ' The = between a String and the field's Object is late bound and follows Option
                 ' Compare Text, so keys match regardless of letter case.
-                If CType(clave_materia, String) = dtGrupos.Rows(i)("clave_materia") Then
+                If clave_materia = dtGrupos.Rows(i)("clave_materia") Then
                     ' Profesor and grupo come from the first matching row only; every matching row
                     ' adds one schedule line.
                     If hubo = False Then
@@ -697,9 +697,9 @@ Public Class CCorreoSolicitudesAutorizaciones
     ''' separated by ", &lt;br&gt;". For example, "A", "B", "A" gives "A, &lt;br&gt;B". The check is
     ''' a substring test, and a null motivo or asunto throws on conversion.
     ''' </summary>
-    Private Sub Regresa_Motivos_Asuntos(ByVal obj_gruposxmateria As DataRow, ByVal DT As DataTable, ByRef motivos As String, ByRef asuntos As String)
+    Private Sub Regresa_Motivos_Asuntos(ByVal renglonSolicitud As DataRow, ByVal DT As DataTable, ByRef motivos As String, ByRef asuntos As String)
         For i As Int16 = 0 To (DT.Rows.Count - 1)
-            If obj_gruposxmateria("clave_materia_plan") = DT.Rows(i)("clave_materia_plan") Then
+            If renglonSolicitud("clave_materia_plan") = DT.Rows(i)("clave_materia_plan") Then
                 If motivos = "" Then
                     motivos = CType(DT.Rows(i)("motivo"), String)
                 Else
@@ -718,7 +718,7 @@ Public Class CCorreoSolicitudesAutorizaciones
         Next
     End Sub
 
-    Private Sub Inserta_Renglones_DataTablexCodigo_CorreoSolicitudAutorizacion(ByVal obj_gruposxmateria As DataRow, ByRef DT_gridview As DataTable, _
+    Private Sub Inserta_Renglones_DataTablexCodigo_CorreoSolicitudAutorizacion(ByVal renglonSolicitud As DataRow, ByRef DT_gridview As DataTable, _
                                                                                ByVal dtGrupos As DataTable, ByVal motivos As String, _
                                                                                ByVal asuntos As String, _
                                                                                ByVal id_autorizacion As Int32, _
@@ -728,22 +728,22 @@ Public Class CCorreoSolicitudesAutorizaciones
 
         dr_gridview = DT_gridview.NewRow
         dr_gridview(0) = 0
-        dr_gridview("clave_materia") = obj_gruposxmateria("clave_materia_plan")
-        dr_gridview("materia") = obj_gruposxmateria("materia")
+        dr_gridview("clave_materia") = renglonSolicitud("clave_materia_plan")
+        dr_gridview("materia") = renglonSolicitud("materia")
 
         ' id_tipo_electiva 1 always shows the requested materia. A value of 0 shows it only when
         ' it differs from the current materia, and "*No aplica" otherwise. Any other value shows
         ' electiva in upper case.
-        If obj_gruposxmateria("id_tipo_electiva") = 1 Then
-            dr_gridview("revalidada") = "rev. " & obj_gruposxmateria("materia_solicitud")
-        ElseIf obj_gruposxmateria("id_tipo_electiva") = 0 Then
-            If obj_gruposxmateria("materia") <> obj_gruposxmateria("materia_solicitud") Then
-                dr_gridview("revalidada") = "rev. " & obj_gruposxmateria("materia_solicitud")
+        If renglonSolicitud("id_tipo_electiva") = 1 Then
+            dr_gridview("revalidada") = "rev. " & renglonSolicitud("materia_solicitud")
+        ElseIf renglonSolicitud("id_tipo_electiva") = 0 Then
+            If renglonSolicitud("materia") <> renglonSolicitud("materia_solicitud") Then
+                dr_gridview("revalidada") = "rev. " & renglonSolicitud("materia_solicitud")
             Else
                 dr_gridview("revalidada") = "*No aplica"
             End If
         Else
-            dr_gridview("revalidada") = obj_gruposxmateria("electiva").ToString.ToUpper
+            dr_gridview("revalidada") = renglonSolicitud("electiva").ToString.ToUpper
         End If
 
         If dtGrupos IsNot Nothing Then
@@ -787,20 +787,20 @@ Public Class CCorreoSolicitudesAutorizaciones
 
         End If
 
-        dr_gridview("observaciones") = obj_gruposxmateria("observaciones")
+        dr_gridview("observaciones") = renglonSolicitud("observaciones")
         dr_gridview("asuntos") = asuntos
         dr_gridview("motivos") = motivos
 
         dr_gridview("nota") = ""
-        dr_gridview("id") = obj_gruposxmateria("id_autorizacion")
-        dr_gridview("saturado") = obj_gruposxmateria("grupo_saturado")
+        dr_gridview("id") = renglonSolicitud("id_autorizacion")
+        dr_gridview("saturado") = renglonSolicitud("grupo_saturado")
         ' Rejection must be tested before acceptance, because the acceptance test below also
         ' matches rejected rows. A request counts as reviewed only when fecha_autorizacion is set.
         ' A justification without that date still yields MARCAR, which is shown as "SIN REVISAR".
-        If Not (obj_gruposxmateria("justificacion_rechazo") Is DBNull.Value) AndAlso obj_gruposxmateria("justificacion_rechazo").ToString.Trim <> "" AndAlso Not (obj_gruposxmateria("fecha_autorizacion") Is DBNull.Value) Then
+        If Not (renglonSolicitud("justificacion_rechazo") Is DBNull.Value) AndAlso renglonSolicitud("justificacion_rechazo").ToString.Trim <> "" AndAlso Not (renglonSolicitud("fecha_autorizacion") Is DBNull.Value) Then
             dr_gridview("usado") = POS.CANCELAR
-            dr_gridview("nota") = obj_gruposxmateria("justificacion_rechazo")
-        ElseIf ((Not (obj_gruposxmateria("justificacion_rechazo") Is DBNull.Value)) OrElse obj_gruposxmateria("justificacion_rechazo").ToString.Trim = "") AndAlso Not (obj_gruposxmateria("fecha_autorizacion") Is DBNull.Value) Then
+            dr_gridview("nota") = renglonSolicitud("justificacion_rechazo")
+        ElseIf ((Not (renglonSolicitud("justificacion_rechazo") Is DBNull.Value)) OrElse renglonSolicitud("justificacion_rechazo").ToString.Trim = "") AndAlso Not (renglonSolicitud("fecha_autorizacion") Is DBNull.Value) Then
             dr_gridview("usado") = POS.ACEPTAR
         Else
             dr_gridview("usado") = POS.MARCAR

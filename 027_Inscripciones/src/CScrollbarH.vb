@@ -71,7 +71,7 @@ Public Class CScrollbarH
                 Me.Cargado = True
                 creado = Me.Cargado
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -82,18 +82,18 @@ Public Class CScrollbarH
 
     Private Sub Ajustar(ByVal max_pos As Short)
         On Error Resume Next
-        Dim MAX_HEIGHT As Integer
+        Dim MAX_WIDTH As Integer
         Dim ctl As Control
         Dim area As Integer
 
         For Each ctl In form.Controls
-            ' MAX_HEIGHT here holds the rightmost control edge found.
-            If ctl.Left > MAX_HEIGHT Then MAX_HEIGHT = ctl.Left + ctl.Width
+            ' MAX_WIDTH here holds the rightmost control edge found.
+            If ctl.Left > MAX_WIDTH Then MAX_WIDTH = ctl.Left + ctl.Width
         Next
         ' When the bar is taller than that extent, Maximum keeps its previous value.
-        If Me.ScrollBar.Height > MAX_HEIGHT Then
+        If Me.ScrollBar.Height > MAX_WIDTH Then
         Else
-            Me.ScrollBar.Maximum = MAX_HEIGHT
+            Me.ScrollBar.Maximum = MAX_WIDTH
         End If
 
         Me.ScrollBar.Width = form.Width - area

@@ -42,7 +42,7 @@ Public Class CScrollbarV
                 Me.Cargado = True
                 creado = Me.Cargado
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 

@@ -634,7 +634,7 @@ Public Class FCorreos
     ' Funcion que regresa una cadena de descripcion del tipo de condicion (recibe el tipo de condicion y el datatable de tipos)
     Private Function BuscaCadenaTipoCondicion(ByVal tipoCondicion As Compartida.ForAll.TIPOSCONDICION, ByVal dtTiposCondicionales As DataTable) As String
         ' A zero type, or an id missing from the table, yields an empty string.
-        If Not tipoCondicion = 0 Then
+        If Not tipoCondicion = Compartida.ForAll.TIPOSCONDICION.NINGUNA Then
             For i As Short = 0 To dtTiposCondicionales.Rows.Count - 1
                 If dtTiposCondicionales.Rows.Item(i).Item("id_tipoCondicional") = tipoCondicion Then
                     Return dtTiposCondicionales.Rows.Item(i).Item("nombre")
@@ -646,12 +646,12 @@ Public Class FCorreos
 
     ' Procedimiento que construye el HTML a enviar por correo
     Private Function ConstruyeHTML(ByVal alumno As String, ByVal lEnvioCorreo As ArrayList, ByVal link As String, ByVal textoLink As String, ByVal lcolumnas As ArrayList, ByVal dtCorreo As DataTable, ByRef correoBD As String) As String
-        Dim C1 As String = "<th>"
-        Dim C1_ As String = "</th>"
-        Dim F1 As String = "<tr "
-        Dim F1_ As String = "</tr>"
-        Dim C2 As String = "<td "
-        Dim C2_ As String = "</td>"
+        Dim TH As String = "<th>"
+        Dim TH_ As String = "</th>"
+        Dim TR As String = "<tr "
+        Dim TR_ As String = "</tr>"
+        Dim TD As String = "<td "
+        Dim TD_ As String = "</td>"
         Dim DIV As String = "<div "
         Dim DIV_ As String = "</div>"
         Dim P As String = "<p "
@@ -662,8 +662,8 @@ Public Class FCorreos
         Dim FONT_ As String = "</font>"
         Dim A As String = "<a "
         Dim A_ As String = "</a>"
-        Dim BODY_ As String = "<BODY>"
-        Dim BODY__ As String = "</BODY>"
+        Dim BODY As String = "<BODY>"
+        Dim BODY_ As String = "</BODY>"
         Dim TABLA As String = "<table "
         Dim TABLA_ As String = "</table>"
         Dim BR As String = "<br/>"
@@ -671,14 +671,14 @@ Public Class FCorreos
         Dim doctype As String = "<!DOCTYPE HTML><HTML><HEAD><META http-equiv=""Content-Type"" content=""text/html; charset=utf-8""/></HEAD>"
 
         html += doctype
-        html += BODY_
+        html += BODY
         html += DIV & "style=""width:800px; background-color:whitesmoke;"">" & FONT & "face=""Arial"" size=""2"">"
 
-        Dim grupoCorre = DIV & FONT & "face = ""Verdana"" size=""3"">" _
+        Dim encabezadoPrimerEnvio = DIV & FONT & "face = ""Verdana"" size=""3"">" _
                  & BR & BR _
                  & P & "style=""margin-left:15px; font-weight:bold;""> " & alumno & P_ & FONT_ & BR & BR _
                  & P & "style=""margin-left:15px;  margin-right:15px; text-align:justify; text-align:center; vertical-align:middle; font-size:19px; color:blue;"">" & INFORMACION & P_ & DIV_ & BR
-        Dim grupoCorre2 = DIV & P & "style=""margin-left:15px;  margin-right:15px; text-align:justify; text-align:center; vertical-align:middle; font-size:19px; color:blue;"">" & INFORMACION3 & P_ & DIV_ & BR
+        Dim encabezadoEnvio = DIV & P & "style=""margin-left:15px;  margin-right:15px; text-align:justify; text-align:center; vertical-align:middle; font-size:19px; color:blue;"">" & INFORMACION3 & P_ & DIV_ & BR
 
         If lEnvioCorreo.Count > 0 Then
             Dim contador As Short = 0
@@ -686,20 +686,20 @@ Public Class FCorreos
                 Dim obj_ENVIO_CORREO As ENVIO_CORREO
                 ' Entries with no id in dtCorreo are skipped entirely, header included.
                 If Verificar_ClaveValida(dtCorreo, lEnvioCorreo.Item(i)) Then
-                    ' The first printed entry gets grupoCorre, with the student name and
+                    ' The first printed entry gets encabezadoPrimerEnvio, with the student name and
                     ' INFORMACION. Later entries get the shorter INFORMACION3 header.
                     If contador = 0 Then
-                        html += grupoCorre
+                        html += encabezadoPrimerEnvio
                     Else
-                        html += grupoCorre2
+                        html += encabezadoEnvio
                     End If
                     contador += 1
-                    html += TABLA & " border=""1"" bordercolor=""#0000FF"" cellspacing=""5"" cellpadding=""10"" style=""width:770px; margin-left:15px; margin-right:15px;"">" & F1 & "style=""background-color:BLUE; vertical-align:middle; text-align:center; color:white;"">"
+                    html += TABLA & " border=""1"" bordercolor=""#0000FF"" cellspacing=""5"" cellpadding=""10"" style=""width:770px; margin-left:15px; margin-right:15px;"">" & TR & "style=""background-color:BLUE; vertical-align:middle; text-align:center; color:white;"">"
                     For j As Short = 0 To lcolumnas.Count - 1
-                        html &= C1 & lcolumnas(j) & C1_
+                        html &= TH & lcolumnas(j) & TH_
                     Next
-                    html += F1_
-                    Dim bol As Boolean = False
+                    html += TR_
+                    Dim esTerceraVez As Boolean = False
                     For k As Short = 0 To CType(lEnvioCorreo.Item(i), ENVIO_CORREO).lClaveXMateria.Count - 1
                         If k = 0 Then
                             obj_ENVIO_CORREO = lEnvioCorreo.Item(i)
@@ -708,37 +708,37 @@ Public Class FCorreos
                             ' other branch emit the same row markup.
                             If Not CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev = "" AndAlso Not CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev = "0" Then
                                 obj_ENVIO_CORREO = lEnvioCorreo.Item(i)
-                                html += F1 & "style=""background-color:white  ""  valign=""middle"" align=""left"">" & C2 & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & " ( " & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev & " )" & C2_ & F1_
+                                html += TR & "style=""background-color:white  ""  valign=""middle"" align=""left"">" & TD & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & " ( " & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev & " )" & TD_ & TR_
                             Else
-                                html += F1 & "style=""background-color:white  ""  valign=""middle"" align=""left"">" & C2 & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & C2_ & F1_
+                                html += TR & "style=""background-color:white  ""  valign=""middle"" align=""left"">" & TD & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & TD_ & TR_
                             End If
                         Else
                             obj_ENVIO_CORREO = lEnvioCorreo.Item(i)
                             If Not CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev = "" AndAlso Not CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev = "0" Then
                                 obj_ENVIO_CORREO = lEnvioCorreo.Item(i)
-                                html += F1 & "style=""background-color:white  "" valign=""middle"" align=""left"">" & C2 & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & " ( " & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev & " )" & C2_ & F1_
+                                html += TR & "style=""background-color:white  "" valign=""middle"" align=""left"">" & TD & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & " ( " & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).RegresaMateriaRev & " )" & TD_ & TR_
                             Else
-                                html += F1 & "style=""background-color:white  "" valign=""middle"" align=""left"">" & C2 & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & C2_ & F1_
+                                html += TR & "style=""background-color:white  "" valign=""middle"" align=""left"">" & TD & "valign=""middle"" align=""left"">" & CType(obj_ENVIO_CORREO.lClaveXMateria.Item(k), CLAVEXMATERIA).materia & TD_ & TR_
                             End If
                         End If
                         obj_ENVIO_CORREO = lEnvioCorreo.Item(i)
                         ' An entry with tipoCondicion 3 adds the third-time warning block once,
                         ' after its table.
-                        If obj_ENVIO_CORREO.RegresaTipoCondicion = 3 Then
-                            bol = True
+                        If obj_ENVIO_CORREO.RegresaTipoCondicion = Compartida.ForAll.TIPOSCONDICION.REGLAMENTO_INSCRIP Then
+                            esTerceraVez = True
                         End If
                     Next
-                    html += F1_
+                    html += TR_
                     html += TABLA_
-                    If bol Then
-                        Dim grupoCorre3 As String = DIV & BR & FONT & "face = ""Verdana"" size=""4"">" _
+                    If esTerceraVez Then
+                        Dim avisoTerceraVez As String = DIV & BR & FONT & "face = ""Verdana"" size=""4"">" _
                          & BR & BR _
                          & P & "style=""margin-left:15px;  margin-right:15px; text-align:justify;  vertical-align:middle; font-size:19px;     " & vbCrLf & _
                          "                                                         color:red;"">" & INFORMACION_3RA_VEZ1 & B & _
                          "style=""color:blue;"" >" & UNICA_OCASION & B_ & INFORMACION_3RA_VEZ2 & B & _
                          "style=""color:blue;"" >" & TERCERA_VEZ & B_ & INFORMACION_3RA_VEZ3 & B & _
                          "style=""color:blue;"" >" & BAJA_DEFINITIVA & B_ & INFORMACION_3RA_VEZ4 & P_ & FONT_ & DIV_ & BR
-                        html += grupoCorre3
+                        html += avisoTerceraVez
                     End If
                     ' A single condicional with claveMateria "0" marks no prerequisites. In that
                     ' case HayMasDeUnaMateriaCondicional appends two breaks and the prerequisite
@@ -747,10 +747,10 @@ Public Class FCorreos
                         If HayMasDeUnaMateriaCondicional(lEnvioCorreo.Item(i), html, BR) Then
                             html += BR & BR & P & "style=""margin-right:15px; text-align:justify; text-align:center; vertical-align:central; font-size:19px; color:blue;"">" & INFORMACION2 & P_ & BR & BR
 
-                            html += TABLA & "border=""1"" bordercolor=""#0000FF"" cellspacing=""5"" cellpadding=""10"" style=""white-space:nowrap; margin-left:15px; margin-right:15px; width:770px;"">" & F1 & "style=""background-color:RED; vertical-align:middle; text-align:center; "">"
-                            html += C1 & "Materias" & C1_ & F1_
+                            html += TABLA & "border=""1"" bordercolor=""#0000FF"" cellspacing=""5"" cellpadding=""10"" style=""white-space:nowrap; margin-left:15px; margin-right:15px; width:770px;"">" & TR & "style=""background-color:RED; vertical-align:middle; text-align:center; "">"
+                            html += TH & "Materias" & TH_ & TR_
                             For k As Short = 0 To CType(lEnvioCorreo.Item(i), ENVIO_CORREO).lCondicionales.Count - 1
-                                html += F1 & "style=""background-color:white  "" valign=""middle"" align=""left"">" & C2 & "valign=""middle"" align=""left"">" & CType(CType(lEnvioCorreo.Item(i), ENVIO_CORREO).lCondicionales.Item(k), CLAVEXMATERIA).materia & C2_ & F1_
+                                html += TR & "style=""background-color:white  "" valign=""middle"" align=""left"">" & TD & "valign=""middle"" align=""left"">" & CType(CType(lEnvioCorreo.Item(i), ENVIO_CORREO).lCondicionales.Item(k), CLAVEXMATERIA).materia & TD_ & TR_
                             Next
                             html += TABLA_ + BR + BR
                         End If
@@ -764,15 +764,15 @@ Public Class FCorreos
         correoBD = html
         ' link is placed after href= without quotes or encoding, so it must contain no spaces,
         ' quotes or '>'.
-        Dim enviar As String = TABLA & " style = ""border-spacing:0; font-family:sans-serif; color:#262626; border-collapse:collapse; background-color:#282828"" cellspacing=""0"" cellpadding=""0"" border=""0"" align=""center""> <tbody> " _
-            & F1 & " style = ""background-color:#262626"" >" _
-            & C2 & " style=""width:100%; padding:15px 15px; background-color:#0000FF"" align=""center""> " _
+        Dim botonLink As String = TABLA & " style = ""border-spacing:0; font-family:sans-serif; color:#262626; border-collapse:collapse; background-color:#282828"" cellspacing=""0"" cellpadding=""0"" border=""0"" align=""center""> <tbody> " _
+            & TR & " style = ""background-color:#262626"" >" _
+            & TD & " style=""width:100%; padding:15px 15px; background-color:#0000FF"" align=""center""> " _
             & P & " class=""x_button-text"" style=""font-family: &quot;Segoe UI&quot;, &quot;Segoe UI Regular&quot;, SUWR, Arial, sans-serif, serif, &quot;EmojiFont&quot;; margin: 0px 0px 2px; font-size: 14px; background: RGB(0,0,255) none repeat scroll 0% 0%;"">" _
-            & A & " href=" & link & " target=""_blank"" rel=""noopener noreferrer"" data-auth=""NotApplicable"" style=""background-color:#282828; color:#fff; text-decoration:none; font-family:'Segoe UI','Segoe UI Regular',SUWR,Arial,sans-serif; font-size:14px; line-height:18px; background:#0000FF; text-align:center""><span class=""x_button-text"" style=""font-family: &quot;Segoe UI&quot;, &quot;Segoe UI Regular&quot;, SUWR, Arial, sans-serif, serif, &quot;EmojiFont&quot;; margin-bottom: 0px; background: rgb(0,0,255) none repeat scroll 0% 0%; color: rgb(255, 255, 255);"">" & textoLink & "</span>" & A_ & P_ & C2_ & F1_ & "</tbody> " & TABLA_ + BR + BR
+            & A & " href=" & link & " target=""_blank"" rel=""noopener noreferrer"" data-auth=""NotApplicable"" style=""background-color:#282828; color:#fff; text-decoration:none; font-family:'Segoe UI','Segoe UI Regular',SUWR,Arial,sans-serif; font-size:14px; line-height:18px; background:#0000FF; text-align:center""><span class=""x_button-text"" style=""font-family: &quot;Segoe UI&quot;, &quot;Segoe UI Regular&quot;, SUWR, Arial, sans-serif, serif, &quot;EmojiFont&quot;; margin-bottom: 0px; background: rgb(0,0,255) none repeat scroll 0% 0%; color: rgb(255, 255, 255);"">" & textoLink & "</span>" & A_ & P_ & TD_ & TR_ & "</tbody> " & TABLA_ + BR + BR
 
-        html += enviar
+        html += botonLink
         ' The footer year is taken when the HTML is built.
-        html += P & "align=""center"" style=""margin-top: 0; margin-bottom: 0"">" & B & FONT & "face=""Verdana"" size=""1"">Instituto Ejemplar, " & Date.Today.Year.ToString & FONT_ & B_ & P_ & FONT_ & BR & DIV_ & BODY__ & "</html>"
+        html += P & "align=""center"" style=""margin-top: 0; margin-bottom: 0"">" & B & FONT & "face=""Verdana"" size=""1"">Instituto Ejemplar, " & Date.Today.Year.ToString & FONT_ & B_ & P_ & FONT_ & BR & DIV_ & BODY_ & "</html>"
 
         Return html
 

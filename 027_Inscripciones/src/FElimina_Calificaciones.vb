@@ -557,51 +557,51 @@ Partial Public Class FElimina_Calificaciones
    Private Function Validar_Prioridad_Calificaciones2(ByVal facultad As String) As Boolean
 
       Dim DT As DataTable
-      Dim tipo_examen As String = ""
+      Dim mensaje As String = ""
 
       ' Only the first checked box among chb_prom_ord, chb_parcial_ord and chb_parcial_extra is
       ' validated here. The finals block below runs whatever this block found.
       If Me.chb_prom_ord.Enabled = True AndAlso Me.chb_prom_ord.CheckState = CheckState.Checked Then
          ' Type 9 matches neither branch of ValidaxTipoExamen, so this call only sets both delete
          ' flags and never fails.
-         tipo_examen = ValidaxTipoExamen(9) 'chb_prom_ord
-         If tipo_examen <> "" Then
-            MessageBox.Show(tipo_examen, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         mensaje = ValidaxTipoExamen(9) 'chb_prom_ord
+         If mensaje <> "" Then
+            MessageBox.Show(mensaje, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
          End If
       ElseIf Me.chb_parcial_ord.Enabled = True AndAlso Me.chb_parcial_ord.CheckState = CheckState.Checked Then
-         tipo_examen = ValidaxTipoExamen(10) 'chb_parcial_ord.Text (Examen Ordinario)
-         If tipo_examen <> "" Then
-            MessageBox.Show(tipo_examen, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         mensaje = ValidaxTipoExamen(10) 'chb_parcial_ord.Text (Examen Ordinario)
+         If mensaje <> "" Then
+            MessageBox.Show(mensaje, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
          End If
       ElseIf Me.chb_parcial_extra.Enabled = True AndAlso Me.chb_parcial_extra.CheckState = CheckState.Checked Then 'validamos si sí puede seleccionar
-         tipo_examen = ValidaxTipoExamen(11)
-         If tipo_examen <> "" Then
-            MessageBox.Show(tipo_examen, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         mensaje = ValidaxTipoExamen(11)
+         If mensaje <> "" Then
+            MessageBox.Show(mensaje, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
          End If
       End If
 
       If Me.chb_ordinario.Enabled = True AndAlso Me.chb_ordinario.CheckState = CheckState.Checked Then
-         tipo_examen = Valida_Ordinario()
-         If tipo_examen <> "" Then
-            MessageBox.Show(tipo_examen, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         mensaje = Valida_Ordinario()
+         If mensaje <> "" Then
+            MessageBox.Show(mensaje, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
          End If
       ElseIf Me.chb_extraordinario.Enabled = True AndAlso Me.chb_extraordinario.CheckState = CheckState.Checked Then
-         tipo_examen = Valida_ExtraOrdinario()
-         If tipo_examen <> "" Then
-            MessageBox.Show(tipo_examen, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+         mensaje = Valida_ExtraOrdinario()
+         If mensaje <> "" Then
+            MessageBox.Show(mensaje, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
          End If
       Else
          ' Tests Visible, which CargaInformacionParciales sets according to whether each partial
          ' has a grade.
          If (Me.chb_parcial1.Visible = True AndAlso Me.chb_parcial1.CheckState = CheckState.Checked) Or (Me.chb_parcial2.Visible = True AndAlso Me.chb_parcial2.CheckState = CheckState.Checked) Or (Me.chb_parcial3.Visible = True AndAlso Me.chb_parcial3.CheckState = CheckState.Checked) Or (Me.chb_parcial4.Visible = True AndAlso Me.chb_parcial4.CheckState = CheckState.Checked) Or (Me.chb_parcial5.Visible = True AndAlso Me.chb_parcial5.CheckState = CheckState.Checked) Or (Me.chb_parcial6.Visible = True AndAlso Me.chb_parcial6.CheckState = CheckState.Checked) Then
-            tipo_examen = Valida_Parcial()
-            If tipo_examen <> "" Then
-               MessageBox.Show(tipo_examen, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            mensaje = Valida_Parcial()
+            If mensaje <> "" Then
+               MessageBox.Show(mensaje, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
                Return False
             End If
          Else
@@ -897,33 +897,33 @@ Partial Public Class FElimina_Calificaciones
    ''' header, retrying each delete once.
    ''' </summary>
    Private Function Respalda_Datos_Calificaciones_Eliminadas(ByVal generacion As Short) As Boolean
-      Dim lid As Long
-      Dim a As Boolean
+      Dim idEncabezado As Long
+      Dim fallo As Boolean
       Dim res As Short
 
       Me.indice_renglon_examenes = -1
-      a = False
+      fallo = False
       If ldat_calif IsNot Nothing Then
          If ldat_calif.Count > 0 Then
             ' The authorizing teacher's SelectedValue is stored as rpe_autorizo in the header.
-            lid = Inserta_Datos_Calificaciones_Eliminadas_BD(Me.claveUnica, Me.claveMateria, Me.cve_grupo, Me.ciclo, Me.periodo, Me.rpe_profesor, Me.plan, Me.carrera, Me.cb_profesor_autoriza.SelectedValue, Me.modifico, generacion, Me.sqlconexion)
-            If lid > 0 Then 'insertó el encabezado
+            idEncabezado = Inserta_Datos_Calificaciones_Eliminadas_BD(Me.claveUnica, Me.claveMateria, Me.cve_grupo, Me.ciclo, Me.periodo, Me.rpe_profesor, Me.plan, Me.carrera, Me.cb_profesor_autoriza.SelectedValue, Me.modifico, generacion, Me.sqlconexion)
+            If idEncabezado > 0 Then 'insertó el encabezado
                Dim DAT As New DAT_CALIF
-               Dim ladoCalif As Long = 0
+               Dim idDetalle As Long = 0
 
                ' Details are inserted in queue order. The first failure triggers the rollback
                ' below and ends the loop.
                For i As Short = 0 To ldat_calif.Count - 1
                   DAT = ldat_calif.Item(i)
-                  ladoCalif = Inserta_CalificacionesEliminadas_BD(lid, DAT.calif, DAT.examen, DAT.parcial, DAT.fecha_acta, DAT.modalidad, DAT.mes, Me.sqlconexion)
-                  If ladoCalif < 1 Then
+                  idDetalle = Inserta_CalificacionesEliminadas_BD(idEncabezado, DAT.calif, DAT.examen, DAT.parcial, DAT.fecha_acta, DAT.modalidad, DAT.mes, Me.sqlconexion)
+                  If idDetalle < 1 Then
                      For ii As Short = 0 To ldat_calif.Count - 1
                         DAT = ldat_calif.Item(ii)
-                        res = Elimina_CalificacionesEliminadas_BD(lid, DAT.examen, DAT.parcial, DAT.modalidad, Me.sqlconexion)
+                        res = Elimina_CalificacionesEliminadas_BD(idEncabezado, DAT.examen, DAT.parcial, DAT.modalidad, Me.sqlconexion)
                         If res = 0 Then 'Reintenta el borrado
-                           res = Elimina_CalificacionesEliminadas_BD(lid, DAT.examen, DAT.parcial, DAT.modalidad, Me.sqlconexion)
+                           res = Elimina_CalificacionesEliminadas_BD(idEncabezado, DAT.examen, DAT.parcial, DAT.modalidad, Me.sqlconexion)
                            If res = 0 Then
-                              a = True
+                              fallo = True
                            End If
                         End If
                      Next
@@ -933,13 +933,13 @@ Partial Public Class FElimina_Calificaciones
                      If res = 0 Then 'Reintenta el borrado
                         res = Elimina_Datos_Calificaciones_Eliminadas_BD(Me.claveUnica, Me.claveMateria, Me.ciclo, Me.periodo, Me.plan, Me.carrera, Me.generacion, Me.sqlconexion)
                         If res = 0 Then
-                           a = True
+                           fallo = True
                         End If
                      End If
 
                      ' Any detail failure counts as a failed backup even when both rollback
                      ' deletes succeed, so the caller never deletes grades after a partial backup.
-                     a = True
+                     fallo = True
 
                      Exit For
 
@@ -948,11 +948,11 @@ Partial Public Class FElimina_Calificaciones
                Next
 
             Else 'No insertó el encabezado
-               a = True
+               fallo = True
             End If
          End If
       End If
-      Return a
+      Return fallo
    End Function
 
    Private Function Elimina_Datos_Calificaciones_Eliminadas_BD(ByVal clave_unica As String, ByVal clave_materia As String, ByVal ciclo As String, ByVal periodo As String, ByVal plan As String, ByVal carrera As String, ByVal generacion As Short, ByVal sqlconexion As SqlClient.SqlConnection) As Long
@@ -1000,7 +1000,7 @@ Partial Public Class FElimina_Calificaciones
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       End Try
 
       If Not sqlda Is Nothing Then
@@ -1071,7 +1071,7 @@ Partial Public Class FElimina_Calificaciones
             End If
          End If
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
 
       End Try
 
@@ -1138,7 +1138,7 @@ Partial Public Class FElimina_Calificaciones
             End If
          End If
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       End Try
 
       If Not sqlda Is Nothing Then
@@ -1195,7 +1195,7 @@ Partial Public Class FElimina_Calificaciones
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       End Try
 
       If Not sqlda Is Nothing Then
@@ -1263,7 +1263,7 @@ Partial Public Class FElimina_Calificaciones
             End If
          End If
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       End Try
 
       If Not sqlda Is Nothing Then
@@ -1339,16 +1339,16 @@ Partial Public Class FElimina_Calificaciones
    Private Function Respalda_Datos_Calificaciones_Eliminadas_VersionDirecta(ByVal clave_unica As String, ByVal clave_materia As String, ByVal clave_grupo As String, ByVal generacion As Short, ByVal plan As Short, ByVal carrera As String, ByVal autorizo As String, ByVal rpe_solicito As String, ByVal ciclo As String, ByVal periodo As String, ByVal rpe_autorizo As String, ByVal DT As DataTable, ByRef borrarKardex As Boolean, ByRef borrarParciales As Boolean, ByRef lParciales As ArrayList, ByRef lExamenes As ArrayList, ByRef mes As Short, ByVal sqlconexion As SqlClient.SqlConnection) As Boolean
       Dim res As Short
       Dim renglonExamen As Integer
-      Dim lid As Long
-      Dim a As Boolean
-      Dim ladoCalif As Long
+      Dim idEncabezado As Long
+      Dim fallo As Boolean
+      Dim idDetalle As Long
 
-      a = False
+      fallo = False
       renglonExamen = -1
       If DT IsNot Nothing AndAlso DT.Rows.Count > 0 Then
-         lid = Inserta_Datos_Calificaciones_Eliminadas_BD(clave_unica, clave_materia, clave_grupo, ciclo, periodo, rpe_solicito, plan, carrera, rpe_autorizo, autorizo, generacion, sqlconexion)
-         If lid > 0 Then 'insertó el encabezado
-            ladoCalif = 0
+         idEncabezado = Inserta_Datos_Calificaciones_Eliminadas_BD(clave_unica, clave_materia, clave_grupo, ciclo, periodo, rpe_solicito, plan, carrera, rpe_autorizo, autorizo, generacion, sqlconexion)
+         If idEncabezado > 0 Then 'insertó el encabezado
+            idDetalle = 0
             For i As Short = 0 To DT.Rows.Count - 1
                If DT.Rows.Item(i).Item("es_parcial") = 0 And DT.Rows.Item(i).Item("clave_tipo_examen") <> 8 Then
                   borrarKardex = True
@@ -1383,15 +1383,15 @@ Partial Public Class FElimina_Calificaciones
                ' A DBNull month is sent as 0.
                Dim Parmes As Short = IIf(Not DT.Rows.Item(i).Item("mes") Is DBNull.Value, DT.Rows.Item(i).Item("mes"), 0)
 
-               ladoCalif = Inserta_CalificacionesEliminadas_BD(lid, DT.Rows.Item(i).Item("calificacion"), DT.Rows.Item(i).Item("numero_parcial"), DT.Rows.Item(i).Item("es_parcial"), DT.Rows.Item(i).Item("fecha_acta"), DT.Rows.Item(i).Item("id_tipo_modalidad"), Parmes, sqlconexion)
+               idDetalle = Inserta_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(i).Item("calificacion"), DT.Rows.Item(i).Item("numero_parcial"), DT.Rows.Item(i).Item("es_parcial"), DT.Rows.Item(i).Item("fecha_acta"), DT.Rows.Item(i).Item("id_tipo_modalidad"), Parmes, sqlconexion)
 
-               If ladoCalif < 1 Then
+               If idDetalle < 1 Then
                   For ii As Short = 0 To DT.Rows.Count - 1
-                     res = Elimina_CalificacionesEliminadas_BD(lid, DT.Rows.Item(ii).Item("clave_tipo_examen"), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
+                     res = Elimina_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(ii).Item("clave_tipo_examen"), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
                      If res = 0 Then 'Reintenta el borrado
-                        res = Elimina_CalificacionesEliminadas_BD(lid, DT.Rows.Item(ii).Item("clave_tipo_examen"), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
+                        res = Elimina_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(ii).Item("clave_tipo_examen"), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
                         If res = 0 Then
-                           a = True
+                           fallo = True
                         End If
                      End If
 
@@ -1401,23 +1401,23 @@ Partial Public Class FElimina_Calificaciones
                   If res = 0 Then 'Reintenta el borrado
                      res = Elimina_Datos_Calificaciones_Eliminadas_BD(clave_unica, clave_materia, ciclo, periodo, plan, carrera, generacion, sqlconexion)
                      If res = 0 Then
-                        a = True
+                        fallo = True
                      End If
                   End If
 
-                  a = True
+                  fallo = True
                   Exit For
 
                End If
             Next
 
          Else 'No insertó el encabezado
-            a = True
+            fallo = True
          End If
       Else
-         a = True
+         fallo = True
       End If
-      Return a
+      Return fallo
 
    End Function
 

@@ -46,7 +46,7 @@ Public Class FEncuesta
 
     Private Sub FEncuesta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        sqlconexion = New SqlConnection(My.Settings.TMP_escolarConnectionString.ToString)
+        sqlconexion = New SqlConnection(My.Settings.TMP_escolarConnectionString)
     End Sub
     Private Sub InsertaComentarios_BD(ByVal clave_unica As String, ByVal comentarios As String)
 

@@ -364,14 +364,14 @@ Public Class FMatxCalif
                                 ByVal DTCalificaciones As DataTable)
         ' tipoExamen must be a non-null decimal, or Field(Of Decimal) throws and the whole load
         ' fails.
-        Dim empty1 = From r As DataRow In rowFinales
+        Dim consultaKardex = From r As DataRow In rowFinales
                      Where r.Field(Of Decimal)("tipoExamen") = TipoExamen.Kardex
                      Select r
-        Dim empty = empty1.ToList
+        Dim registrosKardex = consultaKardex.ToList
 
         ' Without kardex records, a single row carries every final and partial grade for this
         ' teacher, group and term.
-        If empty.Count = 0 Then
+        If registrosKardex.Count = 0 Then
             Dim row As DataRow = NuevaFila(DTCalificaciones,
                                            rowProfesor)
             AgregarInformacion(row,
@@ -384,26 +384,26 @@ Public Class FMatxCalif
         Else
             ' One row is built per kardex record; for example, two records give two rows. Only the
             ' first row also carries the partials and the non-kardex finals.
-            For x As Short = 0 To empty.Count - 1 Step 1
+            For x As Short = 0 To registrosKardex.Count - 1 Step 1
                 Dim row As DataRow = NuevaFila(DTCalificaciones,
                                            rowProfesor)
-                Dim inf As DataRow = empty(x)
-                Dim RevalidacionParcial As New List(Of DataRow)
+                Dim registroKardex As DataRow = registrosKardex(x)
+                Dim finalesRenglon As New List(Of DataRow)
                 If x = 0 Then
                     Dim lista = From r As DataRow In rowFinales
                                 Where r.Field(Of Decimal)("tipoExamen") <> TipoExamen.Kardex
                                 Select r
                     Dim rowsRemovidos = lista.ToList
-                    RevalidacionParcial = rowsRemovidos
+                    finalesRenglon = rowsRemovidos
                     AgregarInformacion(row,
                                rowPaciales,
                                False)
                 End If
                 ' The kardex record is added last so that its tipoModalidadK and mesRegularizacion
                 ' overwrite those of the other finals in the same row.
-                RevalidacionParcial.Add(inf)
+                finalesRenglon.Add(registroKardex)
                 AgregarInformacion(row,
-                           RevalidacionParcial,
+                           finalesRenglon,
                            True)
 
                 DTCalificaciones.Rows.Add(row)
@@ -518,21 +518,21 @@ Public Class FMatxCalif
     ''' insert dialogs receive.
     ''' </summary>
     Private Sub OcultarColumnas(ByRef DTCalificaciones As DataTable)
-        Dim NombreColumnas As DataColumn
-        For Each NombreColumnas In DTCalificaciones.Columns
-            Dim mostrar = True
+        Dim columna As DataColumn
+        For Each columna In DTCalificaciones.Columns
+            Dim columnaVacia = True
             For Each row As DataRow In DTCalificaciones.Rows
-                If row.Item(NombreColumnas) IsNot DBNull.Value _
-                      AndAlso row.Item(NombreColumnas).ToString <> String.Empty Then
-                    mostrar = False
+                If row.Item(columna) IsNot DBNull.Value _
+                      AndAlso row.Item(columna).ToString <> String.Empty Then
+                    columnaVacia = False
                     Exit For
                 End If
             Next
 
-            If mostrar Then
-                DGVCalificaciones.Columns(NombreColumnas.ColumnName).Visible = False
+            If columnaVacia Then
+                DGVCalificaciones.Columns(columna.ColumnName).Visible = False
             Else
-                DGVCalificaciones.Columns(NombreColumnas.ColumnName).Visible = True
+                DGVCalificaciones.Columns(columna.ColumnName).Visible = True
             End If
         Next
         DGVCalificaciones.Columns("rpeProfesor").Visible = False
@@ -601,8 +601,8 @@ Public Class FMatxCalif
         ' Only for process values other than 0 and 1, outside the student app and for the listed
         ' groups. The grid is bound to the empty table first, so the insert screen receives a grid
         ' with the columns already built.
-        If procesoRealizar <> 1 _
-            AndAlso procesoRealizar <> 0 _
+        If procesoRealizar <> PROCESO_REALIZAR.INSCRIBIR _
+            AndAlso procesoRealizar <> PROCESO_REALIZAR.PRE_INSCRIPCION _
             AndAlso (Not aplicacion_alumnos) _
             AndAlso (grupo.Contains("grupo-computacion") OrElse
                      grupo.Contains("supervisoresescolarvisual")) Then
@@ -740,14 +740,14 @@ Public Class FMatxCalif
     Private Sub dgv_calificaciones_SelectionChanged(sender As Object, e As EventArgs) Handles DGVCalificaciones.SelectionChanged
         selecciona = CType(sender, DataGridView).SelectedCells.Count > 0
         If DGVCalificaciones.SelectedRows.Count > 0 Then
-            Dim Row As Short = DGVCalificaciones.SelectedRows(0).Index
+            Dim renglon As Short = DGVCalificaciones.SelectedRows(0).Index
             ' Grid row indexes match the bound DataTable only because every column is NotSortable.
             ' The values read here are cicloEscolar and then periodo, which ColocarEncabezados
             ' receives as ciclo and periodo.
-            Dim clave_Grupo As String = DGVCalificaciones.DataSource.Rows(Row).Item("cicloEscolar").ToString
-            Dim ciclo As String = DGVCalificaciones.DataSource.Rows(Row).Item("periodo").ToString
-            ColocarEncabezados(clave_Grupo,
-                               ciclo)
+            Dim ciclo As String = DGVCalificaciones.DataSource.Rows(renglon).Item("cicloEscolar").ToString
+            Dim periodo As String = DGVCalificaciones.DataSource.Rows(renglon).Item("periodo").ToString
+            ColocarEncabezados(ciclo,
+                               periodo)
         End If
 
     End Sub

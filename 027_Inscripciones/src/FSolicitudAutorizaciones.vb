@@ -133,7 +133,7 @@ Public Class FSolicitudAutorizaciones
         ' String.Contains is a method call and ignores Option Compare Text, so these title matches
         ' are case-sensitive. The electiva change is offered only while the course is inscrita or
         ' preinscrita.
-        If (materia.Contains("OPTATIVA LIBRE") OrElse clave_tipo_materia = 4 OrElse materia.Contains("ELECTIVO DE") OrElse clave_tipo_materia = 7 OrElse clave_tipo_materia = 6 OrElse materia.Contains("ELECTIVO LIBRE")) AndAlso (objEstatus = ESTATUS.inscrita OrElse objEstatus = ESTATUS.preinscrita) Then
+        If (materia.Contains("OPTATIVA LIBRE") OrElse clave_tipo_materia = TIPOS_MATERIAS.ELECTIVA OrElse materia.Contains("ELECTIVO DE") OrElse clave_tipo_materia = TIPOS_MATERIAS.ELECTIVA_PROFESIONAL OrElse clave_tipo_materia = TIPOS_MATERIAS.ELECTIVA_LIBRE OrElse materia.Contains("ELECTIVO LIBRE")) AndAlso (objEstatus = ESTATUS.inscrita OrElse objEstatus = ESTATUS.preinscrita) Then
             skinChbCambioElectiva.Visible = True
         End If
 
@@ -234,9 +234,9 @@ Public Class FSolicitudAutorizaciones
                 ' noInsertarParaAutorizaciones hold their flow values only for the length of that
                 ' call.
                 Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-                myCaller.obj_proceso_realizar = 1
+                myCaller.obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR
                 Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-                myCaller.obj_proceso_final_realizar = 2
+                myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO
                 Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
                 myCaller.esta_preinscrita_autorizada = 1
                 Dim save_str_grupos = myCaller.str_grupos
@@ -264,7 +264,7 @@ Public Class FSolicitudAutorizaciones
                 myCaller.obj_proceso_realizar = save_obj_proceso_realizar
                 myCaller.obj_proceso_final_realizar = save_obj_proceso_final_realizar
                 myCaller.str_grupos = save_str_grupos
-                objINSCRIPCIONES_AUTORIZACIONES = 0
+                objINSCRIPCIONES_AUTORIZACIONES = INSCRIPCIONES_AUTORIZACIONES.NINGUNO
                 noInsertarParaAutorizaciones = False
                 ' The result comes back through claveGrupoAutorizaciones. An empty group means
                 ' nothing was picked, so the box is unchecked. Unchecking re-enters this handler
@@ -290,9 +290,9 @@ Public Class FSolicitudAutorizaciones
     Private Sub skinChbAltaMateria2_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         noInsertarParaAutorizaciones = True
         Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-        myCaller.obj_proceso_realizar = 1
+        myCaller.obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR
         Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-        myCaller.obj_proceso_final_realizar = 2
+        myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.REINICIO_MATERIAS_ALUMNO
         Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
         myCaller.esta_preinscrita_autorizada = 1
         Dim save_str_grupos = myCaller.str_grupos
@@ -330,7 +330,7 @@ Public Class FSolicitudAutorizaciones
         myCaller.obj_proceso_realizar = save_obj_proceso_realizar
         myCaller.obj_proceso_final_realizar = save_obj_proceso_final_realizar
         myCaller.str_grupos = save_str_grupos
-        objINSCRIPCIONES_AUTORIZACIONES = 0
+        objINSCRIPCIONES_AUTORIZACIONES = INSCRIPCIONES_AUTORIZACIONES.NINGUNO
         noInsertarParaAutorizaciones = False
         If myCaller.claveGrupoAutorizaciones <> "" Then
             listaEstatus = InsertaListaEstatus(listaEstatus, ESTATUS.inscrita, myCaller.claveMateriaSeleccionadaAutorizaciones, myCaller.claveGrupoAutorizaciones, myCaller.idElectivaAutorizaciones, claveMateriaPlanEstudios, edoMateria, myCaller.idtipoModalidad, False, "-1",
@@ -366,9 +366,9 @@ Public Class FSolicitudAutorizaciones
             End If
 
             Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-            myCaller.obj_proceso_realizar = 1
+            myCaller.obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR
             Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-            myCaller.obj_proceso_final_realizar = 3
+            myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.INSCRIPCION_EXTRATIEMPO
             Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
             myCaller.esta_preinscrita_autorizada = 1
             Dim save_str_grupos = myCaller.str_grupos
@@ -390,7 +390,7 @@ Public Class FSolicitudAutorizaciones
             myCaller.obj_proceso_realizar = save_obj_proceso_realizar
             myCaller.obj_proceso_final_realizar = save_obj_proceso_final_realizar
             myCaller.str_grupos = save_str_grupos
-            objINSCRIPCIONES_AUTORIZACIONES = 0
+            objINSCRIPCIONES_AUTORIZACIONES = INSCRIPCIONES_AUTORIZACIONES.NINGUNO
             noInsertarParaAutorizaciones = False
             ' The entry is stored even when no group came back. esBaja is True, so
             ' InsertaListaEstatus may turn a -1 electiva into 0. When the dialog opened without a
@@ -418,9 +418,9 @@ Public Class FSolicitudAutorizaciones
             Else
                 noInsertarParaAutorizaciones = True
                 Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-                myCaller.obj_proceso_realizar = 0
+                myCaller.obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION
                 Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-                myCaller.obj_proceso_final_realizar = 0
+                myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.VERIFICAR_INS_PRE
                 Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
                 myCaller.esta_preinscrita_autorizada = 0
                 Dim save_str_grupos = myCaller.str_grupos
@@ -431,7 +431,7 @@ Public Class FSolicitudAutorizaciones
                 myCaller.nombreRevalidadaAutorizaciones = ""
                 ' An empty result means the count is under the limit. Any other text is a message
                 ' for the user, and the box is unchecked.
-                Dim retorno As String = Consulta_Pago_inscripcion_BD(claveUnica, ciclo, periodo, claveCarrera, clavePlanEstudios, generacion, New SqlConnection(My.Settings.TMP_escolarConnectionString))
+                Dim retorno As String = Consulta_No_PreInscritas_BD(claveUnica, ciclo, periodo, claveCarrera, clavePlanEstudios, generacion, New SqlConnection(My.Settings.TMP_escolarConnectionString))
                 If retorno = "" Then
                     Me.Opacity = 0
                     Me.Visible = False
@@ -444,7 +444,7 @@ Public Class FSolicitudAutorizaciones
                     myCaller.obj_proceso_realizar = save_obj_proceso_realizar
                     myCaller.obj_proceso_final_realizar = save_obj_proceso_final_realizar
                     myCaller.str_grupos = save_str_grupos
-                    objINSCRIPCIONES_AUTORIZACIONES = 0
+                    objINSCRIPCIONES_AUTORIZACIONES = INSCRIPCIONES_AUTORIZACIONES.NINGUNO
                     noInsertarParaAutorizaciones = False
                     If myCaller.idElectivaAutorizaciones <> -1 OrElse myCaller.claveMateriaSeleccionadaAutorizaciones <> "" Then
                         If myCaller.nombreRevalidadaAutorizaciones <> "" Then
@@ -502,9 +502,9 @@ Public Class FSolicitudAutorizaciones
     Private Sub skinChbQuitarSD_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles skinChbQuitarSD.CheckStateChanged
         If DirectCast(sender, CheckBox).CheckState = Windows.Forms.CheckState.Checked Then
             Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-            myCaller.obj_proceso_realizar = 1
+            myCaller.obj_proceso_realizar = PROCESO_REALIZAR.INSCRIBIR
             Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-            myCaller.obj_proceso_final_realizar = 0
+            myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.VERIFICAR_INS_PRE
             Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
             myCaller.esta_preinscrita_autorizada = 1
             Dim save_str_grupos = myCaller.str_grupos
@@ -526,7 +526,7 @@ Public Class FSolicitudAutorizaciones
             myCaller.obj_proceso_realizar = save_obj_proceso_realizar
             myCaller.obj_proceso_final_realizar = save_obj_proceso_final_realizar
             myCaller.str_grupos = save_str_grupos
-            objINSCRIPCIONES_AUTORIZACIONES = 0
+            objINSCRIPCIONES_AUTORIZACIONES = INSCRIPCIONES_AUTORIZACIONES.NINGUNO
             noInsertarParaAutorizaciones = False
             listaEstatus = InsertaListaEstatus(listaEstatus, ESTATUS.sin_derecho, myCaller.claveMateriaSeleccionadaAutorizaciones, "", 0, claveMateriaPlanEstudios, edoMateria, myCaller.idtipoModalidad, False, "-1", False)
             DirectCast(sender, CheckBox).ForeColor = Color.Blue
@@ -629,7 +629,7 @@ Public Class FSolicitudAutorizaciones
             ' Copies listaEstatus into DTAutorizaciones. Because that table is the grid's
             ' DataSource, the new rows are visible through dgvAutorizaciones.Rows straight away.
             ' On False, no database call is made.
-            If AgregarAlumnosDataGRidView(listaEstatus) Then
+            If AgregarSolicitudesDataGridView(listaEstatus) Then
                 ' This local shadows the Public sigue field. It marks that the authorization
                 ' header now exists.
                 Dim sigue As Boolean = False
@@ -809,7 +809,7 @@ AQUI:
 
     End Function
 
-    Private Function AgregarAlumnosDataGRidView(ByVal listaEstatus As ArrayList) As Boolean
+    Private Function AgregarSolicitudesDataGridView(ByVal listaEstatus As ArrayList) As Boolean
         Try
             ' A Nothing or empty list adds no rows and still returns True. The insert loop then
             ' has nothing to process.
@@ -829,7 +829,7 @@ AQUI:
 
     ''' <summary>
     ''' Every column declared with AllowDBNull = False must be set before Rows.Add. Otherwise Add
-    ''' throws, and AgregarAlumnosDataGRidView reports False. Asunto and motivo columns hold the
+    ''' throws, and AgregarSolicitudesDataGridView reports False. Asunto and motivo columns hold the
     ''' enum's number as text, or "0" when the box is unticked. bAgregar_Click skips the "0" cells.
     ''' </summary>
     Private Function Inserta_Renglones_DataTablexCodigo(ByVal DT_gridview As DataTable, ByVal objListaEstatus As SOLICITUD_AUTORIZACIONES) As DataTable
@@ -841,27 +841,25 @@ AQUI:
         myDataRow("DIAS") = ""
         myDataRow("HORARIO") = ""
         Try
-            ' [Enum].Parse round-trips the value through its name, so CInt returns the enum's own
-            ' number.
-            myDataRow("CambioElectiva") = IIf(skinChbCambioElectiva.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.cambiar_opcion_electiva)), "0")
-            myDataRow("BajaPreinscripcion") = IIf(skinChbPreinscripcionBaja.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.baja_preinscripcion)), "0")
+            myDataRow("CambioElectiva") = IIf(skinChbCambioElectiva.CheckState = CheckState.Checked, CInt(ASUNTOS.cambiar_opcion_electiva), "0")
+            myDataRow("BajaPreinscripcion") = IIf(skinChbPreinscripcionBaja.CheckState = CheckState.Checked, CInt(ASUNTOS.baja_preinscripcion), "0")
 
-            myDataRow("AltaMateria") = IIf(skinChbAltaMateria.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.alta_materia)), "0")
-            myDataRow("AltaMateria2") = IIf(skinChbAltaMateria2.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.alta_materia_cambiar_cupo)), "0")
-            myDataRow("BajaMateria") = IIf(skinChbBajaMateria.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.baja_materia)), "0")
-            myDataRow("CambioGrupo") = IIf(skinChbCambioGrupo.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.cambiar_grupo)), "0")
-            myDataRow("Preinscripcion") = IIf(skinChbPreinscripcionAlta.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.preinscribir)), "0")
-            myDataRow("QuitarSD") = IIf(skinChbQuitarSD.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.quitar_s_d)), "0")
+            myDataRow("AltaMateria") = IIf(skinChbAltaMateria.CheckState = CheckState.Checked, CInt(ASUNTOS.alta_materia), "0")
+            myDataRow("AltaMateria2") = IIf(skinChbAltaMateria2.CheckState = CheckState.Checked, CInt(ASUNTOS.alta_materia_cambiar_cupo), "0")
+            myDataRow("BajaMateria") = IIf(skinChbBajaMateria.CheckState = CheckState.Checked, CInt(ASUNTOS.baja_materia), "0")
+            myDataRow("CambioGrupo") = IIf(skinChbCambioGrupo.CheckState = CheckState.Checked, CInt(ASUNTOS.cambiar_grupo), "0")
+            myDataRow("Preinscripcion") = IIf(skinChbPreinscripcionAlta.CheckState = CheckState.Checked, CInt(ASUNTOS.preinscribir), "0")
+            myDataRow("QuitarSD") = IIf(skinChbQuitarSD.CheckState = CheckState.Checked, CInt(ASUNTOS.quitar_s_d), "0")
             ' These columns are always written as "0".
             myDataRow("CasoEspecial") = "0"
             myDataRow("ContinuarEstudios") = "0"
-            myDataRow("FaltaCalificacion") = IIf(skinChbFaltaCalificacion.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(MOTIVOS), MOTIVOS.Falta_Calificacion)), "0")
-            myDataRow("Olvido") = IIf(skinChbOlvido.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(MOTIVOS), MOTIVOS.Olvido_Hacerlo)), "0")
-            myDataRow("Regularizarse") = IIf(skinChbRegularizarse.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(MOTIVOS), MOTIVOS.Regularizar_Condicion)), "0")
+            myDataRow("FaltaCalificacion") = IIf(skinChbFaltaCalificacion.CheckState = CheckState.Checked, CInt(MOTIVOS.Falta_Calificacion), "0")
+            myDataRow("Olvido") = IIf(skinChbOlvido.CheckState = CheckState.Checked, CInt(MOTIVOS.Olvido_Hacerlo), "0")
+            myDataRow("Regularizarse") = IIf(skinChbRegularizarse.CheckState = CheckState.Checked, CInt(MOTIVOS.Regularizar_Condicion), "0")
             ' The combined Conserjería/Sociedad box is stored as MOTIVOS.Solicitud_Conserjeria.
-            myDataRow("SolConserjeriaSociedad") = IIf(skinChbSolicitudSociedadConserjeria.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(MOTIVOS), MOTIVOS.Solicitud_Conserjeria)), "0")
+            myDataRow("SolConserjeriaSociedad") = IIf(skinChbSolicitudSociedadConserjeria.CheckState = CheckState.Checked, CInt(MOTIVOS.Solicitud_Conserjeria), "0")
             myDataRow("SolSociedad") = "0"
-            myDataRow("TieneCorte") = IIf(skinChbTieneCorte.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(MOTIVOS), MOTIVOS.Tiene_Corte)), "0")
+            myDataRow("TieneCorte") = IIf(skinChbTieneCorte.CheckState = CheckState.Checked, CInt(MOTIVOS.Tiene_Corte), "0")
             ' The same observations go into every row. The insert reads tbObservaciones.Text
             ' directly.
             myDataRow("Observaciones") = tbObservaciones.Text
@@ -873,9 +871,9 @@ AQUI:
             Else
                 myDataRow("materia_seleccionada") = ""
             End If
-            myDataRow("Movilidad") = IIf(skinChbMovilidad.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(MOTIVOS), MOTIVOS.Movilidad)), "0")
-            myDataRow("BajaPreinscripcion") = IIf(skinChbPreinscripcionBaja.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.baja_preinscripcion)), "0")
-            myDataRow("CambioElectiva") = IIf(skinChbCambioElectiva.CheckState = CheckState.Checked, CInt([Enum].Parse(GetType(ASUNTOS), ASUNTOS.cambiar_opcion_electiva)), "0")
+            myDataRow("Movilidad") = IIf(skinChbMovilidad.CheckState = CheckState.Checked, CInt(MOTIVOS.Movilidad), "0")
+            myDataRow("BajaPreinscripcion") = IIf(skinChbPreinscripcionBaja.CheckState = CheckState.Checked, CInt(ASUNTOS.baja_preinscripcion), "0")
+            myDataRow("CambioElectiva") = IIf(skinChbCambioElectiva.CheckState = CheckState.Checked, CInt(ASUNTOS.cambiar_opcion_electiva), "0")
             ' DataRow column lookup by name ignores case when no other column differs only by
             ' case, so this finds clave_materia_antes.
             myDataRow("Clave_Materia_Antes") = objListaEstatus.claveMateriaAntes
@@ -1214,7 +1212,7 @@ AQUI:
                                        ByVal align_cell As Windows.Forms.DataGridViewContentAlignment, ByVal col_col As Color, Optional ByVal ancho As Short = 0) As DataGridView
         dgvAutorizaciones.Font = New Drawing.Font("ARIAL", 9)
         dgvAutorizaciones.Columns(col_nombre).HeaderCell.Style.Alignment = align_header
-        DirectCast(dgvAutorizaciones.Columns(col_nombre), DataGridViewColumn).DefaultCellStyle.Alignment = align_cell
+        dgvAutorizaciones.Columns(col_nombre).DefaultCellStyle.Alignment = align_cell
         ' NotSortable keeps rows in insertion order. bAgregar_Click depends on that order when it
         ' picks the last row for the header insert.
         dgvAutorizaciones.Columns(col_nombre).SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1520,7 +1518,7 @@ AQUI:
     Private Sub tbObservaciones_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbObservaciones.TextChanged
         ' Remaining characters are 300 minus the current length; for example, 42 typed shows 258.
         ' The 300 matches MaxLength in the designer and the @observaciones size.
-        lbCaracteres.Text = 300 - CDbl(DirectCast(sender, TextBox).Text.Length.ToString)
+        lbCaracteres.Text = 300 - DirectCast(sender, TextBox).Text.Length
     End Sub
     Private Sub skinChbMovilidad_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles skinChbMovilidad.CheckStateChanged
         If DirectCast(sender, CheckBox).CheckState = Windows.Forms.CheckState.Checked Then
@@ -1580,9 +1578,9 @@ AQUI:
 
                 noInsertarParaAutorizaciones = True
                 Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-                myCaller.obj_proceso_realizar = 0
+                myCaller.obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION
                 Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-                myCaller.obj_proceso_final_realizar = 0
+                myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.VERIFICAR_INS_PRE
                 Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
                 myCaller.esta_preinscrita_autorizada = 0
                 Dim save_str_grupos = myCaller.str_grupos
@@ -1681,9 +1679,9 @@ AQUI:
             Else
                 noInsertarParaAutorizaciones = True
                 Dim save_obj_proceso_realizar = myCaller.obj_proceso_realizar
-                myCaller.obj_proceso_realizar = 0
+                myCaller.obj_proceso_realizar = PROCESO_REALIZAR.PRE_INSCRIPCION
                 Dim save_obj_proceso_final_realizar = myCaller.obj_proceso_final_realizar
-                myCaller.obj_proceso_final_realizar = 1
+                myCaller.obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.INSCRIBIR_MATERIAS_ALUMNO
                 Dim save_esta_preinscrita_autorizada As Short = myCaller.esta_preinscrita_autorizada
                 myCaller.esta_preinscrita_autorizada = 0
                 Dim save_str_grupos = myCaller.str_grupos
@@ -1744,34 +1742,34 @@ AQUI:
     ''' Calls Consulta_No_PreInscritas to get the student's preinscription count for the cycle.
     ''' Returns empty text when allowed; otherwise returns a message for the user.
     ''' </summary>
-    Function Consulta_Pago_inscripcion_BD(ByVal claveUnica As String, ByVal ciclo As String, ByVal periodo As String, ByVal carrera As String, ByVal plan As Short, ByVal generacion As Short, ByVal sqlconection As SqlConnection) As String
+    Function Consulta_No_PreInscritas_BD(ByVal claveUnica As String, ByVal ciclo As String, ByVal periodo As String, ByVal carrera As String, ByVal plan As Short, ByVal generacion As Short, ByVal sqlconection As SqlConnection) As String
         Dim DT_PreInscritas As DataTable = New DataTable
-        Dim SqlDA_Autorizaciones As SqlDataAdapter = New SqlDataAdapter("Consulta_No_PreInscritas", sqlconection)
+        Dim SqlDA_PreInscritas As SqlDataAdapter = New SqlDataAdapter("Consulta_No_PreInscritas", sqlconection)
 
-        SqlDA_Autorizaciones.SelectCommand.CommandType = CommandType.StoredProcedure
+        SqlDA_PreInscritas.SelectCommand.CommandType = CommandType.StoredProcedure
 
-        SqlDA_Autorizaciones.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_unica", SqlDbType.Int, 7))
-        SqlDA_Autorizaciones.SelectCommand.Parameters("@clave_unica").Value = claveUnica
-        SqlDA_Autorizaciones.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@plan", SqlDbType.Int, 4))
-        SqlDA_Autorizaciones.SelectCommand.Parameters("@plan").Value = plan
-        SqlDA_Autorizaciones.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@generacion", SqlDbType.Int, 4))
-        SqlDA_Autorizaciones.SelectCommand.Parameters("@generacion").Value = generacion
-        SqlDA_Autorizaciones.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
-        SqlDA_Autorizaciones.SelectCommand.Parameters("@carrera").Value = carrera
-        SqlDA_Autorizaciones.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@ciclo", SqlDbType.Char, 9))
-        SqlDA_Autorizaciones.SelectCommand.Parameters("@ciclo").Value = ciclo
-        SqlDA_Autorizaciones.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@periodo", SqlDbType.Char, 2))
-        SqlDA_Autorizaciones.SelectCommand.Parameters("@periodo").Value = periodo
+        SqlDA_PreInscritas.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@clave_unica", SqlDbType.Int, 7))
+        SqlDA_PreInscritas.SelectCommand.Parameters("@clave_unica").Value = claveUnica
+        SqlDA_PreInscritas.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@plan", SqlDbType.Int, 4))
+        SqlDA_PreInscritas.SelectCommand.Parameters("@plan").Value = plan
+        SqlDA_PreInscritas.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@generacion", SqlDbType.Int, 4))
+        SqlDA_PreInscritas.SelectCommand.Parameters("@generacion").Value = generacion
+        SqlDA_PreInscritas.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@carrera", SqlDbType.Char, 3))
+        SqlDA_PreInscritas.SelectCommand.Parameters("@carrera").Value = carrera
+        SqlDA_PreInscritas.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@ciclo", SqlDbType.Char, 9))
+        SqlDA_PreInscritas.SelectCommand.Parameters("@ciclo").Value = ciclo
+        SqlDA_PreInscritas.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@periodo", SqlDbType.Char, 2))
+        SqlDA_PreInscritas.SelectCommand.Parameters("@periodo").Value = periodo
 
         ' No CommandTimeout is set, so the default of 30 seconds applies. An exception or an empty
         ' result returns the generic error text.
         Try
             sqlconection.Open()
-            SqlDA_Autorizaciones.Fill(DT_PreInscritas)
+            SqlDA_PreInscritas.Fill(DT_PreInscritas)
             If DT_PreInscritas IsNot Nothing AndAlso DT_PreInscritas.Rows.Count > 0 Then
-                If SqlDA_Autorizaciones IsNot Nothing Then
-                    SqlDA_Autorizaciones.Dispose()
-                    SqlDA_Autorizaciones = Nothing
+                If SqlDA_PreInscritas IsNot Nothing Then
+                    SqlDA_PreInscritas.Dispose()
+                    SqlDA_PreInscritas = Nothing
                 End If
                 sqlconection.Close()
                 ' -1 skips the count check and ends with the generic error text. Other values
@@ -1783,7 +1781,7 @@ AQUI:
                         Return ""
                     ElseIf DT_PreInscritas.Rows(0).Item(0) >= 9 Then
                         'excede el límite de preinscritas en el ciclo escolar
-                        Return "Excede el límite de: " + CType(9, Short).ToString + " PreInscritas en el ciclo escolar."
+                        Return "Excede el límite de: " + "9" + " PreInscritas en el ciclo escolar."
                     End If
                 End If
             End If
@@ -1791,9 +1789,9 @@ AQUI:
         Catch ex As Exception
 
         End Try
-        If SqlDA_Autorizaciones IsNot Nothing Then
-            SqlDA_Autorizaciones.Dispose()
-            SqlDA_Autorizaciones = Nothing
+        If SqlDA_PreInscritas IsNot Nothing Then
+            SqlDA_PreInscritas.Dispose()
+            SqlDA_PreInscritas = Nothing
         End If
 
         Return "Error al Validar Materias PreInscritas..."

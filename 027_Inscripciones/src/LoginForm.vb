@@ -50,19 +50,19 @@ Public Class LoginForm
     Private Declare Auto Function CloseHandle Lib " kernel32.dll " (ByVal hObject As IntPtr) As Boolean
 
     Private Function IsNTPasswordValid(ByVal Username As String, ByVal Password As String, Optional ByVal Domain As String = "") As Boolean
-        Dim LogonSucceded As IntPtr = IntPtr.Zero
+        Dim token As IntPtr = IntPtr.Zero
         Try
             ' An empty domain falls back to FH0.
             If Domain = "" Then Domain = "FH0"
             ' Provider 0 selects the default logon provider.
-            LogonUser(Username, Domain, Password, LogonType.LOGON32_LOGON_INTERACTIVE, 0, LogonSucceded)
+            LogonUser(Username, Domain, Password, LogonType.LOGON32_LOGON_INTERACTIVE, 0, token)
             ' The token is closed at once; only the fact that the logon succeeded is kept.
-            CloseHandle(LogonSucceded)
+            CloseHandle(token)
         Catch ex As Exception
         End Try
         ' Success is judged by the token handle being non-zero, not by LogonUser's return value.
         ' Any exception leaves the handle at zero, so every failure yields False.
-        If LogonSucceded.ToInt32 Then
+        If token.ToInt32 Then
             Return True
         Else
             Return False
@@ -551,19 +551,19 @@ Public Class LoginForm
 
     Private Function Validar_Usuario(Optional ByVal usuario As String = "")
 
-        Dim prefijo As String = System.Security.Principal.WindowsIdentity.GetCurrent().Name
+        Dim cuenta As String = System.Security.Principal.WindowsIdentity.GetCurrent().Name
 
         ' Replace is case-sensitive, so only the exact prefix FH0\ is stripped from the
         ' DOMAIN\name identity.
-        prefijo = prefijo.Replace("FH0\", "")
+        cuenta = cuenta.Replace("FH0\", "")
 
-        If Not (usuario = "") Then prefijo = usuario
+        If Not (usuario = "") Then cuenta = usuario
 
-        Me.usuario = prefijo
+        Me.usuario = cuenta
 
         ' The searcher queries the directory named by the setting directorio.
         Dim searcher As New DirectoryServices.DirectorySearcher(New DirectoryServices.DirectoryEntry(My.Settings.directorio))
-        searcher.Filter = String.Format("sAMAccountName=" + prefijo)
+        searcher.Filter = String.Format("sAMAccountName=" + cuenta)
         searcher.PropertiesToLoad.Add("memberOf")
 
         Dim sBuilder As New StringBuilder()

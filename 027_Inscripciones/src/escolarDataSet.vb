@@ -1,5 +1,5 @@
-' The typed data set of FElimina_Calificaciones and FMaterias (escolarDataSet.xsd and its generated file are
-' absent): five tables, in the order the forms read them (FMaterias reads Tables(3)), and the table adapters
+' The typed data set of FElimina_Calificaciones and FMaterias, written by hand here rather than generated from
+' an .xsd: five tables, in the order the forms read them (FMaterias reads Tables(3)), and the table adapters
 ' that fill them from db/027_Inscripciones.sql through My.Settings.TMP_escolarConnectionString. Only the
 ' members the forms use.
 Imports System.Data.SqlClient
