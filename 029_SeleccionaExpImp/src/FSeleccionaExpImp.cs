@@ -44,7 +44,7 @@ namespace SeleccionaExpImp
 
 		//************************* Botones del formulario ***********************************
 
-		private short band_inscripcion_normal = 0;
+		private short band_proceso = 0;
 		private string modifico;
 		private string clave_entidad;
 
@@ -53,13 +53,13 @@ namespace SeleccionaExpImp
 			// The flag starts at 0 but Load sets it to -1, so until a radio button is checked this
 			// branch shows the warning. Any other value outside 1 and 2 would do nothing and leave
 			// the dialog open.
-			if (band_inscripcion_normal == -1)
+			if (band_proceso == -1)
 			{
 				MessageBox.Show("Debe Seleccionar el tipo de Procesos de Inscripción a Realizar", "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Warning);
 			}
 			else
 			{
-				if (band_inscripcion_normal == 1)
+				if (band_proceso == 1)
 				{
                     // The export dialog receives the connection and entity code but not the user.
                     var FExportar = new Exportar_DUI.FExportar(My.MySettingsProperty.Settings.conexion, clave_entidad);
@@ -80,7 +80,7 @@ namespace SeleccionaExpImp
                     Close();
 				}
 
-				if (band_inscripcion_normal == 2)
+				if (band_proceso == 2)
 				{
 					// Unlike export, this dialog stays visible while the import module is open.
 					var FImportar_Alumnos = new Importacion_DUI.FImportar_Alumnos_DUI(My.MySettingsProperty.Settings.conexion.ToString(), modifico, clave_entidad);
@@ -114,7 +114,7 @@ namespace SeleccionaExpImp
 				// in blue.
 				rb_paquetes.Checked = false;
 				rb_paquetes.Refresh();
-				band_inscripcion_normal = 1;
+				band_proceso = 1;
 
 				rb_normal.ForeColor = System.Drawing.Color.Blue;
 				rb_normal.Refresh();
@@ -130,7 +130,7 @@ namespace SeleccionaExpImp
 			{
 				rb_normal.Checked = false;
 				rb_normal.Refresh();
-				band_inscripcion_normal = 2;
+				band_proceso = 2;
 
 				rb_normal.ForeColor = System.Drawing.Color.Black;
 				rb_normal.Refresh();
@@ -148,7 +148,7 @@ namespace SeleccionaExpImp
 		{
 			// Runs after the constructors and marks "nothing chosen", which is the value the
 			// continue handler checks for.
-			band_inscripcion_normal = -1;
+			band_proceso = -1;
 		}
 
 		private void b_continuar_MouseLeave(object sender, EventArgs e)
