@@ -111,13 +111,13 @@ namespace Valida_Ultimo_Nivel
                 {
                     // This value is read but not used further below.
                     short creditos = 0;
-                    if (DS_VALIDAR_CREDITOS.Tables[0].Rows[0]["creditos"] != DBNull.Value)
+                    if (DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.MATERIA].Rows[0]["creditos"] != DBNull.Value)
                     {
-                        creditos = Convert.ToInt16(DS_VALIDAR_CREDITOS.Tables[0].Rows[0]["creditos"]);
+                        creditos = Convert.ToInt16(DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.MATERIA].Rows[0]["creditos"]);
                     }
-                    if (DS_VALIDAR_CREDITOS.Tables[1] != null)
+                    if (DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.NECESARIOS] != null)
                     {
-                        if (DS_VALIDAR_CREDITOS.Tables[1].Rows.Count > 0)
+                        if (DS_VALIDAR_CREDITOS.Tables[(int)TABLA_CREDITOS.NECESARIOS].Rows.Count > 0)
                         {
                             // -1 marks a figure that the database did not supply; any -1 left at
                             // the check below stops the validation with an error message.
@@ -316,7 +316,7 @@ namespace Valida_Ultimo_Nivel
                 adapter.Fill(ds);
                 adapter.Dispose();
                 sqlconexion.Close();
-                if (ds != null && ds.Tables[0].Rows.Count > 0)
+                if (ds != null && ds.Tables[(int)TABLA_CREDITOS.MATERIA].Rows.Count > 0)
                 {
                     return ds;
                 }
