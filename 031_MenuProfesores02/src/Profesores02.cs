@@ -16,7 +16,7 @@ namespace Menu_Profesores02
         private JustificacioneSIIArchivo_ActualizaBD.FormJustificacionesSIIA _FormJustificacionesSIIA = null;
         private ActualizaDesdeArchivoClaveSIIA.FormActualizaClaveSIIA _FormActualizaClaveSIIA = null;
         private EnvioCorreos_ProfFaltanCalifs.FormEnvio _EnvioCorreos_ProfFaltanCalifs = null;
-        private EnvioCorreos_ProfFaltanCalifs.FormEnvio _EnvioCorreos_ProfFaltanCalifs2 = null;
+        private EnvioCorreos_ProfFaltanCalifs.FormEnvio _EnvioCorreos_ListasDeAsistencia = null;
         private EnviarCorreo_CopiaParaVarios.FormEnvio _FormEnvioCorreoCopiaVariosProfesores = null;
         private Autoridades.FormAutoridades _FormAutoridades = null;
 
@@ -105,8 +105,8 @@ namespace Menu_Profesores02
         {
             // A separate field from the missing-grades mailing, so opening this mailing does not
             // replace the reference to the other one.
-            _EnvioCorreos_ProfFaltanCalifs2 = new EnvioCorreos_ProfFaltanCalifs.FormEnvio(CADENA_CONEXION, "ListasDeAsistencia");
-            _EnvioCorreos_ProfFaltanCalifs2.Show();
+            _EnvioCorreos_ListasDeAsistencia = new EnvioCorreos_ProfFaltanCalifs.FormEnvio(CADENA_CONEXION, "ListasDeAsistencia");
+            _EnvioCorreos_ListasDeAsistencia.Show();
         }
 
         public void EnviaCorreosProfesores_CopiaParaVarios()
