@@ -293,13 +293,13 @@ namespace ImprimeDetalleNombramientoProfesor
             comboBoxProfesor.Items.Clear();
             DataTable maestros;
             int i;
-            string a;
+            string nombre_profesor;
 
             maestros = listaProfesoresTableAdapter.GetData();
             for (i = 0; i < maestros.Rows.Count; i++)
             {
-                a = maestros.Rows[i]["apellido_paterno"].ToString().Replace('¥', 'Ñ') + " " + maestros.Rows[i]["apellido_materno"].ToString().Replace('¥', 'Ñ') + " " + maestros.Rows[i]["nombre"].ToString().Replace('¥', 'Ñ');
-                comboBoxProfesor.Items.Add(a + g_separador + maestros.Rows[i]["rpe_profesor"].ToString());
+                nombre_profesor = maestros.Rows[i]["apellido_paterno"].ToString().Replace('¥', 'Ñ') + " " + maestros.Rows[i]["apellido_materno"].ToString().Replace('¥', 'Ñ') + " " + maestros.Rows[i]["nombre"].ToString().Replace('¥', 'Ñ');
+                comboBoxProfesor.Items.Add(nombre_profesor + g_separador + maestros.Rows[i]["rpe_profesor"].ToString());
             }
             if (comboBoxProfesor.Items.Count > 0)
             {
@@ -344,7 +344,7 @@ namespace ImprimeDetalleNombramientoProfesor
         /// </summary>
         private bool generaReporteIndividual(ref int id, decimal rpe_profesor, string clave_ciclo_escolar, string clave_periodo)
         {
-            DataTable maestros;
+            DataTable detalle;
             string desc_periodo = "", horas_definitivas = "0", horas_esta_propuesta = "0", diferencia_horas = "0", nombre_profesor = "";
             int i;
             string desc_materia;
@@ -353,23 +353,23 @@ namespace ImprimeDetalleNombramientoProfesor
             // proposed-hours and difference fields.
             obtenDatosEncabezado(ref desc_periodo, ref horas_definitivas, ref horas_esta_propuesta, ref diferencia_horas, ref nombre_profesor, rpe_profesor, clave_ciclo_escolar, clave_periodo);
 
-            maestros = detalleNombramientoProfesorTableAdapter.GetData(rpe_profesor, clave_ciclo_escolar, clave_periodo);
-            if (maestros.Rows.Count > 0)
+            detalle = detalleNombramientoProfesorTableAdapter.GetData(rpe_profesor, clave_ciclo_escolar, clave_periodo);
+            if (detalle.Rows.Count > 0)
             {
-                for (i = 0; i < maestros.Rows.Count; i++)
+                for (i = 0; i < detalle.Rows.Count; i++)
                 {
                     desc_materia = "";
                     // Rows whose group is "~~~" get no status suffix.
-                    if (maestros.Rows[i]["clave_grupo"].ToString() != "~~~")
+                    if (detalle.Rows[i]["clave_grupo"].ToString() != "~~~")
                     {
                         // Status "1" is printed as ACTIVO and "8" as DESCARGA. Other statuses add
                         // nothing.
-                        if (maestros.Rows[i]["clave_materia_estatus"].ToString() == "1")
+                        if (detalle.Rows[i]["clave_materia_estatus"].ToString() == "1")
                             desc_materia = ",\r\nACTIVO";
-                        else if (maestros.Rows[i]["clave_materia_estatus"].ToString() == "8")
+                        else if (detalle.Rows[i]["clave_materia_estatus"].ToString() == "8")
                             desc_materia = ",\r\nDESCARGA";
                     }
-                    imprimeMapasDeHorariosTableAdapter.Nuevo(id, clave_ciclo_escolar, clave_periodo, maestros.Rows[i]["clave_habitat"].ToString(), maestros.Rows[i]["clave_grupo"].ToString(), (maestros.Rows[i]["nombre_materia_actividad"].ToString() + desc_materia), maestros.Rows[i]["dias"].ToString(), Convert.ToDecimal(maestros.Rows[i]["hora_inicio"].ToString()), Convert.ToDecimal(maestros.Rows[i]["hora_final"].ToString()), maestros.Rows[i]["clave_salon"].ToString(), maestros.Rows[i]["tipo_nombramiento"].ToString(), maestros.Rows[i]["apellido_paterno_sustituye"].ToString() + " " + maestros.Rows[i]["apellido_materno_sustituye"].ToString() + " " + maestros.Rows[i]["nombre_sustituye"].ToString(), maestros.Rows[i]["motivo"].ToString(), rpe_profesor, nombre_profesor, horas_definitivas.ToString(), horas_esta_propuesta.ToString(), diferencia_horas.ToString(), desc_periodo);
+                    imprimeMapasDeHorariosTableAdapter.Nuevo(id, clave_ciclo_escolar, clave_periodo, detalle.Rows[i]["clave_habitat"].ToString(), detalle.Rows[i]["clave_grupo"].ToString(), (detalle.Rows[i]["nombre_materia_actividad"].ToString() + desc_materia), detalle.Rows[i]["dias"].ToString(), Convert.ToDecimal(detalle.Rows[i]["hora_inicio"].ToString()), Convert.ToDecimal(detalle.Rows[i]["hora_final"].ToString()), detalle.Rows[i]["clave_salon"].ToString(), detalle.Rows[i]["tipo_nombramiento"].ToString(), detalle.Rows[i]["apellido_paterno_sustituye"].ToString() + " " + detalle.Rows[i]["apellido_materno_sustituye"].ToString() + " " + detalle.Rows[i]["nombre_sustituye"].ToString(), detalle.Rows[i]["motivo"].ToString(), rpe_profesor, nombre_profesor, horas_definitivas, horas_esta_propuesta, diferencia_horas, desc_periodo);
                     id++;
                 }
             }

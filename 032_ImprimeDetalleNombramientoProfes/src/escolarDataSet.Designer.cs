@@ -16,44 +16,44 @@ namespace ImprimeDetalleNombramientoProfesor {
             public event ImprimeRowChangeEventHandler ImprimeRowChanging {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.ap += value;
+                    this.imprimeRowChanging += value;
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.ap -= value;
+                    this.imprimeRowChanging -= value;
                 }
             }
 
             public event ImprimeRowChangeEventHandler ImprimeRowChanged {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.aq += value;
+                    this.imprimeRowChanged += value;
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.aq -= value;
+                    this.imprimeRowChanged -= value;
                 }
             }
 
             public event ImprimeRowChangeEventHandler ImprimeRowDeleting {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.ar += value;
+                    this.imprimeRowDeleting += value;
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.ar -= value;
+                    this.imprimeRowDeleting -= value;
                 }
             }
 
             public event ImprimeRowChangeEventHandler ImprimeRowDeleted {
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 add {
-                    this.at += value;
+                    this.imprimeRowDeleted += value;
                 }
                 [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
                 remove {
-                    this.at -= value;
+                    this.imprimeRowDeleted -= value;
                 }
             }
 
@@ -222,32 +222,32 @@ namespace ImprimeDetalleNombramientoProfesor {
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowChanged(DataRowChangeEventArgs e) {
                 base.OnRowChanged(e);
-                if ((this.aq != null)) {
-                    this.aq(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
+                if ((this.imprimeRowChanged != null)) {
+                    this.imprimeRowChanged(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
                 }
             }
 
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowChanging(DataRowChangeEventArgs e) {
                 base.OnRowChanging(e);
-                if ((this.ap != null)) {
-                    this.ap(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
+                if ((this.imprimeRowChanging != null)) {
+                    this.imprimeRowChanging(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
                 }
             }
 
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowDeleted(DataRowChangeEventArgs e) {
                 base.OnRowDeleted(e);
-                if ((this.at != null)) {
-                    this.at(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
+                if ((this.imprimeRowDeleted != null)) {
+                    this.imprimeRowDeleted(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
                 }
             }
 
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowDeleting(DataRowChangeEventArgs e) {
                 base.OnRowDeleting(e);
-                if ((this.ar != null)) {
-                    this.ar(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
+                if ((this.imprimeRowDeleting != null)) {
+                    this.imprimeRowDeleting(this, new ImprimeRowChangeEvent(((ImprimeRow)(e.Row)), e.Action));
                 }
             }
 

@@ -1,7 +1,7 @@
-// The rest of the generated typed data set whose pieces are escolarDataSet.cs and escolarDataSet.Designer.cs:
+// The typed data set's tables and rows, together with escolarDataSet.cs and escolarDataSet.Designer.cs:
 // the data set body, the first part of DetalleNombramientoProfesorDataTable and of ImprimeDataTable, the
 // other tables FormDetalleNombramientoProfesor binds and its adapters fill, ImprimeRow and the rest of
-// HorasSemana_MateriasRow, and the row-change events. Only the members the pieces and the form use.
+// HorasSemana_MateriasRow, and the row-change events. It holds the members those files and the form use.
 #pragma warning disable 1591
 namespace ImprimeDetalleNombramientoProfesor {
     
@@ -110,14 +110,14 @@ namespace ImprimeDetalleNombramientoProfesor {
 
             private global::System.Data.DataColumn columnclave_materia_estatus;
 
-            // The pieces raise the typed events through a (changing), b (changed), c (deleting) and d (deleted).
-            private DetalleNombramientoProfesorRowChangeEventHandler a;
+            // Each typed event is kept in, and raised through, the field named after it.
+            private DetalleNombramientoProfesorRowChangeEventHandler detalleNombramientoProfesorRowChanging;
             
-            private DetalleNombramientoProfesorRowChangeEventHandler b;
+            private DetalleNombramientoProfesorRowChangeEventHandler detalleNombramientoProfesorRowChanged;
             
-            private DetalleNombramientoProfesorRowChangeEventHandler c;
+            private DetalleNombramientoProfesorRowChangeEventHandler detalleNombramientoProfesorRowDeleting;
             
-            private DetalleNombramientoProfesorRowChangeEventHandler d;
+            private DetalleNombramientoProfesorRowChangeEventHandler detalleNombramientoProfesorRowDeleted;
             
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             public DetalleNombramientoProfesorDataTable() {
@@ -258,14 +258,14 @@ namespace ImprimeDetalleNombramientoProfesor {
 
             private global::System.Data.DataColumn columnid_dependencia;
 
-            // The pieces raise the typed events through ap (changing), aq (changed), ar (deleting) and at (deleted).
-            private ImprimeRowChangeEventHandler ap;
+            // Each typed event is kept in, and raised through, the field named after it.
+            private ImprimeRowChangeEventHandler imprimeRowChanging;
             
-            private ImprimeRowChangeEventHandler aq;
+            private ImprimeRowChangeEventHandler imprimeRowChanged;
             
-            private ImprimeRowChangeEventHandler ar;
+            private ImprimeRowChangeEventHandler imprimeRowDeleting;
             
-            private ImprimeRowChangeEventHandler at;
+            private ImprimeRowChangeEventHandler imprimeRowDeleted;
             
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             public ImprimeDataTable() {

@@ -95,43 +95,43 @@ namespace ImprimeDetalleNombramientoProfesor {
             }
             
             /// <summary>
-            /// The typed events are stored in the fields a, b, c and d. OnRowChanging raises a,
-            /// OnRowChanged raises b, OnRowDeleting raises c and OnRowDeleted raises d. Changing
-            /// any of these pairings would raise the wrong event.
+            /// Each typed event is stored in the field named after it, and each OnRow* override
+            /// raises the field of its own event. Changing any of these pairings would raise the
+            /// wrong event.
             /// </summary>
             public event DetalleNombramientoProfesorRowChangeEventHandler DetalleNombramientoProfesorRowChanging {
                 add {
-                    this.a += value;
+                    this.detalleNombramientoProfesorRowChanging += value;
                 }
                 remove {
-                    this.a -= value;
+                    this.detalleNombramientoProfesorRowChanging -= value;
                 }
             }
             
             public event DetalleNombramientoProfesorRowChangeEventHandler DetalleNombramientoProfesorRowChanged {
                 add {
-                    this.b += value;
+                    this.detalleNombramientoProfesorRowChanged += value;
                 }
                 remove {
-                    this.b -= value;
+                    this.detalleNombramientoProfesorRowChanged -= value;
                 }
             }
             
             public event DetalleNombramientoProfesorRowChangeEventHandler DetalleNombramientoProfesorRowDeleting {
                 add {
-                    this.c += value;
+                    this.detalleNombramientoProfesorRowDeleting += value;
                 }
                 remove {
-                    this.c -= value;
+                    this.detalleNombramientoProfesorRowDeleting -= value;
                 }
             }
             
             public event DetalleNombramientoProfesorRowChangeEventHandler DetalleNombramientoProfesorRowDeleted {
                 add {
-                    this.d += value;
+                    this.detalleNombramientoProfesorRowDeleted += value;
                 }
                 remove {
-                    this.d -= value;
+                    this.detalleNombramientoProfesorRowDeleted -= value;
                 }
             }
             
@@ -345,8 +345,8 @@ namespace ImprimeDetalleNombramientoProfesor {
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowChanged(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowChanged(e);
-                if ((this.b != null)) {
-                    this.b(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
+                if ((this.detalleNombramientoProfesorRowChanged != null)) {
+                    this.detalleNombramientoProfesorRowChanged(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
                 }
             }
             
@@ -357,16 +357,16 @@ namespace ImprimeDetalleNombramientoProfesor {
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowChanging(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowChanging(e);
-                if ((this.a != null)) {
-                    this.a(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
+                if ((this.detalleNombramientoProfesorRowChanging != null)) {
+                    this.detalleNombramientoProfesorRowChanging(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
                 }
             }
             
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowDeleted(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowDeleted(e);
-                if ((this.d != null)) {
-                    this.d(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
+                if ((this.detalleNombramientoProfesorRowDeleted != null)) {
+                    this.detalleNombramientoProfesorRowDeleted(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
                 }
             }
             
@@ -377,8 +377,8 @@ namespace ImprimeDetalleNombramientoProfesor {
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             protected override void OnRowDeleting(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowDeleting(e);
-                if ((this.c != null)) {
-                    this.c(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
+                if ((this.detalleNombramientoProfesorRowDeleting != null)) {
+                    this.detalleNombramientoProfesorRowDeleting(this, new DetalleNombramientoProfesorRowChangeEvent(((DetalleNombramientoProfesorRow)(e.Row)), e.Action));
                 }
             }
             

@@ -1,4 +1,4 @@
-// The typed data set's table adapters, which the generated file held and the checkout lacks. Each one runs
+// The typed data set's table adapters. Each one runs
 // the stored procedure of its name (db/004_ImprimeMapaDeHorarioDelProfesor.sql for the professors and
 // periods; db/006_HorarioCompletoProfesor.sql for the appointment detail and the staging table;
 // db/032_ImprimeDetalleNombramientoProfes.sql for the rest) on the connection the form gives it.
