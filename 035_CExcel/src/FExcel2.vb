@@ -150,7 +150,7 @@ Public Class FExcel2
                     If column.Visible Then
                         ' Each range runs from this column to the last column. The borders enclose
                         ' successively narrower blocks that share the same bottom-right cell.
-                        xlRango = .Range(columna2 & columna_letra & CShort(1).ToString, letra_columna_final & letra_final & CShort(fila_final - 1).ToString)
+                        xlRango = .Range(columna2 & columna_letra & "1", letra_columna_final & letra_final & CShort(fila_final - 1).ToString)
 
                         xlRango.BorderAround(, XlBorderWeight.xlHairline, , )
                         If columna_letra = "Z" Then
@@ -170,7 +170,7 @@ Public Class FExcel2
 
                 ' The block from A1 to the last cell covers the header and data. It is auto-fitted
                 ' and then framed with a medium border.
-                xlRango1 = .Range("A" & CShort(1).ToString, letra_columna_final & letra_final & CShort(fila_final - 1).ToString)
+                xlRango1 = .Range("A" & "1", letra_columna_final & letra_final & CShort(fila_final - 1).ToString)
                 xlRango1.Select()
                 xlRango1.Columns.AutoFit()
                 xlRango1.Columns.BorderAround(1, XlBorderWeight.xlMedium, , )
@@ -306,7 +306,7 @@ Public Class FExcel2
                     If column.Visible Then
                         ' Unlike the first overload, each range here is a single column from row 3
                         ' to the last data row.
-                        xlRango = .Range(columna2 & columna_letra & CShort(3).ToString, columna2 & columna_letra & (fila_final - 1).ToString)
+                        xlRango = .Range(columna2 & columna_letra & "3", columna2 & columna_letra & (fila_final - 1).ToString)
                         xlRango.BorderAround(, XlBorderWeight.xlThin, , )
                         If columna_letra = "Z" Then
                             columna_letra = "A"
@@ -321,7 +321,7 @@ Public Class FExcel2
 
                 Next
 
-                xlRango1 = .Range("A" & CShort(3).ToString, letra_columna_final & letra_final & (fila_final - 1).ToString)
+                xlRango1 = .Range("A" & "3", letra_columna_final & letra_final & (fila_final - 1).ToString)
                 xlRango1.Select()
                 xlRango1.Columns.AutoFit()
                 xlRango1.Columns.BorderAround(1, XlBorderWeight.xlMedium, , )
