@@ -1,6 +1,6 @@
-// The rest of the generated typed data set whose pieces are escolarDataSet.Designer.cs and
-// escolarDataSet.2.Designer.cs: only what those pieces name (ImprimeConstancias' column fields and
-// events, the row classes, and the row-change event classes the second piece lacks).
+// The typed data set's row classes, ImprimeConstancias' column fields and events, and the row-change
+// event classes from CalificacionesPosSemestre on. The data set body is in escolarDataSet.Designer.cs, and
+// the delegates and the first seven row-change event classes are in escolarDataSet.EventosRenglon.Designer.cs.
 namespace AlumnoInscritoYHorario {
     
     public partial class escolarDataSet : global::System.Data.DataSet {
