@@ -277,7 +277,7 @@ Public Class FExistePlanEstudios
             _adapter.Fill(ds_datos)
             ' The DataSet is returned only if either table has rows. When both are empty or the
             ' query fails, the result is Nothing.
-            If Not ds_datos Is Nothing AndAlso ds_datos.Tables.Count > 0 AndAlso (ds_datos.Tables(0).Rows.Count > 0 OrElse ds_datos.Tables(1).Rows.Count > 0) Then
+            If Not ds_datos Is Nothing AndAlso ds_datos.Tables.Count > 0 AndAlso (ds_datos.Tables(TABLAS.REVALIDA).Rows.Count > 0 OrElse ds_datos.Tables(TABLAS.TEMPORAL).Rows.Count > 0) Then
                 sqlconexion.Close()
                 If Not _adapter Is Nothing Then
                     _adapter.Dispose()
@@ -286,7 +286,7 @@ Public Class FExistePlanEstudios
                 Return ds_datos
             End If
         Catch ex As Exception
-            MessageBox.Show("Ocurrió un error al buscar la revalidación de materias" & vbNewLine & ex.Message.ToString, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Ocurrió un error al buscar la revalidación de materias" & vbNewLine & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If sqlconexion.State = ConnectionState.Open Then
             sqlconexion.Close()
@@ -298,27 +298,27 @@ Public Class FExistePlanEstudios
         Dim clave_materia_revalidada As String = ""
         Dim ncontadormateria As Int16 = 0
         If Not DS Is Nothing AndAlso DS.Tables.Count > 0 Then
-            If DS.Tables(0).Rows.Count > 0 Then
+            If DS.Tables(TABLAS.REVALIDA).Rows.Count > 0 Then
                 ' Table 0 counts only for these two statuses, which are the only ones the click
                 ' handler passes in.
                 If obj_valida_nivel_plan_estudio_tmp = VALIDA_NIVEL_PLAN_ESTUDIO.NO_SE_ABRIRA OrElse obj_valida_nivel_plan_estudio_tmp = VALIDA_NIVEL_PLAN_ESTUDIO.SIGUE_REVALIDACIONES Then
                     ' Keys are joined with "~", so rows A and B give "A~B", and no rows give an
                     ' empty string.
-                    For i As Int16 = 0 To DS.Tables(0).Rows.Count - 1
+                    For i As Int16 = 0 To DS.Tables(TABLAS.REVALIDA).Rows.Count - 1
                         ncontadormateria += 1
                         If ncontadormateria > 1 Then clave_materia_revalidada += "~"
-                        clave_materia_revalidada &= DS.Tables(0).Rows(i).Item("clave_materia_insertar")
+                        clave_materia_revalidada &= DS.Tables(TABLAS.REVALIDA).Rows(i).Item("clave_materia_insertar")
                     Next
                 End If
 
             End If
             ' Temporary revalidations are used only when the permanent table added no key, so
             ' permanent ones take priority.
-            If DS.Tables(1).Rows.Count > 0 AndAlso ncontadormateria = 0 Then
-                For i As Int16 = 0 To DS.Tables(1).Rows.Count - 1
+            If DS.Tables(TABLAS.TEMPORAL).Rows.Count > 0 AndAlso ncontadormateria = 0 Then
+                For i As Int16 = 0 To DS.Tables(TABLAS.TEMPORAL).Rows.Count - 1
                     ncontadormateria += 1
                     If ncontadormateria > 1 Then clave_materia_revalidada += "~"
-                    clave_materia_revalidada &= DS.Tables(1).Rows(i).Item("clave_materia_insertar")
+                    clave_materia_revalidada &= DS.Tables(TABLAS.TEMPORAL).Rows(i).Item("clave_materia_insertar")
                 Next
             End If
         End If
