@@ -83,12 +83,12 @@ Public Class Calcular
         Dim nivelMateria As Short = DS.Tables(TABLAS.PLAN_EST).Rows(0).Item("nivel")
         Dim contadorNiveles As Short = 0
         Dim maximoNiveles As Short = 2
-        Dim calificacionDobuleString As Double = 0.0
+        Dim calificacion As Double = 0.0
         Dim arregloCalificaciones As ArrayList = New ArrayList
         Dim objMaterias As MATERIAS = New MATERIAS(0)
         Dim encontroMateria As Boolean = False
-        Dim ecnoteroMateriareprobada As Boolean = False
-        Dim nolopaes As ArrayList = New ArrayList
+        Dim encontroMateriaReprobada As Boolean = False
+        Dim totalesNiveles As ArrayList = New ArrayList
         Dim claveCicloEscolar As String = ""
         Dim periodo As String = ""
 
@@ -111,7 +111,7 @@ Public Class Calcular
                         objMaterias.turno = Me.SIAE_Calcula_TurnoAlumno(claveUnica, claveCicloEscolar, sqlconexion, periodo, clavePlanEstudios, claveCarrera, generacion)
                         ' MATERIAS is a Structure, so Add stores a boxed copy. Replacing
                         ' objMaterias on the next line leaves the stored totals as they are.
-                        nolopaes.Add(objMaterias)
+                        totalesNiveles.Add(objMaterias)
                         objMaterias = New MATERIAS(0)
                         claveCicloEscolar = ""
                         periodo = ""
@@ -136,14 +136,14 @@ Public Class Calcular
                             claveCicloEscolar = DS.Tables(TABLAS.KARDEX).Rows(iKardex).Item("clave_ciclo_escolar")
                             periodo = DS.Tables(TABLAS.KARDEX).Rows(iKardex).Item("periodo")
                             If DS.Tables(TABLAS.KARDEX).Rows(iKardex).Item("clave_tipo_examen") = 1 Then
-                                calificacionDobuleString = RegresaEstadoMateria_Calificacion(DS.Tables(TABLAS.KARDEX).Rows(iKardex), ecnoteroMateriareprobada)
+                                calificacion = RegresaEstadoMateria_Calificacion(DS.Tables(TABLAS.KARDEX).Rows(iKardex), encontroMateriaReprobada)
                             ElseIf DS.Tables(TABLAS.KARDEX).Rows(iKardex).Item("clave_tipo_examen") = 2 Then
                                 objMaterias.numeroExtraordinarios += 1
-                                calificacionDobuleString = RegresaEstadoMateria_Calificacion(DS.Tables(TABLAS.KARDEX).Rows(iKardex), ecnoteroMateriareprobada)
+                                calificacion = RegresaEstadoMateria_Calificacion(DS.Tables(TABLAS.KARDEX).Rows(iKardex), encontroMateriaReprobada)
 
                             ElseIf DS.Tables(TABLAS.KARDEX).Rows(iKardex).Item("clave_tipo_examen") = 3 Then
                                 objMaterias.numeroTitulos += 1
-                                calificacionDobuleString = RegresaEstadoMateria_Calificacion(DS.Tables(TABLAS.KARDEX).Rows(iKardex), ecnoteroMateriareprobada)
+                                calificacion = RegresaEstadoMateria_Calificacion(DS.Tables(TABLAS.KARDEX).Rows(iKardex), encontroMateriaReprobada)
                             End If
                         End If
 
@@ -152,20 +152,20 @@ Public Class Calcular
                     If encontroMateria Then
                         ' AC and NA return -1 and stay out of the average. NP and SD return 0 and
                         ' are counted, so grades 8, 9 and NP give 17 / 3, which is stored as 5.67.
-                        If calificacionDobuleString <> -1 Then '"'-1" es que la materia no fue cursada o reprobada por el alumno pero es optativa.
-                            objMaterias.sumaCalificaciones += calificacionDobuleString
+                        If calificacion <> -1 Then '"'-1" es que la materia no fue cursada o reprobada por el alumno pero es optativa.
+                            objMaterias.sumaCalificaciones += calificacion
                             objMaterias.numeroMaterias += 1
                         End If
                         encontroMateria = False
                     End If
 
-                    If ecnoteroMateriareprobada Then
-                        If calificacionDobuleString <> -1 Then '"'-1" es que la materia no fue cursada o reprobada por el alumno pero es optativa.
+                    If encontroMateriaReprobada Then
+                        If calificacion <> -1 Then '"'-1" es que la materia no fue cursada o reprobada por el alumno pero es optativa.
                             objMaterias.numeromateriasReprobadas += 1
                         End If
                         ' Cleared so that a later subject with no kardex row is not counted as
                         ' failed.
-                        ecnoteroMateriareprobada = False
+                        encontroMateriaReprobada = False
                     End If
 
                 Next
@@ -175,14 +175,14 @@ Public Class Calcular
         ' A level's totals are stored only when a row of higher nivel begins. In a plan with
         ' fewer than three levels the last level is closed here, and a missing second level
         ' gets empty totals. Entries 0 and 1 are the first two levels.
-        Do While nolopaes.Count < maximoNiveles
+        Do While totalesNiveles.Count < maximoNiveles
             objMaterias.turno = Me.SIAE_Calcula_TurnoAlumno(claveUnica, claveCicloEscolar, sqlconexion, periodo, clavePlanEstudios, claveCarrera, generacion)
-            nolopaes.Add(objMaterias)
+            totalesNiveles.Add(objMaterias)
             objMaterias = New MATERIAS(0)
             claveCicloEscolar = ""
             periodo = ""
         Loop
-        Return InsertaEstadisticasCeneval_BD(nolopaes.Item(0), nolopaes.Item(1), New SqlConnection(My.Settings.conexion), claveUnica, claveCarrera, generacion, clavePlanEstudios, RegresaTurnoFinal(CType(nolopaes.Item(0), MATERIAS).turno, CType(nolopaes.Item(1), MATERIAS).turno))
+        Return InsertaEstadisticasCeneval_BD(totalesNiveles.Item(0), totalesNiveles.Item(1), New SqlConnection(My.Settings.conexion), claveUnica, claveCarrera, generacion, clavePlanEstudios, RegresaTurnoFinal(CType(totalesNiveles.Item(0), MATERIAS).turno, CType(totalesNiveles.Item(1), MATERIAS).turno))
     End Function
 
     '=======================================================
@@ -246,7 +246,7 @@ Public Class Calcular
     'InsertaEstadisticasCeneval_BD
     'INSERTS THE STATISTICS OF A STUDENT INTO THE DATABASE
     '=======================================================
-    Friend Function InsertaEstadisticasCeneval_BD(ByVal obj1 As MATERIAS, ByVal obj2 As MATERIAS, ByVal sqlconection As SqlConnection, ByVal claveUnica As String, ByVal claveCarrera As String, ByVal generacion As Short, ByVal clavePlanEstudios As Short, ByVal turno As String) As Boolean
+    Friend Function InsertaEstadisticasCeneval_BD(ByVal primerNivel As MATERIAS, ByVal segundoNivel As MATERIAS, ByVal sqlconection As SqlConnection, ByVal claveUnica As String, ByVal claveCarrera As String, ByVal generacion As Short, ByVal clavePlanEstudios As Short, ByVal turno As String) As Boolean
         Dim datatable As DataTable = New DataTable()
         ' Define the Command to insert the records into the database
         Dim da As SqlDataAdapter = _
@@ -258,21 +258,21 @@ Public Class Calcular
         da.SelectCommand.Parameters.Add(New SqlParameter("@claveUnica", SqlDbType.Int, 7))
         da.SelectCommand.Parameters("@claveUnica").Value = claveUnica
         da.SelectCommand.Parameters.Add(New SqlParameter("@promGeneral1", SqlDbType.Decimal) With {.Precision = 5, .Scale = 2})
-        da.SelectCommand.Parameters("@promGeneral1").Value = CDbl(RegresaPromedioGeneral(obj1))
+        da.SelectCommand.Parameters("@promGeneral1").Value = CDbl(RegresaPromedioGeneral(primerNivel))
         da.SelectCommand.Parameters.Add(New SqlParameter("@reprobadas1", SqlDbType.Int, 2))
-        da.SelectCommand.Parameters("@reprobadas1").Value = obj1.numeromateriasReprobadas
+        da.SelectCommand.Parameters("@reprobadas1").Value = primerNivel.numeromateriasReprobadas
         da.SelectCommand.Parameters.Add(New SqlParameter("@extraordinarias1", SqlDbType.Int, 2))
-        da.SelectCommand.Parameters("@extraordinarias1").Value = obj1.numeroExtraordinarios
+        da.SelectCommand.Parameters("@extraordinarias1").Value = primerNivel.numeroExtraordinarios
         da.SelectCommand.Parameters.Add(New SqlParameter("@titulo1", SqlDbType.Int, 2))
-        da.SelectCommand.Parameters("@titulo1").Value = obj1.numeroTitulos
+        da.SelectCommand.Parameters("@titulo1").Value = primerNivel.numeroTitulos
         da.SelectCommand.Parameters.Add(New SqlParameter("@promGeneral2", SqlDbType.Decimal) With {.Precision = 5, .Scale = 2})
-        da.SelectCommand.Parameters("@promGeneral2").Value = CDbl(RegresaPromedioGeneral(obj2))
+        da.SelectCommand.Parameters("@promGeneral2").Value = CDbl(RegresaPromedioGeneral(segundoNivel))
         da.SelectCommand.Parameters.Add(New SqlParameter("@reprobadas2", SqlDbType.Int, 2))
-        da.SelectCommand.Parameters("@reprobadas2").Value = obj2.numeromateriasReprobadas
+        da.SelectCommand.Parameters("@reprobadas2").Value = segundoNivel.numeromateriasReprobadas
         da.SelectCommand.Parameters.Add(New SqlParameter("@extraordinarias2", SqlDbType.Int, 2))
-        da.SelectCommand.Parameters("@extraordinarias2").Value = obj2.numeroExtraordinarios
+        da.SelectCommand.Parameters("@extraordinarias2").Value = segundoNivel.numeroExtraordinarios
         da.SelectCommand.Parameters.Add(New SqlParameter("@titulo2", SqlDbType.Int, 2))
-        da.SelectCommand.Parameters("@titulo2").Value = obj2.numeroTitulos
+        da.SelectCommand.Parameters("@titulo2").Value = segundoNivel.numeroTitulos
         da.SelectCommand.Parameters.Add(New SqlParameter("@clavePlanEstudios", SqlDbType.Int, 4))
         da.SelectCommand.Parameters("@clavePlanEstudios").Value = clavePlanEstudios
         da.SelectCommand.Parameters.Add(New SqlParameter("@claveCarrera", SqlDbType.Char, 3))
@@ -428,7 +428,7 @@ Public Class Calcular
     End Function
 
     Private Function RegresaEstadoMateria_Calificacion(ByVal row As DataRow, ByRef encontroReprobada As Boolean) As Double
-        Dim calificacionDobuleString As Double = 0.0
+        Dim calificacion As Double = 0.0
         encontroReprobada = False
 
         Try
@@ -437,7 +437,7 @@ Public Class Calcular
                 encontroReprobada = False
                 ' The caller checks for -1 to leave the subject out of both the average and the
                 ' failed count.
-                calificacionDobuleString = -1 'asigno un valor para saber que es una materia no acreditada.
+                calificacion = -1 'asigno un valor para saber que es una materia no acreditada.
                 'Si el alumno la está reprobando
 
             ElseIf CStr(row("calificacion")).Trim = "NP" OrElse CStr(row("calificacion")).Trim = "SD" Then
@@ -445,9 +445,9 @@ Public Class Calcular
                 encontroReprobada = True
 
             Else 'EVALUA LAS CALIFICACIONES NUMÉRICAS O ERRORES.
-                calificacionDobuleString = CDbl(row("calificacion")) '<<< en caso de dar error, esto significa que hay mal capturadas las calificaciones, sin LETRAS aceptdas de reprobada "SD" o "NP". La conversión de string a números lo hará esta instrucción.
+                calificacion = CDbl(row("calificacion")) '<<< en caso de dar error, esto significa que hay mal capturadas las calificaciones, sin LETRAS aceptdas de reprobada "SD" o "NP". La conversión de string a números lo hará esta instrucción.
                 ' 6.0 is the passing mark, and anything lower counts as failed.
-                If calificacionDobuleString < 6.0 Then
+                If calificacion < 6.0 Then
                     encontroReprobada = True
                 Else
                     encontroReprobada = False
@@ -459,7 +459,7 @@ Public Class Calcular
             encontroReprobada = True
         End Try
 
-        Return calificacionDobuleString
+        Return calificacion
 
     End Function
 
