@@ -9,9 +9,9 @@ namespace CompactaHorario
 		{
 			// Five days share the same hour and room, so the result is a single line: days 12345,
 			// 07:00-08:00, DUI.
-			Simplifica a=new Simplifica( "1 2 3 4 5 ",  "07:00-08:00 07:00-08:00 07:00-08:00 07:00-08:00 07:00-08:00 ",  "DUI DUI DUI DUI DUI " );
+			Simplifica horario=new Simplifica( "1 2 3 4 5 ",  "07:00-08:00 07:00-08:00 07:00-08:00 07:00-08:00 07:00-08:00 ",  "DUI DUI DUI DUI DUI " );
 			
-			MessageBox.Show(a.DIAS+"\r\n--\r\n"+a.HORAS+"\r\n--\r\n"+a.SALONES+"\r\n--\r\n");
+			MessageBox.Show(horario.DIAS+"\r\n--\r\n"+horario.HORAS+"\r\n--\r\n"+horario.SALONES+"\r\n--\r\n");
 		}
 	}
 	

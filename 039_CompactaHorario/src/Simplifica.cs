@@ -159,9 +159,9 @@ namespace CompactaHorario
 			for (int s = 0; s < Lsalon.Length; s++)
 				Lsalon[s] = Lsalon[0];
 			
-			ArrayList crssphoras; //Container de Horas separadas poe dia
-			ArrayList crssphgpos; //Container de Horas Gipo
-			creaListasHorario(out crssphoras, out crssphgpos);
+			ArrayList horasPorDia; //Container de Horas separadas por dia
+			ArrayList bloquesPorDia; //Container de Bloques de horas por dia
+			creaListasHorario(out horasPorDia, out bloquesPorDia);
 			
 			int len=Math.Min(ldias.Length,Math.Min(Lhorario.Length,Lsalon.Length));
 			int i;
@@ -177,10 +177,10 @@ namespace CompactaHorario
 					continue;
 				
 				
-				armaHorario(ref crssphoras,ldias[i],hora_inicio,hora_final,Lsalon[i]);
+				armaHorario(ref horasPorDia,ldias[i],hora_inicio,hora_final,Lsalon[i]);
 			}
-			armaHorarioGpos(crssphoras, ref crssphgpos); //Aqui se simplifica el horario
-			armaDescripcionEnPartes(crssphgpos,out dias, out horario,out salon);
+			armaHorarioGpos(horasPorDia, ref bloquesPorDia); //Aqui se simplifica el horario
+			armaDescripcionEnPartes(bloquesPorDia,out dias, out horario,out salon);
 		}
 		
 		/// <summary>
@@ -203,17 +203,17 @@ namespace CompactaHorario
 					int phora=0;
 					for(int i=0;i<dia.Count;i++)
 					{
-						string[] presm=dia[i].ToString().Split('~');
+						string[] partes=dia[i].ToString().Split('~');
 						if(pinicio=="")
-						{	pinicio=presm[0];
-							psalon=presm[1];
-							phora=System.Convert.ToInt32(presm[0]);
+						{	pinicio=partes[0];
+							psalon=partes[1];
+							phora=System.Convert.ToInt32(partes[0]);
 						}
 						else
 						{
-							if(psalon==presm[1] && phora+1==System.Convert.ToInt32(presm[0]))
+							if(psalon==partes[1] && phora+1==System.Convert.ToInt32(partes[0]))
 							{
-								phora=System.Convert.ToInt32(presm[0]);
+								phora=System.Convert.ToInt32(partes[0]);
 							}
 							else
 							{
@@ -222,9 +222,9 @@ namespace CompactaHorario
 								// is skipped.
 								horaGpo.Add(pinicio+"~"+(phora+1).ToString().PadLeft(2,'0')+"~"+psalon);
 								ldiasGpos[j]=horaGpo;
-								pinicio=presm[0];
-								psalon=presm[1];
-								phora=System.Convert.ToInt32(presm[0]);
+								pinicio=partes[0];
+								psalon=partes[1];
+								phora=System.Convert.ToInt32(partes[0]);
 							}
 						}
 					}
