@@ -74,14 +74,14 @@ namespace Valida_Condiciones_Inscripcion
             try
             {
                 short i;
-                var _with1 = DS.Tables[(int)TABLAS.KARDEX_SOLO_INGLES];
-                var loopTo = (short)(_with1.Rows.Count - 1);
+                var kardexIngles = DS.Tables[(int)TABLAS.KARDEX_SOLO_INGLES];
+                var loopTo = (short)(kardexIngles.Rows.Count - 1);
 
                 for (i = 0; i <= loopTo; i++)
                 {
                     // Counts rows whose "nivel" is at or below the level being taken, so levels
                     // above it do not count toward the requirement.
-                    if (!(Conversions.ToShort(_with1.Rows[i]["nivel"]) > nivel))
+                    if (!(Conversions.ToShort(kardexIngles.Rows[i]["nivel"]) > nivel))
                         cont_nivel_ingles_correcto += 1;
                 }
             }
@@ -108,22 +108,22 @@ namespace Valida_Condiciones_Inscripcion
             if (DS.Tables[(int)TABLAS.MATERIASEXCEPCIONES] is object && DS.Tables[(int)TABLAS.MATERIASEXCEPCIONES].Rows.Count > 0)
             {
                 str_lista_excepciones_adelantadas = "";
-                var _with1 = DS.Tables[(int)TABLAS.MATERIASEXCEPCIONES];
+                var excepciones = DS.Tables[(int)TABLAS.MATERIASEXCEPCIONES];
                 short cont;
 
-                var loopTo = (short)(_with1.Rows.Count - 1);
+                var loopTo = (short)(excepciones.Rows.Count - 1);
                 for (cont = 0; cont <= loopTo; cont++)
                 {
                     // Only exception rows for the level being taken are listed.
-                    if (Conversions.ToShort(_with1.Rows[cont]["nivel_cursando"]) == nivel_a_llevar)
+                    if (Conversions.ToShort(excepciones.Rows[cont]["nivel_cursando"]) == nivel_a_llevar)
                     {
                         // The first key is taken as is, and later keys are joined with "-", giving
                         // for example "A-B-C".
                         if (Operators.CompareString(str_lista_excepciones_adelantadas, "", false) == 0)
-                            str_lista_excepciones_adelantadas = Conversions.ToString(_with1.Rows[cont]["clave_materia"]);
+                            str_lista_excepciones_adelantadas = Conversions.ToString(excepciones.Rows[cont]["clave_materia"]);
                         else
                         {
-                            str_lista_excepciones_adelantadas = str_lista_excepciones_adelantadas + "-" + Conversions.ToString(_with1.Rows[cont]["clave_materia"]);
+                            str_lista_excepciones_adelantadas = str_lista_excepciones_adelantadas + "-" + Conversions.ToString(excepciones.Rows[cont]["clave_materia"]);
                         }
                     }
                 }
