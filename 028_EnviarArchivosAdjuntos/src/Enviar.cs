@@ -138,8 +138,6 @@ namespace EnviarArchivosAdjuntos
                     if (archivador != null) { archivador.Dispose(); archivador = null; }
                 }
 
-                foreach (Attachment adjunto in correo.Attachments) adjunto.Dispose();
-                correo.Attachments.Clear();
                 if (correo.Attachments != null) correo.Attachments.Dispose();
                 if (correo != null) { correo.Dispose(); correo = null; }
                 envia = null;
