@@ -352,9 +352,10 @@ Public Class FAlumnos
             End If
             _connection_bdatos.Close()
         Catch ex As Exception
-            ' On any failure the message replaces cadena, and the table returned is whatever Fill
-            ' loaded before the error.
+            ' On any failure the message replaces cadena, and the table returned is empty, even if
+            ' Fill loaded some rows before the error.
             cadena = ex.Message
+            DT_resultado.Clear()
         End Try
         ' This closes the connection when an exception skipped the Close inside the Try.
         If _connection_bdatos.State = ConnectionState.Open Then
