@@ -478,7 +478,8 @@ Public Class FDatosPRONABE
                             SqlCon.Open()
                             .Fill(ds)
                         Catch ex As Exception
-                            'si se mandó cancelar el thread lanzará una excepción, en ese caso solo se muestra un aviso y no pasa nada
+                            'si se mandó cancelar el thread lanzará una excepción, en ese caso se muestra un aviso y se marca el error del hilo
+                            Me.errorHilo = True
                             MessageBox.Show(ex.Message)
                         End Try
                     End With
@@ -549,10 +550,10 @@ Public Class FDatosPRONABE
 
         ' RegresaValoresContadores can count steps this method does not take. The counter is
         ' therefore walked up to the estimated total so the percentage reaches the end. The
-        ' loop includes both ends of the range.
+        ' loop stops one short of the total, so the counter ends exactly at the total.
         If contadorGeneral < numeroVueltasTotal Then
             Dim faltanConLineas As Short = contadorGeneral
-            For ii As Short = faltanConLineas To numeroVueltasTotal
+            For ii As Short = faltanConLineas To numeroVueltasTotal - 1
                 ActualizaAvance(contadorGeneral, numeroVueltasTotal)
             Next
         End If
@@ -1537,6 +1538,7 @@ Public Class FDatosPRONABE
 
                     '1) si no está corriendo se inizializa el proceso
                     If hiloEspera.IsBusy <> True Then
+                        Me.errorHilo = False
                         hiloEspera.RunWorkerAsync() 'El hilo toma el control
                     End If
                     ' The grid is filled later, in bw_RunWorkerCompleted, not here.
