@@ -43,7 +43,13 @@ Public Class FGeneraCodigoxGrupos
         If dr = Windows.Forms.DialogResult.OK Then
             ' For example, server S, base B, user U and password P give "Data Source=S;Initial
             ' Catalog=B;Persist Security Info=True;User ID=U;Password=P".
-            ConexionBD = "Data Source=" + frmIBD.Servidor + ";Initial Catalog=" + frmIBD.Base + ";Persist Security Info=True;User ID=" + frmIBD.Usuario + ";Password=" + frmIBD.Password
+            Dim csb As New SqlConnectionStringBuilder()
+            csb.DataSource = frmIBD.Servidor
+            csb.InitialCatalog = frmIBD.Base
+            csb.PersistSecurityInfo = True
+            csb.UserID = frmIBD.Usuario
+            csb.Password = frmIBD.Password
+            ConexionBD = csb.ConnectionString
             Return True
         Else
             ConexionBD = ""
