@@ -54,11 +54,11 @@ Module Compartida
             End If
         Else
             ' Outside the regularization path, types 1, 2 and 3 map to 4, 5 and 6, and other
-            ' values pass through. So 4, 5 and 6 passed directly also match the Case below, and
+            ' values pass through. So 4, 5, 6 and 8 passed directly also match the Case below, and
             ' anything else ends at Return 4.
             Dim tipo_acomodado As Int16 = Acomoda_Examen(es_regu, obj_tipo_examen)
             Select Case tipo_acomodado
-                Case 4, 5, 6
+                Case 4, 5, 6, 8
                     If tipo_acomodado = 4 Then
                         Return Para_ORDINARIO(tmp_num_ordinarioss)
 
@@ -169,7 +169,7 @@ Module Compartida
             End If
             edo = "A"c
             Return True
-        ElseIf calificacion >= 5.9 AndAlso estado_materia = "A" Then
+        ElseIf IsNumeric(calificacion) AndAlso calificacion >= 5.9 AndAlso estado_materia = "A" Then
             If Not obj_tipo_examen - Compartida.TEXAMENN.TITULO = TEXAMENN.REGU Then
                 tmp_num_oportunidad_calculada = Compartida.Valida_Num_Oportunidad(tmp_num_ordinarioss, tmp_num_extras, tmp_num_titulos, tmp_num_regus, es_regu, obj_tipo_examen, tmp_num_pas)
             Else

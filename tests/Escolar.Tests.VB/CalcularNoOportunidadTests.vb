@@ -101,6 +101,16 @@ Public Class CalcularNoOportunidadTests
     End Sub
 
     <Fact>
+    Public Sub Aplicar_Calcular_sabe_cuenta_la_pasantia_por_sus_propios_intentos()
+        ' One failed internship (type 5); exam type 8 with 3 partial exams is the internship.
+        Kardex("Kardex", "2089-2090", "S1", 5, 1, "5.0", "R")
+        Dim oportunidad As Short, tipo As Short, msg As String = ""
+        Calculo(8).Aplicar_Cacular_Numero_Oportunidad_sabe(oportunidad, tipo, True, msg, 0)
+        Assert.Equal("", msg)
+        Assert.Equal({2S, 5S}, {oportunidad, tipo})
+    End Sub
+
+    <Fact>
     Public Sub Calcula_Oportunidad_TMP_lee_el_kardex_temporal()
         Kardex("Kardex_tmp", "2089-2090", "S1", 1, 1, "5.0", "R")
         Dim errorr As String = "", ord As Short, reg As Short
