@@ -226,10 +226,10 @@ Friend Class CBotonMateria
         End Try
 
         Try
-            ' Long-level detection uses this instance's own int_Nivel, while the image step below
-            ' receives Materia.Regresa_Nivel. The two agree only when Materia is Me. A Nothing or
-            ' empty lniveles gives False, so the course is drawn as a normal level.
-            nivel_largo = Es_Nivel_Largo(Me.int_Nivel, lniveles)
+            ' Long-level detection uses Materia's level, the same one the image step below
+            ' receives through Materia.Regresa_Nivel. A Nothing or empty lniveles gives False,
+            ' so the course is drawn as a normal level.
+            nivel_largo = Es_Nivel_Largo(Materia.int_Nivel, lniveles)
             If nivel_largo Then
                 ' This writes to Materia, not to a local, so the forced ELECTIVA_LIBRE type stays
                 ' after the call and is what Regresa_TipoMateria returns later. On this path
@@ -612,7 +612,7 @@ Friend Class CBotonMateria
             Else
                 If carrera = "Común" Then
                     bt_Boton.BackgroundImage = My.Resources.A3_Común
-                ElseIf (nivel = 5 OrElse nivel = 6) AndAlso str_clave_grado <> "L" Then
+                ElseIf nivel_largo AndAlso str_clave_grado <> "L" Then
                     bt_Boton.BackgroundImage = My.Resources.A3_001_C ' Nivel Largo
                 Else
                     bt_Boton.BackgroundImage = My.Resources.A3_Optativa
@@ -841,7 +841,7 @@ Friend Class CBotonMateria
                 If carrera = "Común" Then
                     bt_Boton.BackgroundImage = My.Resources.N_Común
                 ElseIf nivel_largo AndAlso str_clave_grado <> "L" Then
-                    bt_Boton.BackgroundImage = My.Resources.A1_001_C
+                    bt_Boton.BackgroundImage = My.Resources.N_001_C
                 Else
                     bt_Boton.BackgroundImage = My.Resources.N_Optativa
                 End If
