@@ -60,12 +60,14 @@ Public Class CScrollbarV
 
         Dim area As Integer
 
+        Me.ScrollBar2.Value = 0
+
         For Each ctl In form.Controls
-            If ctl.Top > MAX_HEIGHT Then MAX_HEIGHT = ctl.Top + ctl.Height
+            If ctl IsNot Me.ScrollBar2 AndAlso ctl.Top + ctl.Height > MAX_HEIGHT Then MAX_HEIGHT = ctl.Top + ctl.Height
         Next
 
         If Me.ScrollBar2.Height > MAX_HEIGHT Then
-            Me.ScrollBar2.Maximum = Me.ScrollBar2.Height - MAX_HEIGHT
+            Me.ScrollBar2.Maximum = 0
         Else
             Me.ScrollBar2.Maximum = MAX_HEIGHT - Me.ScrollBar2.Height
         End If
@@ -73,8 +75,8 @@ Public Class CScrollbarV
         Me.ScrollBar2.Height = form.Height - area
         Me.ScrollBar2.Top = 0
         Me.ScrollBar2.Left = form.Width - Me.ScrollBar2.Width
-        ' aPos is zeroed before Value, so the ValueChanged raised next gives a diff of 0 and moves
-        ' no control.
+        ' Value was already reset above, moving the controls back; aPos and Value are both 0 here,
+        ' so no control moves.
         Me.aPos = 0
         Me.ScrollBar2.Value = 0
 
@@ -94,7 +96,7 @@ Public Class CScrollbarV
         For Each ctl In form.Controls
             'The scrollbar is also in this list, hence why we have to check
             'that the control is not the scrollbar
-            If TypeName(ctl) <> "VScrollBar" Then
+            If TypeName(ctl) <> "VScrollBar" AndAlso TypeName(ctl) <> "HScrollBar" Then
                 ctl.Top = ctl.Top + diff
             End If
         Next
