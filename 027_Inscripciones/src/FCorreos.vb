@@ -872,7 +872,7 @@ Public Class FCorreos
                             bRegresar.Location = New Point(bEnviar.Location.X, bEnviar.Location.Y)
                             tbErrores.Text = [error]
                             tbErrores.Refresh()
-                            tbErrores.Visible = False
+                            tbErrores.Visible = True
                             MostrarMensajeCorreoEnviando(False)
                         Else
                             Me.Close()
