@@ -67,7 +67,7 @@ Partial Public Class FMapaCurricular
                   estadoMateria = EDOMATERIAS.IRREGULAR Then
                     If Not (lInscripcionXConsejoLocal Is Nothing) Then
                         If lInscripcionXConsejoLocal.Count > 0 Then
-                            For j As Int16 = 0 To lInscripcionXConsejoLocal.Count - 1
+                            For j As Int16 = lInscripcionXConsejoLocal.Count - 1 To 0 Step -1
                                 Try
                                     Dim oIns_aux As ForAll.INSCRIPCIONXCONSEJO = lInscripcionXConsejoLocal.Item(j)
                                     If oIns_aux.RegresaClaveMateria = clave_materia_preinscrita Then
