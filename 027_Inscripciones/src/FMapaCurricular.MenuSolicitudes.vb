@@ -555,7 +555,7 @@ Partial Public Class FMapaCurricular
 
             'las materias canceladas regresan a su estado anterior
 
-            Cambia_Edo_MateriaXCalificaciones(clave_materia_preinscrita, _
+            Cambia_Edo_MateriaXCalificaciones(IIf(clave_materia_preinscrita = "", clave_materia_inscribir_preinscribir, clave_materia_preinscrita), _
                                            IIf(obj_proceso_final_realizar = PROCESO_FINAL_REALIZAR.CANCELO_SOLICITUD_DE_TRAMITORDINARIO, PROCESO_FINAL_REALIZAR.SOLICITAR_TRAMITE_ORDINARIO, obj_proceso_final_realizar), EDOMATERIAS.PRESENTACION_RAPIDA)
 
             ' The group is read from lSolicitudesAutorizaciones before the list is refreshed
@@ -622,8 +622,8 @@ Partial Public Class FMapaCurricular
 
     ''' <summary>
     ''' Calls the stored procedure Eliminar_AutorizacionAlumnos and reads its status from the first
-    ''' cell. 1 returns True, and 2 sets a not-found message. Any other value, an empty result or an
-    ''' exception returns False. The connection is closed on every path.
+    ''' cell. 1 returns True, 2 sets a not-found message and 0 a failure message. Any other value,
+    ''' an empty result or an exception returns False. The connection is closed on every path.
     ''' </summary>
     Private Function Eliminar_AutorizacionAlumnos_BD(ByVal claveUnica As String, ByVal claveCarrera As String, ByVal generacion As Int16, ByVal clavePlanEstudios As Int16, ByVal ciclo As String, ByVal periodo As String, ByVal sqlconexion As SqlConnection,
                                                      ByVal usuario As String, ByVal id_logaplicacion As LOGAPLICACION, ByVal id_logtramite As LOGTRAMITE, ByVal id_logproceso As LOGPROCESO, ByVal idTipoProceso As PROCESO_CALENDARIO, ByRef mensaje As String, ByVal claveMateria As String) As Boolean
@@ -670,7 +670,7 @@ Partial Public Class FMapaCurricular
                 ' path returns without reaching the cleanup below.
                 sqlconexion.Close()
 
-                If CInt(datatable_autorizaciones.Rows(0)(0)) > 0 Then
+                If CInt(datatable_autorizaciones.Rows(0)(0)) >= 0 Then
 
 
                     If CInt(datatable_autorizaciones.Rows(0)(0)) = 1 Then
