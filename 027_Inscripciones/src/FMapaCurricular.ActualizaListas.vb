@@ -206,12 +206,12 @@ Partial Public Class FMapaCurricular
                 If list_mat_revalidadas_encontrada IsNot Nothing AndAlso list_mat_revalidadas_encontrada.Count > 0 Then
                     ' Only enrolled courses not found in the revalidated list with
                     ' LISTA_DE_ESPERA or REVALIDADA_SIN_INSCRIBIR state drive the update. Each
-                    ' one writes its state to every button whose course is in that list, so
-                    ' the last such course wins.
+                    ' one writes its state to the button whose Name matches its plan course
+                    ' key.
                     If Not Compartida.Existe_Materia_lmaterias_revalidadas2(mat_inscrita.RegresaMateriaPlanEstudio, list_mat_revalidadas_encontrada, EDOMATERIAS.LISTA_DE_ESPERA, EDOMATERIAS.REVALIDADA_SIN_INSCRIBIR) Then
                         For j As Integer = 1 To Array_materias.Count
                             clsbtn = Array_materias(j)
-                            If Compartida.Existe_Materia_lmaterias_revalidadas2(clsbtn.Regresa_Boton.Name, list_mat_revalidadas_encontrada, EDOMATERIAS.LISTA_DE_ESPERA, EDOMATERIAS.REVALIDADA_SIN_INSCRIBIR) Then
+                            If clsbtn.Regresa_Boton.Name = mat_inscrita.RegresaMateriaPlanEstudio Then
                                 clsbtn.Asigna_Edo_Inscripcion(mat_inscrita.Regresa_Edo_Inscripcion)
                             End If
                         Next
