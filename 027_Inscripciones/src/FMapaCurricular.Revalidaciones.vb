@@ -414,7 +414,8 @@ Partial Public Class FMapaCurricular
             data_adapaterGruposCP.SelectCommand.Parameters("@periodo").Value = periodo
 
             ' The connection must be closed on entry, since opening an open connection throws.
-            ' Success closes it here; every other path closes it after the Try.
+            ' Success closes it here, an exception in the Catch, and every other path after the
+            ' Try.
             sqlconection.Open()
             data_adapaterGruposCP.Fill(tablaGruposCP)
             If Not tablaGruposCP Is Nothing Then
@@ -435,13 +436,16 @@ Partial Public Class FMapaCurricular
             End If 'Fin si table no es nothing
         Catch ex As Exception
             [error] = "Ocurrió un error al buscar el plan de estudios"
+            If sqlconection.State = ConnectionState.Open Then
+                sqlconection.Close()
+            End If
+            Return False
         End Try
         'Cerrar la conexion
         If sqlconection.State = ConnectionState.Open Then
             sqlconection.Close()
         End If
-        ' Every False return leaves this text in [error], including after the catch has set its
-        ' own.
+        ' A False return without an exception leaves this text in [error].
         [error] = "El grupo no fué encontrado..."
         Return False
 
