@@ -163,10 +163,11 @@ Partial Public Class FMapaCurricular
                     If list_mat_revalidadas_encontrada IsNot Nothing AndAlso list_mat_revalidadas_encontrada.Count > 0 Then
                         Dim esta_autorizado As Boolean = False
                         For i_lrve As Short = 0 To list_mat_revalidadas_encontrada.Count - 1
-                            If DirectCast(list_mat_revalidadas_encontrada.Item(i_lrve), MAT_REV_USADAA).Estado = EDOMATERIAS.REVALIDADA Then
-                                ' When revalidated entries exist, those in the REVALIDADA state
-                                ' are listed under the name of the revalidated course, and the
-                                ' course itself is added only if none of them were.
+                            If DirectCast(list_mat_revalidadas_encontrada.Item(i_lrve), MAT_REV_USADAA).Estado = EDOMATERIAS.REVALIDADA AndAlso _
+                               DirectCast(list_mat_revalidadas_encontrada.Item(i_lrve), MAT_REV_USADAA).CLaveRevalidada = obj_materia_prei_i.ClaveMateriaPlan Then
+                                ' When revalidated entries exist, those for this course in the
+                                ' REVALIDADA state are listed under the name of the revalidated
+                                ' course, and the course itself is added only if none of them were.
                                 list_mat_inscribir.Add(New MAT_REGRESAR(DirectCast(list_mat_revalidadas_encontrada.Item(i_lrve), MAT_REV_USADAA).Clave, Compartida.Busca_Nombre_Materia2(DirectCast(list_mat_revalidadas_encontrada.Item(i_lrve), MAT_REV_USADAA).CLaveRevalidada, list_materias)))
                                 esta_autorizado = True
                             End If
@@ -227,7 +228,7 @@ Partial Public Class FMapaCurricular
                     col_fondo = ColorTranslator.FromWin32(RGB(CInt(RGB_C_fondo.Substring(0, 3)), CInt(RGB_C_fondo.Substring(4, 3)), CInt(RGB_C_fondo.Substring(RGB_C_fondo.LastIndexOf(",") + 1, 3))))
                     col_letra = ColorTranslator.FromWin32(RGB(CInt(RGB_C_letra.Substring(0, 3)), CInt(RGB_C_letra.Substring(4, 3)), CInt(RGB_C_letra.Substring(RGB_C_letra.LastIndexOf(",") + 1, 3))))
                     If intercambiar_niveles Then
-                        If col_letra = Color.White Then
+                        If col_letra.ToArgb() = Color.White.ToArgb() Then
                             Dim t As Color = col_fondo
                             col_fondo = col_letra
                             col_letra = t
