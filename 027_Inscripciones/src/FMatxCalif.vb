@@ -194,9 +194,9 @@ Public Class FMatxCalif
         End If
 
         lab_nombre_materia.Text = String.Format("{0}  ({1})", nombreMateria, claveMateria)
-        ' Falls back to the subject's own key only while unset. A matching revalidation overwrites
+        ' Starts as the subject's own key for each selection. A matching revalidation overwrites
         ' it, and this value is what the delete dialog receives.
-        claveMateriaRevalidada = If(claveMateriaRevalidada Is Nothing, claveMateria, claveMateriaRevalidada)
+        claveMateriaRevalidada = claveMateria
 
         nombreMRevalidada = ColocarEncabezadosRevalidacion(mostrarRevalidadas,
                                                            ciclo,
@@ -214,7 +214,11 @@ Public Class FMatxCalif
         Dim revalidacionVigente As DataRow = DSCalificacionesIns.Tables(TABLAS.DATOSREVALIDACIONES).AsEnumerable.FirstOrDefault(
                                                 Function(r As DataRow) r.Field(Of String)("claveCicloEscolar") = ciclo AndAlso
                                                                        r.Field(Of String)("periodo") = periodo)
-        If revalidacionVigente Is Nothing Then Return nombreMRevalidada
+        If revalidacionVigente Is Nothing Then
+            lab_revalidadas1.Visible = False
+            lab_revalidadas2.Visible = False
+            Return nombreMRevalidada
+        End If
 
         ' A matching row with an empty revalidated key leaves both labels hidden, because mostrar
         ' stays False.
