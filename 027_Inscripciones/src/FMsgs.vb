@@ -19,6 +19,7 @@ Public NotInheritable Class FMsgs
     End Sub
 
     Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.KeyPreview = True
         Dim ApplicationTitle As String = ""
         If My.Application.Info.Title <> "" Then
             ApplicationTitle = My.Application.Info.Title
