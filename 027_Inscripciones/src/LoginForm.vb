@@ -47,7 +47,7 @@ Public Class LoginForm
     End Enum
 
     Private Declare Auto Function LogonUser Lib "Advapi32.dll" (ByVal lpszUsername As String, ByVal lpszDomain As String, ByVal lpszPassword As String, ByVal dwLogonType As LogonType, ByVal dwLogonProvider As Integer, ByRef phToken As IntPtr) As Integer
-    Private Declare Auto Function CloseHandle Lib " kernel32.dll " (ByVal hObject As IntPtr) As Boolean
+    Private Declare Auto Function CloseHandle Lib "kernel32.dll" (ByVal hObject As IntPtr) As Boolean
 
     Private Function IsNTPasswordValid(ByVal Username As String, ByVal Password As String, Optional ByVal Domain As String = "") As Boolean
         Dim token As IntPtr = IntPtr.Zero
