@@ -40,10 +40,11 @@ Public Class FExcel2
             ' And binds before Or, so this is true when there is more than one sheet, or when the
             ' version is neither 15.0 nor 16.0.
             If xlApp.Worksheets.Count > 1 Or xlApp.Version <> "15.0" And xlApp.Version <> "16.0" Then
-                ' Each Delete removes whatever sheet is second at that moment, so the two calls
-                ' remove the sheets that were second and third.
-                xlApp.Worksheets(2).Delete()
-                xlApp.Worksheets(2).Delete()
+                ' Every sheet except the one chosen for xlHoja is removed, from the last one
+                ' backwards.
+                For i As Integer = xlLibro.Worksheets.Count To 1 Step -1
+                    If i <> xlHoja.Index Then xlLibro.Worksheets(i).Delete()
+                Next
             End If
 
             With xlHoja
@@ -121,7 +122,7 @@ Public Class FExcel2
 
                             ' The column is given as letters, and Cells accepts letters as the
                             ' column index.
-                            .Cells(fila_datos, columna) = IIf(IsDBNull(row.ToString), "", row.Cells(column.Index).Value)
+                            .Cells(fila_datos, columna) = IIf(IsDBNull(row.Cells(column.Index).Value), "", row.Cells(column.Index).Value)
                         End If
 
                     Next
@@ -283,7 +284,7 @@ Public Class FExcel2
 
                             columna = columna2 & columna_letra
 
-                            .Cells(fila_datos, columna) = IIf(IsDBNull(row.ToString), "", row.Cells(column.Index).Value)
+                            .Cells(fila_datos, columna) = IIf(IsDBNull(row.Cells(column.Index).Value), "", row.Cells(column.Index).Value)
                         End If
 
                     Next

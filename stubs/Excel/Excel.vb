@@ -131,6 +131,13 @@ Public Class Worksheet
         End Set
     End Property
 
+    ' The sheet's position in its workbook, from 1.
+    Public ReadOnly Property Index As Integer
+        Get
+            Return hoja.Index
+        End Get
+    End Property
+
     Public Sub Activate()
         hoja.Workbook.View.ActiveTab = hoja.Index - 1
     End Sub
