@@ -26,7 +26,13 @@ Public Class FGeneraCodigoxProcedimiento
         Dim resultado As DialogResult = fConexion.ShowDialog
 
         If resultado = Windows.Forms.DialogResult.OK Then
-            ConexionBD = "Data Source=" + fConexion.Servidor + ";Initial Catalog=" + fConexion.Base + ";Persist Security Info=True;User ID=" + fConexion.Usuario + ";Password=" + fConexion.Password
+            Dim csb As New SqlConnectionStringBuilder()
+            csb.DataSource = fConexion.Servidor
+            csb.InitialCatalog = fConexion.Base
+            csb.PersistSecurityInfo = True
+            csb.UserID = fConexion.Usuario
+            csb.Password = fConexion.Password
+            ConexionBD = csb.ConnectionString
             Return True
         Else
             ConexionBD = ""
