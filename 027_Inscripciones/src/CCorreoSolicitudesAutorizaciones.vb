@@ -240,7 +240,7 @@ Public Class CCorreoSolicitudesAutorizaciones
 
         End If
 
-        Dim HTML_CORREO As String = ConstruyeHTML_SolicitudAutorizacionesV2(alumno & " con clave: " & str_clave, correoBD, DT_gridview, If(DS IsNot Nothing, DS.Tables(4), Nothing), If(DS IsNot Nothing, DS.Tables(5), Nothing))
+        Dim HTML_CORREO As String = ConstruyeHTML_SolicitudAutorizacionesV2(alumno & " con clave: " & str_clave, correoBD, DT_gridview, DS?.Tables(4), DS?.Tables(5))
         Return HTML_CORREO
     End Function
 
