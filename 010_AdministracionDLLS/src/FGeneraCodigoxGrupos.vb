@@ -43,13 +43,7 @@ Public Class FGeneraCodigoxGrupos
         If dr = Windows.Forms.DialogResult.OK Then
             ' For example, server S, base B, user U and password P give "Data Source=S;Initial
             ' Catalog=B;Persist Security Info=True;User ID=U;Password=P".
-            Dim csb As New SqlConnectionStringBuilder()
-            csb.DataSource = frmIBD.Servidor
-            csb.InitialCatalog = frmIBD.Base
-            csb.PersistSecurityInfo = True
-            csb.UserID = frmIBD.Usuario
-            csb.Password = frmIBD.Password
-            ConexionBD = csb.ConnectionString
+            ConexionBD = frmIBD.CadenaConexion
             Return True
         Else
             ConexionBD = ""

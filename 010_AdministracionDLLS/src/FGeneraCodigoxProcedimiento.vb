@@ -26,13 +26,7 @@ Public Class FGeneraCodigoxProcedimiento
         Dim resultado As DialogResult = fConexion.ShowDialog
 
         If resultado = Windows.Forms.DialogResult.OK Then
-            Dim csb As New SqlConnectionStringBuilder()
-            csb.DataSource = fConexion.Servidor
-            csb.InitialCatalog = fConexion.Base
-            csb.PersistSecurityInfo = True
-            csb.UserID = fConexion.Usuario
-            csb.Password = fConexion.Password
-            ConexionBD = csb.ConnectionString
+            ConexionBD = fConexion.CadenaConexion
             Return True
         Else
             ConexionBD = ""

@@ -70,13 +70,7 @@ Public Class FGeneraCodigoxUsuarios
 
         Select Case ingresarBD.ShowDialog
             Case Windows.Forms.DialogResult.OK
-                Dim constructor As New SqlConnectionStringBuilder
-                constructor.DataSource = ingresarBD.Servidor
-                constructor.InitialCatalog = ingresarBD.Base
-                constructor.PersistSecurityInfo = True
-                constructor.UserID = ingresarBD.Usuario
-                constructor.Password = ingresarBD.Password
-                ConexionBD = constructor.ConnectionString
+                ConexionBD = ingresarBD.CadenaConexion
                 Return True
             Case Else
                 ConexionBD = ""

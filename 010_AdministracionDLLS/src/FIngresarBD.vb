@@ -1,6 +1,6 @@
 ''' <summary>
-''' Asks for the database the permissions are granted on: server, database and SQL login. The forms build
-''' their connection string from these four properties after OK.
+''' Asks for the database the permissions are granted on: server, database and SQL login. The forms read
+''' their connection string from CadenaConexion after OK.
 ''' </summary>
 Public Class FIngresarBD
 
@@ -25,6 +25,21 @@ Public Class FIngresarBD
     Public ReadOnly Property Password() As String
         Get
             Return tbPassword.Text
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Built by SqlConnectionStringBuilder, so a value holding ; or = stays one value.
+    ''' </summary>
+    Public ReadOnly Property CadenaConexion() As String
+        Get
+            Dim constructor As New System.Data.SqlClient.SqlConnectionStringBuilder
+            constructor.DataSource = Servidor
+            constructor.InitialCatalog = Base
+            constructor.PersistSecurityInfo = True
+            constructor.UserID = Usuario
+            constructor.Password = Password
+            Return constructor.ConnectionString
         End Get
     End Property
 End Class
