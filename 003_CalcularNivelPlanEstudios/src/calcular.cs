@@ -293,9 +293,9 @@ namespace Calcular_NivelPlanEstudios
                                 nivelFinalUltimoPlanCarrera = (short)rangoNiveles.X;
                             }
                         }
-                        // Reaching the student's plan ends the scan of plans for the current
-                        // program, so older editions are skipped.
-                        if (Operators.ConditionalCompareObjectEqual(row_planes["clave_plan_estudios"], plan_alumno, false)) break;
+                        // Reaching the student's plan in the current program ends the scan of its
+                        // plans, so older editions are skipped.
+                        if (carrera == row_planes["clave_carrera"].ToString() && Operators.ConditionalCompareObjectEqual(row_planes["clave_plan_estudios"], plan_alumno, false)) break;
                     }
                 }
             }

@@ -53,6 +53,16 @@ namespace Escolar.Tests
             Assert.Equal("T03/2093/6/-U/1-6 T03/2088/16/F-/7-16",
                 Planes(new calcular().Iniciar2(C, 'L', false, "T03", "2095-2096", "S2", ref periodoLectivo, 2088, materias, planes)));
             Assert.Equal('S', periodoLectivo);
+
+            // With every program of the degree, T02's 2088 row sorts before T03's and ends only T02's scan.
+            Sql("DELETE FROM Carreras WHERE clave_carrera = 'T02'");
+            Sql("DELETE FROM PlanesEstudios WHERE clave_carrera = 'T02'");
+            Sql("INSERT INTO Carreras (clave_carrera, nombrecorto, nombre, clave_grado) VALUES ('T02', 'PRUEBA', 'OTRA CARRERA', 'X')");
+            Sql("INSERT INTO PlanesEstudios (clave_carrera, clave_plan_estudios, area_especializacion, total_periodos, periodo_lectivo, orden_niveles) VALUES ('T02', 2088, 0, 10, 'S', '1-10')");
+            Sql("UPDATE Carreras SET clave_grado = 'X' WHERE clave_carrera = 'T03'");
+            var todos = new calcular().Iniciar2(C, 'X', true, "", "2095-2096", "S2", ref periodoLectivo, 2088, materias, planes);
+            Assert.Equal("T03/2093/6/-U/1-6 T03/2088/16/F-/7-16",
+                Planes(new System.Collections.ArrayList(todos.Cast<calcular.Struct_Planes>().Where(p => p.carrera == "T03").ToArray())));
         }
     }
 }
