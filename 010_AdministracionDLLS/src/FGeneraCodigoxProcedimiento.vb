@@ -62,7 +62,8 @@ Public Class FGeneraCodigoxProcedimiento
                 gruposAplicacion = Me.Busca_GruposXAplicacion(aplicacion)
                 If gruposAplicacion.Length > 0 Then
                     filaFacultad = DataSet.XFacultades.Select("facultad = '" + EscaparFiltro(Me.cbFacultad.Text) + "'").FirstOrDefault
-                    HSResultados.UnionWith(GenerarAsignaciones(filaFacultad, gruposAplicacion, usa_Parametros))
+                    ' A typed faculty that matches none gives no users.
+                    If filaFacultad IsNot Nothing Then HSResultados.UnionWith(GenerarAsignaciones(filaFacultad, gruposAplicacion, usa_Parametros))
                 End If
             Next
 

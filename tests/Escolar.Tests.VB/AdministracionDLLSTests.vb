@@ -138,6 +138,10 @@ Public Class AdministracionDLLSTests
                             From l In {"GRANT EXECUTE ON XProcedimientos_Regresa To """ & u & """", "GRANT EXECUTE On TYPE:: [dbo].[Parametros] to """ & u & """"}
                             Select l
             Assert.Equal(esperadas.OrderBy(Function(l) l), Script(f).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(l) l))
+            ' A faculty typed over the choice that names none gives no users.
+            C(Of ComboBox)(f, "cbFacultad").Text = "SIN FACULTAD"
+            C(Of Button)(f, "bGenerar").PerformClick()
+            Assert.Equal("No hay usuarios", Script(f))
             Assert.Empty(r.Avisos)
         End Using
     End Sub
