@@ -91,7 +91,7 @@ Public Class CCalcularNoOportunidad
         Try
             oportunidad_insertar = 0
             tipo_examen_insertar = 0
-            Calcula_Oportunidad_sabe(errorr, tmp_num_oportunidad_calculada, tmp_num_oportunidadReg_calculada, generacion)
+            Calcula_Oportunidad_sabe(msg, tmp_num_oportunidad_calculada, tmp_num_oportunidadReg_calculada, generacion)
             If insertar_kardex Then
 
                 ' Beyond two ordinary attempts the record is written as a regularization (type
@@ -153,7 +153,7 @@ Public Class CCalcularNoOportunidad
         ' been taken.
         tmp_num_oportunidad_calculada = 1
         'PASO 1 obtengo los datos del kardex de la base de datos según la clave única y la materia
-        DT_Kardex = RegresaMateriaKardex_x_ClaveUnica_BD(cve_unica, cve_materia, carrera, plan, msg, generacion)
+        DT_Kardex = RegresaMateriaKardex_x_ClaveUnica_BD(cve_unica, cve_materia, carrera, plan, errorr, generacion)
         ' A pass in another term stops the count, leaving the starting values 1 and 0.
         If Verificar_Aprobada(DT_Kardex, clave_ciclo_escolar, periodo) = False Then
             Calcula_Numero_Oportunidad_Kadex(DT_Kardex, cve_materia, tmp_num_oportunidad_bd, tmp_edo_calificacion, tmp_num_oportunidadReg_calculada, _
@@ -227,9 +227,9 @@ Public Class CCalcularNoOportunidad
 
                 Else
                     If (DT_KARDEX.Rows(index).Item("clave_tipo_examen") = CInt(EXAMENESS.REG)) Then
-                        ' And needs both cycle and period to differ. A regularization row that
-                        ' shares either one with the current term is not counted.
-                        If (ciclo <> tmp_ciclo_escolar And periodo <> tmp_ciclo_periodo) Then
+                        ' Only the current term's own regularization row (same cycle and period)
+                        ' is not counted.
+                        If (ciclo <> tmp_ciclo_escolar OrElse periodo <> tmp_ciclo_periodo) Then
                             tmp_num_oportunidadReg_calculada = Compartida.Valida_Num_Oportunidad(Oportunidad_Ordinario, tmp_num_extras, tmp_num_titulos, tmp_num_regus, True, obj_tipo_examen, tmp_num_pasantia)
                         End If
                     Else

@@ -101,6 +101,28 @@ Public Class CalcularNoOportunidadTests
     End Sub
 
     <Fact>
+    Public Sub Aplicar_Calcular_sabe_cuenta_la_regularizacion_sin_calificar_de_otro_ciclo_en_el_mismo_periodo()
+        ' Two graded ordinaries failed, then a regularization not presented in 2089-2090 S1: S1 is the period
+        ' of the term enrolled, the cycle is not.
+        Kardex("Kardex", "2088-2089", "S1", 1, 1, "5.0", "R")
+        Kardex("Kardex", "2089-2090", "S1", 1, 2, "4.0", "R")
+        Kardex("Kardex", "2089-2090", "S1", 4, 1, "NP", "R")
+        Dim oportunidad As Short, tipo As Short
+        Sabe(oportunidad, tipo)
+        Assert.Equal({2S, 4S}, {oportunidad, tipo})
+    End Sub
+
+    <Fact>
+    Public Sub Aplicar_Calcular_sabe_da_el_error_cuando_no_lee_el_kardex()
+        ' Nothing answers on this port.
+        Dim sinServidor As New SqlConnectionStringBuilder(Conexion) With {.DataSource = "127.0.0.1,1", .ConnectTimeout = 2}
+        Dim oportunidad As Short, tipo As Short, msg As String = ""
+        Dim calculo As New CCalcularNoOportunidad("9001701", "91701", Ciclo, "S1", sinServidor.ConnectionString, 4S, "T17", 2090, 3S)
+        calculo.Aplicar_Cacular_Numero_Oportunidad_sabe(oportunidad, tipo, True, msg, 0)
+        Assert.NotEqual("", msg)
+    End Sub
+
+    <Fact>
     Public Sub Aplicar_Calcular_sabe_cuenta_la_pasantia_por_sus_propios_intentos()
         ' One failed internship (type 5); exam type 8 with 3 partial exams is the internship.
         Kardex("Kardex", "2089-2090", "S1", 5, 1, "5.0", "R")
