@@ -1258,7 +1258,7 @@ Partial Public Class FElimina_Calificaciones
                 <> -1 AndAlso (dsresultado.Tables(1).Rows.Item(0).Item("id_tipo_modalidad") = 12 Or dsresultado.Tables(1).Rows.Item(0).Item("id_tipo_modalidad") = 11) _
                Then
                Return dsresultado
-            ElseIf dsresultado.Tables(0).Rows.Count > 0 AndAlso (dsresultado.Tables(0).Rows.Item(0).Item(0) <> -1 Or dsresultado.Tables(1).Rows.Item(0).Item(0) <> -1) Then
+            ElseIf dsresultado.Tables(0).Rows.Count > 0 AndAlso (dsresultado.Tables(0).Rows.Item(0).Item(0) <> -1 OrElse dsresultado.Tables(1).Rows.Item(0).Item(0) <> -1) Then
                Return dsresultado
             End If
          End If
@@ -1383,13 +1383,13 @@ Partial Public Class FElimina_Calificaciones
                ' A DBNull month is sent as 0.
                Dim Parmes As Short = IIf(Not DT.Rows.Item(i).Item("mes") Is DBNull.Value, DT.Rows.Item(i).Item("mes"), 0)
 
-               idDetalle = Inserta_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(i).Item("calificacion"), DT.Rows.Item(i).Item("numero_parcial"), DT.Rows.Item(i).Item("es_parcial"), DT.Rows.Item(i).Item("fecha_acta"), DT.Rows.Item(i).Item("id_tipo_modalidad"), Parmes, sqlconexion)
+               idDetalle = Inserta_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(i).Item("calificacion"), IIf(DT.Rows.Item(i).Item("clave_tipo_examen") = 8, DT.Rows.Item(i).Item("numero_parcial"), DT.Rows.Item(i).Item("clave_tipo_examen")), DT.Rows.Item(i).Item("es_parcial"), DT.Rows.Item(i).Item("fecha_acta"), DT.Rows.Item(i).Item("id_tipo_modalidad"), Parmes, sqlconexion)
 
                If idDetalle < 1 Then
                   For ii As Short = 0 To DT.Rows.Count - 1
-                     res = Elimina_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(ii).Item("clave_tipo_examen"), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
+                     res = Elimina_CalificacionesEliminadas_BD(idEncabezado, IIf(DT.Rows.Item(ii).Item("clave_tipo_examen") = 8, DT.Rows.Item(ii).Item("numero_parcial"), DT.Rows.Item(ii).Item("clave_tipo_examen")), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
                      If res = 0 Then 'Reintenta el borrado
-                        res = Elimina_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(ii).Item("clave_tipo_examen"), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
+                        res = Elimina_CalificacionesEliminadas_BD(idEncabezado, IIf(DT.Rows.Item(ii).Item("clave_tipo_examen") = 8, DT.Rows.Item(ii).Item("numero_parcial"), DT.Rows.Item(ii).Item("clave_tipo_examen")), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
                         If res = 0 Then
                            fallo = True
                         End If

@@ -436,6 +436,7 @@ Public Class FSolicitudAutorizaciones
                     Me.Opacity = 0
                     Me.Visible = False
                     Me.Refresh()
+                    myCaller.tsm_menu_proceso_Click(sender, Nothing)
                     Me.Opacity = 100
                     Me.Visible = True
                     Me.Refresh()

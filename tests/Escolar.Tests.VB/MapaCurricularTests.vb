@@ -278,6 +278,9 @@ Public Class MapaCurricularTests
         Assert.Contains(f.OwnedForms, Function(o) TypeOf o Is FSolicitudAutorizaciones)
         Assert.Equal(0, Ejecutar("SELECT COUNT(*) FROM AlumnosPre_Inscripciones WHERE clave_unica = @p0 AND clave_materia = 90276", Alumno).Rows(0)(0))
         Assert.Empty(contestador.Avisos)
+        ' Alta Preinscripción runs the map's group choice for the subject; TESIS has no group open.
+        CType(Campo(f.OwnedForms.OfType(Of FSolicitudAutorizaciones)().Single(), "skinChbPreinscripcionAlta"), CheckBox).CheckState = CheckState.Checked
+        Assert.Equal({"No hay grupos abiertos de la materia"}, contestador.Avisos)
     End Sub
 
     <Fact>
@@ -358,7 +361,8 @@ Public Class MapaCurricularTests
         ' The first failure is gone and backed up; the one left is renumbered as the first attempt.
         Dim kardex = Ejecutar("SELECT clave_ciclo_escolar, numero_oportunidad FROM Kardex WHERE clave_unica = @p0 AND clave_materia = 90275", Alumno)
         Assert.Equal("9026-9027/1", kardex.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & "/" & r(1).ToString()).Single())
-        Assert.Equal("4", Ejecutar("SELECT c.calificacion FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno).Rows(0)(0))
+        ' The backup keeps the exam type of a final grade, as the dialog stores it.
+        Assert.Equal("4/1/0", Ejecutar("SELECT CONCAT(c.calificacion, '/', c.tipo_examen, '/', c.parcial) FROM CalificacionesEliminadas c JOIN DatosCalificacionesEliminadas d ON d.id = c.id WHERE d.clave_unica = @p0", Alumno).Rows(0)(0))
     End Sub
 
     <Fact>
