@@ -227,8 +227,7 @@ Partial Class CSQL
         sqladapter.SelectCommand.Parameters.Add("@clave_carrera", SqlDbType.Char, 3)
         sqladapter.SelectCommand.Parameters("@clave_carrera").Value = clave_carrera
         sqladapter.SelectCommand.Parameters.Add("@oportunidad", SqlDbType.Int, 1)
-        ' A constant 0 is sent here, whatever value the oportunidad argument holds.
-        sqladapter.SelectCommand.Parameters("@oportunidad").Value = 0
+        sqladapter.SelectCommand.Parameters("@oportunidad").Value = oportunidad
         sqladapter.SelectCommand.Parameters.Add("@tipo_modalidad", SqlDbType.Int, 2)
         sqladapter.SelectCommand.Parameters("@tipo_modalidad").Value = tipo_modalidad
         sqladapter.SelectCommand.Parameters.Add("@edo_inscripcion", SqlDbType.Int, 2)
@@ -334,8 +333,8 @@ Partial Class CSQL
                 ' reading the code leaves the result readable.
                 sqlconection.Close()
                 If dt_elimina_cal IsNot Nothing AndAlso dt_elimina_cal.Rows.Count > 0 Then
-                    ' CShort on a DBNull value throws InvalidCastException. That is not a
-                    ' SqlException, so it propagates past this Try.
+                    ' CShort on a DBNull value throws InvalidCastException, which lands in the Catch
+                    ' like a database error.
                     If CShort(dt_elimina_cal.Rows(0)(0)) = -1 Then
                         If mostrarMensages Then
                             MessageBox.Show("NO fué posible eliminar las calificaciones de kardex.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -364,7 +363,7 @@ Partial Class CSQL
                     End If
                 End If
             End If
-        Catch ex As SqlException
+        Catch ex As Exception
             If mostrarMensages Then
                 MessageBox.Show(ex.ToString, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End If

@@ -86,9 +86,11 @@ Public Class CScrollbarH
         Dim ctl As Control
         Dim area As Integer
 
+        Me.ScrollBar.Value = 0
+
         For Each ctl In form.Controls
             ' MAX_WIDTH here holds the rightmost control edge found.
-            If ctl.Left > MAX_WIDTH Then MAX_WIDTH = ctl.Left + ctl.Width
+            If ctl IsNot Me.ScrollBar AndAlso ctl.Left + ctl.Width > MAX_WIDTH Then MAX_WIDTH = ctl.Left + ctl.Width
         Next
         ' When the bar is taller than that extent, Maximum keeps its previous value.
         If Me.ScrollBar.Height > MAX_WIDTH Then
@@ -99,7 +101,8 @@ Public Class CScrollbarH
         Me.ScrollBar.Width = form.Width - area
         ' Places the bar along the form's bottom edge.
         Me.ScrollBar.Top = form.Height - Me.ScrollBar.Height
-        ' aPos is zeroed before Value, so the ValueChanged raised next gives a diff of 0.
+        ' Value was already reset above, moving the controls back; aPos and Value are both 0 here,
+        ' so no control moves.
         Me.aPos = 0
         Me.ScrollBar.Value = 0
 

@@ -505,7 +505,7 @@ Partial Public Class FMapaCurricular
 
         Try
             ' The connection is opened explicitly on the form's shared SqlConnection. Open throws
-            ' if the connection is already open, and the catch then returns Nothing.
+            ' if the connection is already open, and the catch then closes it and returns Nothing.
             SqlConnection.Open()
             sqlDa.Fill(dt)
             sqlDa.Dispose()
@@ -519,6 +519,7 @@ Partial Public Class FMapaCurricular
             End If
 
         Catch ex As Exception
+            SqlConnection.Close()
             Return Nothing
         End Try
     End Function
