@@ -85,7 +85,6 @@ Public Class CCalcularNoOportunidad
 
     'PARA SABE
     Public Sub Aplicar_Cacular_Numero_Oportunidad_sabe(ByRef oportunidad_insertar As Short, ByRef tipo_examen_insertar As Short, ByVal insertar_kardex As Boolean, ByRef msg As String, ByVal generacion As Short)
-        Dim errorr As String = ""
         Dim tmp_num_oportunidad_calculada As Short = 0
         Dim tmp_num_oportunidadReg_calculada As Short = 0
         Try
@@ -144,7 +143,6 @@ Public Class CCalcularNoOportunidad
         Dim DT_Kardex As DataTable = Nothing
         Dim tmp_num_oportunidad_bd As Short
         Dim tmp_num_oportunidadReg_bd As Short
-        Dim msg As String = ""
         Dim tmp_edo_calificacion As Char
         tmp_num_oportunidad_bd = 0
         tmp_num_oportunidadReg_bd = 0

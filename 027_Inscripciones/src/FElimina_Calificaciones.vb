@@ -1330,6 +1330,14 @@ Partial Public Class FElimina_Calificaciones
    End Sub
 
    ''' <summary>
+   ''' The exam key a grade of DT is backed up under, as the dialog's backup stores it: the partial
+   ''' number for a partial (type 8), the exam type otherwise.
+   ''' </summary>
+   Private Function Examen_Respaldo(ByVal fila As DataRow) As Short
+      Return IIf(fila.Item("clave_tipo_examen") = 8, fila.Item("numero_parcial"), fila.Item("clave_tipo_examen"))
+   End Function
+
+   ''' <summary>
    ''' Backs up the rows of DT, one per grade, and derives from them what to delete. borrarKardex
    ''' comes from non-partial rows other than type 8, and borrarParciales from partial rows.
    ''' lParciales collects the partial numbers of type-8 rows, lExamenes every other type, and mes
@@ -1383,13 +1391,13 @@ Partial Public Class FElimina_Calificaciones
                ' A DBNull month is sent as 0.
                Dim Parmes As Short = IIf(Not DT.Rows.Item(i).Item("mes") Is DBNull.Value, DT.Rows.Item(i).Item("mes"), 0)
 
-               idDetalle = Inserta_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(i).Item("calificacion"), IIf(DT.Rows.Item(i).Item("clave_tipo_examen") = 8, DT.Rows.Item(i).Item("numero_parcial"), DT.Rows.Item(i).Item("clave_tipo_examen")), DT.Rows.Item(i).Item("es_parcial"), DT.Rows.Item(i).Item("fecha_acta"), DT.Rows.Item(i).Item("id_tipo_modalidad"), Parmes, sqlconexion)
+               idDetalle = Inserta_CalificacionesEliminadas_BD(idEncabezado, DT.Rows.Item(i).Item("calificacion"), Examen_Respaldo(DT.Rows.Item(i)), DT.Rows.Item(i).Item("es_parcial"), DT.Rows.Item(i).Item("fecha_acta"), DT.Rows.Item(i).Item("id_tipo_modalidad"), Parmes, sqlconexion)
 
                If idDetalle < 1 Then
                   For ii As Short = 0 To DT.Rows.Count - 1
-                     res = Elimina_CalificacionesEliminadas_BD(idEncabezado, IIf(DT.Rows.Item(ii).Item("clave_tipo_examen") = 8, DT.Rows.Item(ii).Item("numero_parcial"), DT.Rows.Item(ii).Item("clave_tipo_examen")), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
+                     res = Elimina_CalificacionesEliminadas_BD(idEncabezado, Examen_Respaldo(DT.Rows.Item(ii)), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
                      If res = 0 Then 'Reintenta el borrado
-                        res = Elimina_CalificacionesEliminadas_BD(idEncabezado, IIf(DT.Rows.Item(ii).Item("clave_tipo_examen") = 8, DT.Rows.Item(ii).Item("numero_parcial"), DT.Rows.Item(ii).Item("clave_tipo_examen")), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
+                        res = Elimina_CalificacionesEliminadas_BD(idEncabezado, Examen_Respaldo(DT.Rows.Item(ii)), DT.Rows.Item(ii).Item("es_parcial"), DT.Rows.Item(ii).Item("id_tipo_modalidad"), sqlconexion)
                         If res = 0 Then
                            fallo = True
                         End If
